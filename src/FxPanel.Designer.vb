@@ -1,0 +1,23 @@
+Partial Class FxPanel
+    Inherits System.Windows.Forms.Panel
+
+    Protected Overrides Sub Dispose( _
+            ByVal disposing As Boolean)
+
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+
+        components = New System.ComponentModel.Container()
+    End Sub
+
+End Class
