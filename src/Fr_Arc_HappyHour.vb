@@ -218,7 +218,7 @@ Partial Public Class Fr_Arc_HappyHour
                 Dim k As Integer
                 Dim record As db_tariffe
                 For k = 0 To ds_tariffe.Tables(0).Rows.Count - 1
-                    record = New db_tariffe(FrHome.var.Db_Conn, ds_tariffe.Tables(0).Rows(k).Item("id"), Cn)
+                    record = New db_tariffe(FrHome.var.Db_Conn, CInt(ds_tariffe.Tables(0).Rows(k).Item("id")), Cn)
                     ' A count of -1 removes every occurrence of this id's delimited token from the
                     ' tariff, not just the first.
                     record.HappyHour = Replace(record.HappyHour, "«" & Li_HappyHour.SelectedItems(0).Tag & "»", "", 1, -1, CompareMethod.Text)

@@ -387,7 +387,7 @@ Public Class Fr_Arc_Registro
                         ' when the id changes; consecutive rows for the same card reuse it.
                         If ds_arc.Tables(0).Rows(q).Item("Login_Id") > 0 Then
                             If db_prep.Id <> ds_arc.Tables(0).Rows(q).Item("Login_Id") Then
-                                db_prep = New db_prepagate(frhome.Var.Db_Conn, ds_arc.Tables(0).Rows(q).Item("Login_Id"), ogg_ole)
+                                db_prep = New db_prepagate(frhome.Var.Db_Conn, CInt(ds_arc.Tables(0).Rows(q).Item("Login_Id")), ogg_ole)
                             End If
 
                             '-Cliente

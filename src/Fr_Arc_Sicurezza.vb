@@ -196,7 +196,7 @@ Public Class Fr_Arc_Sicurezza
                     ' is left pointing at a removed id. All of these steps use the same connection
                     ' cn.
                     For j = 0 To Ds.Tables(0).Rows.Count - 1
-                        A = New db_anagrafiche(FrHome.var.Db_Conn, Ds.Tables(0).Rows(j).Item("id"), cn)
+                        A = New db_anagrafiche(FrHome.var.Db_Conn, CInt(Ds.Tables(0).Rows(j).Item("id")), cn)
                         A.Sicurezza = 1
                         A.Rec_Mod(FrHome.var.Db_Conn, cn)
                     Next j

@@ -271,7 +271,7 @@ Public Class Fr_Arc_Tariffe
                             Dim Aind As Integer
                             Dim ClienteItem As db_anagrafiche
                             For Aind = 0 To Ds_Mod.Tables(0).Rows.Count - 1
-                                ClienteItem = New db_anagrafiche(FrHome.var.Db_Conn, Ds_Mod.Tables(0).Rows(Aind).Item("id"), DbConnCanc)
+                                ClienteItem = New db_anagrafiche(FrHome.var.Db_Conn, CInt(Ds_Mod.Tables(0).Rows(Aind).Item("id")), DbConnCanc)
                                 ' Customers are moved to the default tariff before the tariff row
                                 ' is deleted, so none is left pointing at the removed id.
                                 ClienteItem.Tariffa = 1
@@ -289,7 +289,7 @@ Public Class Fr_Arc_Tariffe
                         Dim Aind As Integer
                         Dim ClienteItem As db_anagrafiche
                         For Aind = 0 To Ds_Mod.Tables(0).Rows.Count - 1
-                            ClienteItem = New db_anagrafiche(FrHome.var.Db_Conn, Ds_Mod.Tables(0).Rows(Aind).Item("id"), DbConnCanc)
+                            ClienteItem = New db_anagrafiche(FrHome.var.Db_Conn, CInt(Ds_Mod.Tables(0).Rows(Aind).Item("id")), DbConnCanc)
                             ' Abbonamento = 0 leaves the customer with no subscription.
                             ClienteItem.Abbonamento = 0
                             ClienteItem.Rec_Mod(FrHome.var.Db_Conn, DbConnCanc)

@@ -458,7 +458,7 @@ Public Class Fr_Arc_prepagate_hsp
     ''' at 24. For example, 29166 s is 8 h 6 min 6 s, giving "08:06:06", and 90000 s gives
     ''' "25:00:00".
     ''' </summary>
-    Public Function ora_secondi(ByVal secondil As Single) As String
+    Public Shared Function ora_secondi(ByVal secondil As Single) As String
         Dim ore, minuti, secondi As Long
         Dim messaggio As String
         Dim tmp As Long

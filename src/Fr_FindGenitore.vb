@@ -56,7 +56,7 @@ Partial Public Class Fr_FindGenitore
 
     Public Sub Find_Popola()
 
-        Dim ix As Double = Timer
+        Dim ix As Double = DateAndTime.Timer
         Dim Item As ListViewItem
 
         Me.Cursor = Cursors.WaitCursor

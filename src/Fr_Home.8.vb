@@ -10,50 +10,50 @@ Partial Public Class Fr_Home
 
     Sub Menu_Enable()
         ' INIT
-        If InStr(Login_Permessi, "<usr9>", CompareMethod.Text) > 0 Then Menu_New_User.Enabled = True Else Menu_New_User.Enabled = False
+        If InStr(var.Login_Permessi, "<usr9>", CompareMethod.Text) > 0 Then Menu_New_User.Enabled = True Else Menu_New_User.Enabled = False
 
-        If InStr(Login_Permessi, "<cli9>", CompareMethod.Text) > 0 Then Menu_New_Cliente.Enabled = True Else Menu_New_Cliente.Enabled = False
-        If InStr(Login_Permessi, "<sic9>", CompareMethod.Text) > 0 Then Menu_New_Sicurezza.Enabled = True Else Menu_New_Sicurezza.Enabled = False
-        If InStr(Login_Permessi, "<tar9>", CompareMethod.Text) > 0 Then Menu_New_Tariffa.Enabled = True Else Menu_New_Tariffa.Enabled = False
-        If InStr(Login_Permessi, "<abb9>", CompareMethod.Text) > 0 Then Menu_New_Abbonamento.Enabled = True Else Menu_New_Abbonamento.Enabled = False
-        If InStr(Login_Permessi, "<ser9>", CompareMethod.Text) > 0 Then Menu_New_Servizi.Enabled = True Else Menu_New_Servizi.Enabled = False
+        If InStr(var.Login_Permessi, "<cli9>", CompareMethod.Text) > 0 Then Menu_New_Cliente.Enabled = True Else Menu_New_Cliente.Enabled = False
+        If InStr(var.Login_Permessi, "<sic9>", CompareMethod.Text) > 0 Then Menu_New_Sicurezza.Enabled = True Else Menu_New_Sicurezza.Enabled = False
+        If InStr(var.Login_Permessi, "<tar9>", CompareMethod.Text) > 0 Then Menu_New_Tariffa.Enabled = True Else Menu_New_Tariffa.Enabled = False
+        If InStr(var.Login_Permessi, "<abb9>", CompareMethod.Text) > 0 Then Menu_New_Abbonamento.Enabled = True Else Menu_New_Abbonamento.Enabled = False
+        If InStr(var.Login_Permessi, "<ser9>", CompareMethod.Text) > 0 Then Menu_New_Servizi.Enabled = True Else Menu_New_Servizi.Enabled = False
 
-        If InStr(Login_Permessi, "<usr9>", CompareMethod.Text) > 0 Then Menu_Arc_User.Enabled = True Else Menu_Arc_User.Enabled = False
+        If InStr(var.Login_Permessi, "<usr9>", CompareMethod.Text) > 0 Then Menu_Arc_User.Enabled = True Else Menu_Arc_User.Enabled = False
         ' Any permission tag starting with <cli enables the customer archive, whatever its level
         ' digit. Creating a customer needs <cli9>.
-        If InStr(Login_Permessi, "<cli", CompareMethod.Text) > 0 Then Menu_Arc_Clienti.Enabled = True Else Menu_Arc_Clienti.Enabled = False
-        If InStr(Login_Permessi, "<sic9>", CompareMethod.Text) > 0 Then Menu_Arc_Sicurezza.Enabled = True Else Menu_Arc_Sicurezza.Enabled = False
-        If InStr(Login_Permessi, "<tar9>", CompareMethod.Text) > 0 Then Menu_Arc_Tariffe.Enabled = True Else Menu_Arc_Tariffe.Enabled = False
-        If InStr(Login_Permessi, "<abb9>", CompareMethod.Text) > 0 Then Menu_Arc_Abbonamenti.Enabled = True Else Menu_Arc_Abbonamenti.Enabled = False
-        If InStr(Login_Permessi, "<ser9>", CompareMethod.Text) > 0 Then Menu_Arc_Servizi.Enabled = True Else Menu_Arc_Servizi.Enabled = False
+        If InStr(var.Login_Permessi, "<cli", CompareMethod.Text) > 0 Then Menu_Arc_Clienti.Enabled = True Else Menu_Arc_Clienti.Enabled = False
+        If InStr(var.Login_Permessi, "<sic9>", CompareMethod.Text) > 0 Then Menu_Arc_Sicurezza.Enabled = True Else Menu_Arc_Sicurezza.Enabled = False
+        If InStr(var.Login_Permessi, "<tar9>", CompareMethod.Text) > 0 Then Menu_Arc_Tariffe.Enabled = True Else Menu_Arc_Tariffe.Enabled = False
+        If InStr(var.Login_Permessi, "<abb9>", CompareMethod.Text) > 0 Then Menu_Arc_Abbonamenti.Enabled = True Else Menu_Arc_Abbonamenti.Enabled = False
+        If InStr(var.Login_Permessi, "<ser9>", CompareMethod.Text) > 0 Then Menu_Arc_Servizi.Enabled = True Else Menu_Arc_Servizi.Enabled = False
 
-        If Login_Id > 0 Then
+        If var.Login_Id > 0 Then
             Menu_File_Disconnetti.Visible = True
-            Menu_File_Disconnetti.Text = "Disconnetti " & Login_Nome
+            Menu_File_Disconnetti.Text = "Disconnetti " & var.Login_Nome
         Else
             Menu_File_Disconnetti.Visible = False
         End If
         ' The register and cash menus also match a prefix, so any level of <reg or <cas enables
         ' them.
-        If InStr(Login_Permessi, "<reg", CompareMethod.Text) > 0 Then Menu_Strumenti_Registro.Enabled = True Else Menu_Strumenti_Registro.Enabled = False
-        If InStr(Login_Permessi, "<cas", CompareMethod.Text) > 0 Then Menu_Strumenti_Cassa.Enabled = True Else Menu_Strumenti_Cassa.Enabled = False
-        If InStr(Login_Permessi, "<asp9>", CompareMethod.Text) > 0 Then Menu_Strumenti_Postazione.Enabled = True Else Menu_Strumenti_Postazione.Enabled = False
+        If InStr(var.Login_Permessi, "<reg", CompareMethod.Text) > 0 Then Menu_Strumenti_Registro.Enabled = True Else Menu_Strumenti_Registro.Enabled = False
+        If InStr(var.Login_Permessi, "<cas", CompareMethod.Text) > 0 Then Menu_Strumenti_Cassa.Enabled = True Else Menu_Strumenti_Cassa.Enabled = False
+        If InStr(var.Login_Permessi, "<asp9>", CompareMethod.Text) > 0 Then Menu_Strumenti_Postazione.Enabled = True Else Menu_Strumenti_Postazione.Enabled = False
         ' The PIN menus depend on the licensed online services, not on user permissions.
-        If InStr(Licenza_ServOnLine, "<modpin>", CompareMethod.Text) > 0 Then Menu_Strumenti_Pin.Enabled = True Else Menu_Strumenti_Pin.Enabled = False
-        If InStr(Licenza_ServOnLine, "<modpin>", CompareMethod.Text) > 0 Then Menu_Strumenti_Pin_Line.Enabled = True Else Menu_Strumenti_Pin_Line.Enabled = False
-        If InStr(Login_Permessi, "<opz9>", CompareMethod.Text) > 0 Then Menu_Strumenti_Opzioni.Enabled = True Else Menu_Strumenti_Opzioni.Enabled = False
+        If InStr(var.Licenza_ServOnLine, "<modpin>", CompareMethod.Text) > 0 Then Menu_Strumenti_Pin.Enabled = True Else Menu_Strumenti_Pin.Enabled = False
+        If InStr(var.Licenza_ServOnLine, "<modpin>", CompareMethod.Text) > 0 Then Menu_Strumenti_Pin_Line.Enabled = True Else Menu_Strumenti_Pin_Line.Enabled = False
+        If InStr(var.Login_Permessi, "<opz9>", CompareMethod.Text) > 0 Then Menu_Strumenti_Opzioni.Enabled = True Else Menu_Strumenti_Opzioni.Enabled = False
         ' These menus appear only when the named file sits next to the executable.
         If File.Exists(Application.StartupPath & "\ftp.ini") Then Menu_Strumenti_FlashStart.Visible = True Else Menu_Strumenti_FlashStart.Visible = False
 
         If File.Exists(Application.StartupPath & "\interbiblio.dll") Then Menu_Arc_Statistiche.Visible = True Else Menu_Arc_Statistiche.Visible = False
         ' Login_Id 1 always gets the user archive, even without <usr9>.
-        If Menu_Arc_User.Enabled = False And Login_Id = 1 Then Menu_Arc_User.Enabled = True
-        If InStr(Login_Permessi, "<asp10>", CompareMethod.Text) > 0 Then
+        If Menu_Arc_User.Enabled = False And var.Login_Id = 1 Then Menu_Arc_User.Enabled = True
+        If InStr(var.Login_Permessi, "<asp10>", CompareMethod.Text) > 0 Then
             menu_gest_wifi.Visible = True
         Else
             menu_gest_wifi.Visible = False
         End If
-        If Licenza_OnOff = 1 Then
+        If var.Licenza_OnOff = 1 Then
             Menu_Help_Registra.Visible = False
             Menu_Help_Licenza.Visible = True
         Else
@@ -228,9 +228,9 @@ Partial Public Class Fr_Home
             ' type leaves Rec unloaded.
             Select Case LCase(mov_tipo)
                 Case "l"
-                    Rec.Rec_Find(Db_Conn, Nothing)
+                    Rec.Rec_Find(var.Db_Conn, Nothing)
                 Case "s"
-                    Rec.Rec_Find(Db_Arc_Conn, Nothing)
+                    Rec.Rec_Find(var.Db_Arc_Conn, Nothing)
             End Select
             Select Case LCase(Rec.TipoMov)
                 Case "nav"
@@ -270,9 +270,9 @@ Partial Public Class Fr_Home
 
             ' Amounts are stored in cents. Valore 1250 with extra 200 prints 10.50, 2.00 and
             ' 12.50.
-            e.Graphics.DrawString(Trim(Server_Valuta & " " & FormatNumber((Rec.Valore - extra) / 100, 2)), Font2N, Brushes.Black, 20, 31)
-            e.Graphics.DrawString(Trim(Server_Valuta & " " & FormatNumber(extra / 100, 2)), Font2N, Brushes.Black, 20, 35)
-            e.Graphics.DrawString(Trim(Server_Valuta & " " & FormatNumber(Rec.Valore / 100, 2)), Font2I, Brushes.Black, 20, 39)
+            e.Graphics.DrawString(Trim(opz.Server_Valuta & " " & FormatNumber((Rec.Valore - extra) / 100, 2)), Font2N, Brushes.Black, 20, 31)
+            e.Graphics.DrawString(Trim(opz.Server_Valuta & " " & FormatNumber(extra / 100, 2)), Font2N, Brushes.Black, 20, 35)
+            e.Graphics.DrawString(Trim(opz.Server_Valuta & " " & FormatNumber(Rec.Valore / 100, 2)), Font2I, Brushes.Black, 20, 39)
 
             e.Graphics.DrawLine(MyHPen, 0, 45, 60, 45)
 
@@ -316,7 +316,7 @@ Partial Public Class Fr_Home
         Dim contaQuale As Integer
         Dim contaSpegni, contaSpegniMin, contaAccendi, contaAccendiMin As Boolean
 
-        For contaQuale = 0 To ArrPos.Count - 1
+        For contaQuale = 0 To var.ArrPos.Count - 1
             contaAccendi = False
             contaSpegni = False
             contaAccendiMin = False
@@ -324,16 +324,16 @@ Partial Public Class Fr_Home
 
             ' Hour and minute are checked separately and combined below, so the switch-on and
             ' switch-off actions repeat on every tick during the matching minute.
-            If DirectCast(ArrPos.Item(contaQuale), inav_postazione).Postazione_ora_apertura = Now.Hour Then contaAccendi = True
-            If DirectCast(ArrPos.Item(contaQuale), inav_postazione).Postazione_min_apertura = Now.Minute Then contaAccendiMin = True
-            If DirectCast(ArrPos.Item(contaQuale), inav_postazione).Postazione_ora_chiusura = Now.Hour Then contaSpegni = True
-            If DirectCast(ArrPos.Item(contaQuale), inav_postazione).Postazione_min_chiusura = Now.Minute Then contaSpegniMin = True
+            If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Postazione_ora_apertura = Now.Hour Then contaAccendi = True
+            If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Postazione_min_apertura = Now.Minute Then contaAccendiMin = True
+            If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Postazione_ora_chiusura = Now.Hour Then contaSpegni = True
+            If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Postazione_min_chiusura = Now.Minute Then contaSpegniMin = True
 
             If contaSpegni And contaSpegniMin = True Then
-                If DirectCast(ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Chiusura Or _
-                DirectCast(ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Disconnesso Or _
-                DirectCast(ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione < 1 Then _
-                DirectCast(ArrPos.Item(contaQuale), inav_postazione).Invia_Dati(352, "")
+                If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Chiusura Or _
+                DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Disconnesso Or _
+                DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione < 1 Then _
+                DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Invia_Dati(352, "")
             End If
 
             ' qui aggiorno le icone delle postazioni allacciate (quelle che possono ricevere comandi dal server).
@@ -343,7 +343,7 @@ Partial Public Class Fr_Home
             If contaAccendi And contaAccendiMin = True Then
                 ' At the opening hour and minute the station is woken by a Wake-on-LAN packet sent
                 ' to its stored MAC address.
-                wol.macAddress = DirectCast(ArrPos.Item(contaQuale), inav_postazione).Postazione_MacAdd
+                wol.macAddress = DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Postazione_MacAdd
                 wol.wakeIt()
             End If
 
@@ -351,20 +351,20 @@ Partial Public Class Fr_Home
             ' save.
             If Not contaSpegni Or Not contaSpegniMin Then
 
-                If DirectCast(ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione = inav_postazione.StatoConn_Enum.Navigazione Then
-                    If DirectCast(ArrPos.Item(contaQuale), inav_postazione).UcSch.L_Nome.Text = "" Then
-                        DirectCast(ArrPos.Item(contaQuale), inav_postazione).Controlla_Pong()
+                If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione = inav_postazione.StatoConn_Enum.Navigazione Then
+                    If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).UcSch.L_Nome.Text = "" Then
+                        DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Controlla_Pong()
                     End If
                 End If
 
-                Select Case DirectCast(ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione
+                Select Case DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione
                     Case inav_postazione.StatoConn_Enum.NonRisponde, inav_postazione.StatoConn_Enum.Connesso, _
                     inav_postazione.StatoConn_Enum.Navigazione, inav_postazione.StatoConn_Enum.Manutenzione, _
                     inav_postazione.StatoConn_Enum.Errore
 
                         ' Command 20 goes only to stations in these states; every other state
                         ' falls into the reboot check below.
-                        DirectCast(ArrPos.Item(contaQuale), inav_postazione).Invia_Dati(20, "")
+                        DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Invia_Dati(20, "")
                         time_rebbot2 = Now()
                     Case Else
                         If time_rebbot1 > 0 Then
@@ -383,13 +383,13 @@ Partial Public Class Fr_Home
                         End If
                 End Select
 
-                DirectCast(ArrPos.Item(contaQuale), inav_postazione).Controlla_Pong()
+                DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Controlla_Pong()
 
                 ' Only ticks landing in the first five seconds of a minute save the session. How
                 ' often that happens depends on the timer interval.
                 Select Case Now.Second
                     Case 0, 1, 2, 3, 4
-                        DirectCast(ArrPos.Item(contaQuale), inav_postazione).Salva_Sessione_Postazione()
+                        DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Salva_Sessione_Postazione()
                 End Select
 
             End If
@@ -407,9 +407,9 @@ Partial Public Class Fr_Home
         pippo = ""
 
         Dim contaQuale As Integer
-        For contaQuale = 0 To ArrPos.Count - 1
+        For contaQuale = 0 To var.ArrPos.Count - 1
 
-            pippo = DirectCast(ArrPos.Item(contaQuale), inav_postazione).Login_NextScatto
+            pippo = DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Login_NextScatto
 
             ' Stations with no next charge time set are skipped.
             If pippo > "" Then
@@ -417,9 +417,9 @@ Partial Public Class Fr_Home
                 ' sides use the fixed-width, zero-padded yyyyMMddHHmmss layout with the most
                 ' significant field first.
                 If pippo <= topolino Then
-                    DirectCast(ArrPos.Item(contaQuale), inav_postazione).Tick()
+                    DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Tick()
                 Else
-                    DirectCast(ArrPos.Item(contaQuale), inav_postazione).Secondi_Scatto()
+                    DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Secondi_Scatto()
 
                 End If
             End If
@@ -448,8 +448,8 @@ Partial Public Class Fr_Home
     Public Sub Fattura_Stampe2(ByVal nomeprint As String, ByVal prezzocad As Integer, ByVal job As PrinterQueueWatch.PrintJob, ByVal id As Integer)
         Dim conta As Integer
         Dim pos As inav_postazione = Nothing
-        For conta = 0 To ArrPos.Count - 1
-            pos = DirectCast(ArrPos.Item(conta), inav_postazione)
+        For conta = 0 To var.ArrPos.Count - 1
+            pos = DirectCast(var.ArrPos.Item(conta), inav_postazione)
             ' The job's machine name is matched against the station IP and the station PC name,
             ' each with and without a leading "\\".
             Select Case LCase(job.MachineName)

@@ -174,7 +174,7 @@ Public Class Fr_Img
 
                     Dim b As Image
                     b = New Bitmap(Application.StartupPath & "\scanner.jpg")
-                    L_Img.Text = ImageToString(b)
+                    L_Img.Text = funz_img.ImageToString(b)
 
                     ' The Bitmap keeps its file open, so it must be disposed before the file is
                     ' deleted.
@@ -251,7 +251,7 @@ Public Class Fr_Img
                     Dim oimg As Image
                     oimg = New Bitmap(OpenFileDialog1.FileName)
 
-                    L_Img.Text = ImageToString(oimg)
+                    L_Img.Text = funz_img.ImageToString(oimg)
 
                 End If
             Case DialogResult.Yes
@@ -419,7 +419,7 @@ Public Class Fr_Img
             If dim_w > 0 And dim_h > 0 Then
                 ' Assigning the resized image back to L_Img runs TextChanged again, which
                 ' refreshes the preview and imgw/imgh to the new size.
-                L_Img.Text = ImageToString(vimg.GetThumbnailImage(dim_w, dim_h, Nothing, Nothing))
+                L_Img.Text = funz_img.ImageToString(vimg.GetThumbnailImage(dim_w, dim_h, Nothing, Nothing))
                 mody = True
             End If
         End If
@@ -491,7 +491,7 @@ Public Class Fr_Img
         VelriTec.capture.SendMessage(hHwnd, 1049, 0, Application.StartupPath & "\webcam.jpg")
         Dim b As Image
         b = New Bitmap(Application.StartupPath & "\webcam.jpg")
-        L_Img.Text = ImageToString(b)
+        L_Img.Text = funz_img.ImageToString(b)
         b.Dispose()
         File.Delete(Application.StartupPath & "\webcam.jpg")
 

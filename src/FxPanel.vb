@@ -323,7 +323,7 @@
             Call Disegna_Bordo(g, Me.Width, Me.Height)
         End If
 
-        Dim tm As Double = Timer
+        Dim tm As Double = DateAndTime.Timer
         e.Graphics.DrawImage(bmp, _
             New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel)
     End Sub

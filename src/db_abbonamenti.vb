@@ -115,7 +115,7 @@ Public Class db_abbonamenti
         dbAssegna(rit)
     End Sub
 
-    Sub Rec_FindFirst(ByVal conn As String, ByVal filtro As String, ByVal ogg_ole As OleDb.OleDbConnection)
+    Sub Rec_FindFirst(ByVal conn As String, ByVal filtro As String, Optional ByVal ogg_ole As OleDb.OleDbConnection = Nothing)
         Dim rit As Collections.ArrayList
         rit = sub_db.Rec_FindFirst(conn, dbCampiInt(False), dbNomeInt, filtro, ogg_ole)
         dbAssegna(rit)

@@ -50,7 +50,7 @@ Public Class db_anagrafiche
     Sub New()
         dbInizializza()
     End Sub
-    Sub New(ByVal conn As String, ByVal recid As Integer, ByVal ogg_ole As OleDb.OleDbConnection)
+    Sub New(ByVal conn As String, ByVal recid As Integer, Optional ByVal ogg_ole As OleDb.OleDbConnection = Nothing)
         dbInizializza()
         ' A recid of zero or less builds an empty record without touching the database.
         If recid > 0 Then
@@ -175,7 +175,7 @@ Public Class db_anagrafiche
         Return Id
     End Function
 
-    Sub Rec_Mod(ByVal conn As String, ByVal ogg_ole As OleDb.OleDbConnection)
+    Sub Rec_Mod(ByVal conn As String, Optional ByVal ogg_ole As OleDb.OleDbConnection = Nothing)
         ' Writes every field, Id included, to the row identified by Id.
         sub_db.Rec_Mod(conn, dbCampiInt(False), dbValori, dbNomeInt, Id, ogg_ole)
     End Sub
@@ -186,7 +186,7 @@ Public Class db_anagrafiche
         sub_db.Rec_Mod_funz_html(conn, dbCampiInt(False), dbValori, dbNomeInt, Id, ogg_ole, query)
     End Sub
 
-    Sub Rec_Find(ByVal conn As String, ByVal ogg_ole As OleDb.OleDbConnection)
+    Sub Rec_Find(ByVal conn As String, Optional ByVal ogg_ole As OleDb.OleDbConnection = Nothing)
         Dim rit As Collections.ArrayList
         rit = sub_db.Rec_Find(conn, dbCampiInt(False), dbNomeInt, Id, ogg_ole)
         dbAssegna(rit)

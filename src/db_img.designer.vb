@@ -107,7 +107,7 @@ Public Class db_img
             End If
         Next
     End Sub
-    Public Function Rec_Add(ByVal conn As String, ByVal risposta As Boolean, ByVal ogg_ole As OleDb.OleDbConnection) As Integer
+    Public Function Rec_Add(ByVal conn As String, ByVal risposta As Boolean, Optional ByVal ogg_ole As OleDb.OleDbConnection = Nothing) As Integer
         Me.Id = sub_db.Rec_Add(conn, Me.dbCampiInt(False), Me.dbValori(), Me.dbNomeInt(), risposta, ogg_ole)
         Return Me.Id
     End Function

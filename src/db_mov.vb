@@ -137,7 +137,7 @@ Public Class db_mov
     ''' <summary>
     ''' Id is replaced by whatever sub_db.Rec_Add returns.
     ''' </summary>
-    Public Function Rec_Add(ByVal conn As String, ByVal risposta As Boolean, ByVal ogg_ole As System.Data.OleDb.OleDbConnection) As Int32
+    Public Function Rec_Add(ByVal conn As String, ByVal risposta As Boolean, Optional ByVal ogg_ole As System.Data.OleDb.OleDbConnection = Nothing) As Int32
         ' ha aggiunto...
         Id = sub_db.Rec_Add(conn, Me.dbCampiInt(False), Me.dbValori(), Me.dbNomeInt(), risposta, ogg_ole)
         ' ritorna i codice...

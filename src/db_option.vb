@@ -20,7 +20,7 @@ Public Class db_option
         End If
     End Sub
 
-    Sub New(ByVal conn As String, ByVal filtro As String, ByVal ogg_ole As System.Data.OleDb.OleDbConnection)
+    Sub New(ByVal conn As String, ByVal filtro As String, Optional ByVal ogg_ole As System.Data.OleDb.OleDbConnection = Nothing)
         dbInizializza()
         ' Nothing or an empty filter skips the search.
         If filtro > "" Then

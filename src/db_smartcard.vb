@@ -134,16 +134,16 @@ Public Class db_smartcard
     End Sub
 
 
-    Public Function Rec_Add(ByVal conn As String, ByVal risposta As Boolean, ByVal ogg_ole As System.Data.OleDb.OleDbConnection) As Integer
+    Public Function Rec_Add(ByVal conn As String, ByVal risposta As Boolean, Optional ByVal ogg_ole As System.Data.OleDb.OleDbConnection = Nothing) As Integer
         ' The returned value replaces Id.
         Id = sub_db.Rec_Add(conn, dbCampiInt(False), dbValori, dbNomeInt(), risposta, ogg_ole)
         Return Id
     End Function
-    Public Sub Rec_Mod(ByVal conn As String, ByVal ogg_ole As System.Data.OleDb.OleDbConnection)
+    Public Sub Rec_Mod(ByVal conn As String, Optional ByVal ogg_ole As System.Data.OleDb.OleDbConnection = Nothing)
         ' Uses the current Id to pick the row, so load or add first.
         Call sub_db.Rec_Mod(conn, dbCampiInt(False), dbValori(), dbNomeInt(), Id, ogg_ole)
     End Sub
-    Public Sub Rec_Find(ByVal conn As String, ByVal ogg_ole As System.Data.OleDb.OleDbConnection)
+    Public Sub Rec_Find(ByVal conn As String, Optional ByVal ogg_ole As System.Data.OleDb.OleDbConnection = Nothing)
         Dim Arr As ArrayList = sub_db.Rec_Find(conn, dbCampiInt(False), dbNomeInt(), Id, ogg_ole)
         dbAssegna(Arr)
     End Sub

@@ -41,7 +41,7 @@ Partial Public Class inav_postazione
         Dim reftimer As Double
         '
         If sblocca_pos(id_cli, Postazione_Ip) Then
-            reftimer = Timer
+            reftimer = DateAndTime.Timer
             '
             '
             cn = New OleDbConnection(FrHome.var.Db_Conn)
@@ -293,7 +293,7 @@ Partial Public Class inav_postazione
             End If
             cn.Close()
             ' Timer counts seconds since midnight, so this logs how long the login took.
-            FrHome.test_AddLine(Postazione_Ip, "login cliente = " & FormatNumber(Timer - reftimer, 4))
+            FrHome.test_AddLine(Postazione_Ip, "login cliente = " & FormatNumber(DateAndTime.Timer - reftimer, 4))
         End If
 
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class inav_postazione
 
     Private Sub login_Prepagate_Wifi(ByVal dati As String, ByVal reinvio As Boolean, ByVal movid As Integer)
         Dim tempo As Double
-        tempo = Timer
+        tempo = DateAndTime.Timer
         Abbonamento_Attivo = 0
         Abbonamento_Max = 0
         Abbonamento_Usato = 0
@@ -80,13 +80,13 @@ Partial Public Class inav_postazione
 
 
 
-        FrHome.test_AddLine(Postazione_Ip, "login prepagata = " & FormatNumber(Timer - tempo, 4))
+        FrHome.test_AddLine(Postazione_Ip, "login prepagata = " & FormatNumber(DateAndTime.Timer - tempo, 4))
 
     End Sub
 
     Private Sub Login_Prepagate_Old_Cli(ByVal dati As String, ByVal reinvio As Boolean, ByVal movid As Integer)
         Dim tempox As Double
-        tempox = Timer
+        tempox = DateAndTime.Timer
         Dim IMPcn As OleDbConnection
         IMPcn = New OleDbConnection(FrHome.var.Db_Conn)
         IMPcn.Open()

@@ -5,7 +5,6 @@ Partial Public Class inav_postazione
 
 
 
-    Public Property Stato_Connessione As StatoConn_Enum
 
 
 

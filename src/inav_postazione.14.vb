@@ -16,7 +16,7 @@ Partial Public Class inav_postazione
         Login_Durata = DateDiff(DateInterval.Second, Login_Inizio_AsDate, Now)
         Dim Disponibilita As Integer = 0
         If Login_Tipo_login > 0 Then
-            Dim SessioneDurationInSecondsTimeStart As Double = Timer
+            Dim SessioneDurationInSecondsTimeStart As Double = DateAndTime.Timer
 
             ' Subscription use is not counted for SbloccoManualeScalare. The active-subscription
             ' exit below still applies to every login type.

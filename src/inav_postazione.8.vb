@@ -327,7 +327,7 @@ Partial Public Class inav_postazione
             ANC.Close()
         End If
         ' Momento times the login for the final log line. Timer counts seconds since midnight.
-        Dim Momento As Double = Timer
+        Dim Momento As Double = DateAndTime.Timer
         ANC.Open()
         Dim ANC_arc As New OleDb.OleDbConnection(FrHome.var.Db_Arc_Conn)
         ANC_arc.Open()
@@ -867,7 +867,7 @@ Partial Public Class inav_postazione
             funz_html.Aggiorna_Anagrafiche_Saldo(FrHome, FrHome.var.Licenza_Catena, FrHome.var.Licenza_Filiale, Login_Anagrafica_Id, SecPaCon * -1)
         End If
 
-        FrHome.test_AddLine(Postazione_Ip, "login cliente = " & FormatNumber(Timer - Momento, 4))
+        FrHome.test_AddLine(Postazione_Ip, "login cliente = " & FormatNumber(DateAndTime.Timer - Momento, 4))
 
 
     End Sub

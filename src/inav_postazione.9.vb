@@ -141,8 +141,8 @@ Partial Public Class inav_postazione
         Dim corr As Integer = 0
         ' The tariff's "«debito:N»" tag lets credit go N below zero; 8 is the length of
         ' "«debito:". N = 0 means 99999, and no tag means no debt.
-        If InStr(Cliente_Db_Tar.Extra, "«debito:", 1) > 0 Then
-            Dim pos As Integer = InStr(Cliente_Db_Tar.Extra, "«debito:", 1)
+        If InStr(Cliente_Db_Tar.Extra, "«debito:", CompareMethod.Text) > 0 Then
+            Dim pos As Integer = InStr(Cliente_Db_Tar.Extra, "«debito:", CompareMethod.Text)
             Dim pos1 As Integer = InStr(pos, Cliente_Db_Tar.Extra, "»", 1)
             If pos1 - pos - 8 > 0 Then
                 If 0 + Mid(Cliente_Db_Tar.Extra, pos + 8, pos1 - pos - 8) = 0 Then corr = 99999 _
@@ -185,7 +185,7 @@ Partial Public Class inav_postazione
             arrtvn = Split(ti.Descrizione, Chr(9), -1, CompareMethod.Text)
             Dim idx As Integer
             For idx = 0 To UBound(arrtvn, 1) Step 5
-                If InStr("«" & arrtvn(idx + 0) & "»", giorno_sett, 1) > 0 Then
+                If InStr("«" & arrtvn(idx + 0) & "»", giorno_sett, CompareMethod.Text) > 0 Then
                     Dim ora As String = Format(Now, "HHmm")
                     If arrtvn(idx + 1) <= ora And arrtvn(idx + 2) >= ora Then
                         If 0 + arrtvn(idx + 4) > 0 Then
@@ -384,7 +384,7 @@ ele:
 
         Dim webok As Boolean
         'aggiorno il credito della secchia web
-        If InStr(FrHome.var.Licenza_ServOnLine, "<scd>", 1) > 0 Then
+        If InStr(FrHome.var.Licenza_ServOnLine, "<scd>", CompareMethod.Text) > 0 Then
             webok = True
             If webok = FrHome.var.webok1 Then
                 ' This key has idcli as its third field, where the balance read used idsc.

@@ -14,14 +14,6 @@ Partial Public Class inav_postazione
     Public Arr_Cassa As New ArrayList
     Public Arr_CassaDb As New ArrayList
 
-    Enum StatoConn_Enum
-        InConnessione
-        Operativo
-        Disconnesso
-        Uscita
-        Rifiutato
-    End Enum
-
     ''' <summary>
     ''' Starts at -1, which matches no StatoConn_Enum member, so the first state assigned always
     ''' differs and always refreshes the workstation card.
@@ -93,14 +85,6 @@ Partial Public Class inav_postazione
     Public Cliente_ArrHap As New ArrayList
     Public Cliente_gruppo As String = ""
     Public Cliente_id As Integer = 0
-
-    Enum TipoLoginEnum
-        No
-        card
-        store
-        admin
-        abbonamento
-    End Enum
 
     ''''''''login
     Public Login_Tipo_login As TipoLoginEnum = TipoLoginEnum.No
@@ -246,6 +230,23 @@ Partial Public Class inav_postazione
         ' due.
         If Not IsNothing(UcLis) Then UcLis.L_Icona.BackColor = UcLis.L_Inizio.BackColor
         If Not IsNothing(UcLis) Then UcLis.L_Icona.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes this workstation's card (UcSch) and its row in the list (UcLis): state, credit
+    ''' and info.
+    ''' </summary>
+    Public Sub Aggiornat_SchedaPostazione()
+        If Not IsNothing(UcSch) Then
+            UcSch.Aggiorna_Stato()
+            UcSch.Aggiorna_Credito()
+            UcSch.Aggiorna_Info()
+        End If
+        If Not IsNothing(UcLis) Then
+            UcLis.Aggiorna_Stato()
+            UcLis.Aggiorna_Credito()
+            UcLis.Aggiorna_Info()
+        End If
     End Sub
 
     ''' <summary>

@@ -196,7 +196,7 @@ Public Class sub_db
         End Try
     End Function
 
-    Public Shared Sub Rec_Delete(ByVal conn As String, ByVal tabella As String, ByVal id As Integer, ByVal ogg_ole As oleDb.oleDbConnection)
+    Public Shared Sub Rec_Delete(ByVal conn As String, ByVal tabella As String, ByVal id As Integer, Optional ByVal ogg_ole As oleDb.oleDbConnection = Nothing)
         Try
             Dim subito_chiudi As Boolean = False
             If (IsNothing(ogg_ole)) Then
@@ -220,7 +220,7 @@ Public Class sub_db
         End Try
     End Sub
 
-    Public Shared Function Rec_Num(ByVal conn As String, ByVal tabella As String, ByVal filtro As String, ByVal ogg_ole As oleDb.oleDbConnection) As Integer
+    Public Shared Function Rec_Num(ByVal conn As String, ByVal tabella As String, ByVal filtro As String, Optional ByVal ogg_ole As oleDb.oleDbConnection = Nothing) As Integer
         Try
             Dim numero As Integer = 0
             Dim subito_chiudi As Boolean = False
