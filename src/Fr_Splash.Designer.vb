@@ -69,7 +69,7 @@ Partial Class Fr_Splash
         Me.L_Attivita.ForeColor = System.Drawing.Color.Black
         Me.L_Attivita.Location = New System.Drawing.Point(10, 230)
         Me.L_Attivita.Name = "L_Attivita"
-        Me.L_Attivita.Size = New System.Drawing.Size(385, 15)
+        Me.L_Attivita.Size = New System.Drawing.Size(385, 20)
         Me.L_Attivita.TabIndex = 22
         Me.L_Attivita.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '

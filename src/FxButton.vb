@@ -432,7 +432,7 @@ Partial Public Class FxButton
     ''' <remarks></remarks>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' Creo una bmp
-        Dim buffer As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format24bppRgb)
+        Dim buffer As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
         ' Everything is composed in the bitmap and copied to the window with one DrawImage, so
         ' partly drawn layers never reach the screen.
         Dim g As Graphics = Graphics.FromImage(buffer)
