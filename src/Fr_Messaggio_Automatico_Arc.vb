@@ -70,6 +70,7 @@ Public Class Fr_Messaggio_Automatico_Arc
             Me.Fr_Home.var.ar_messaggio_inviato.Add("ko")
             Me.Fr_Home.var.ar_messaggio_testo.Add(ds.Tables(0).Rows(i)("messaggio"))
         Next
+        Db_Conn.Close()
     End Sub
 
     Private Sub lista_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lista.SelectedIndexChanged

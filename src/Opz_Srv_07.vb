@@ -123,6 +123,7 @@ Public Class Opz_Srv_07
         Co_Sicurezza_osp.SelectedIndex = 0
 
         Db_Reader.Close()
+        Db_Conn.Close()
 
 
         ' Only "S" counts as on; any other stored value leaves the box unchecked.
