@@ -336,6 +336,9 @@ Partial Public Class Fr_Home
 
         If opz.Server_Printer = "server" Or opz.Server_Printer = "postazioni" Or opz.Server_Printer = "Client - scalo saldo automatico" Or opz.Server_Printer = "Server - scalo saldo automatico" Then
             Btn_Printer.Visible = True
+            ' Under Mono a right-anchored button first shown after its hidden form was resized
+            ' keeps its designer spot, off the window: line it up with Btn_Schede above it.
+            Btn_Printer.Left = Btn_Schede.Left
             If var.pos_print = 1 Then
                 Btn_Printer.Gradient_Color = System.Drawing.Color.ForestGreen
                 Btn_Printer.Gradient_OverColor = System.Drawing.Color.LimeGreen
