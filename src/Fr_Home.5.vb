@@ -387,8 +387,12 @@ Partial Public Class Fr_Home
         For Each p As Process In Process.GetProcesses
             Dim NomeProcesso As String = LCase(p.ProcessName)
             If NomeProcesso = "velritecclient" Then
-                Me.ShowInTaskbar = False
-                Me.Visible = False
+                ' Under Mono the end of Load shows the form again, and a ShowInTaskbar change
+                ' rebuilds its window (inside Load a hidden one breaks, later it comes back
+                ' shown): so only hide it, once Load is over, unless Load showed it (no stations).
+                Me.BeginInvoke(New MethodInvoker(Sub()
+                                                     If var.ArrPos.Count > 0 Then Me.Visible = False
+                                                 End Sub))
                 Exit Sub
             End If
         Next
