@@ -43,8 +43,6 @@ Public Class Fr_Arc_gruppi
 
     Private Sub Fr_Arc_Tariffe_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Call close_Save()
-        ' Clears the reference the home form keeps to this window.
-        FrHome.FrmArcSer = Nothing
     End Sub
 
 #End Region

@@ -32,7 +32,7 @@ Public Class Fr_Rec_Scommesse_Sito
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub Fr_Rec_Clienti_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        FrHome.FrmRecCli = Nothing
+        FrHome.FrmRecBet = Nothing
     End Sub
 
     Private Sub load_Lingua()
