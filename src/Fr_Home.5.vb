@@ -670,7 +670,6 @@ Partial Public Class Fr_Home
                 db_mio.Importo = val_importo
                 db_mio.Rec_Mod(var.Db_Conn, Nothing)
             Else
-                db_mio = New db_stampanti
                 db_mio.Nome = mystr
                 db_mio.Importo = val_importo
                 db_mio.Rec_Add(var.Db_Conn, True, Nothing)
