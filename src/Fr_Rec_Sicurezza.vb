@@ -87,6 +87,7 @@ Public Class Fr_Rec_Sicurezza
     Private Sub Btn_Ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ok.Click
         If Record_Check() Then
             Record_Save()
+            If Not IsNothing(FrArc) Then FrArc.Rec_Find()
             Me.Close()
         End If
     End Sub
