@@ -90,6 +90,12 @@ Partial Public Class Fr_Option
         Nodo_padre.Nodes.Add(Nodo_figlio)
         Nodo_figlio = Nothing
 
+        Nodo_figlio = New TreeNode
+        Nodo_figlio.Text = "Filtri FlashStart"
+        Nodo_figlio.Tag = "srv_08"
+        Nodo_padre.Nodes.Add(Nodo_figlio)
+        Nodo_figlio = Nothing
+
         Nodo_padre = Nothing
 
         Nodo_padre = New TreeNode
@@ -170,6 +176,7 @@ Partial Public Class Fr_Option
         OpzSrv05.Pan.Visible = False
         OpzSrv06.Pan.Visible = False
         OpzSrv07.Pan.Visible = False
+        OpzSrv08.Pan.Visible = False
 
         OpzCli01.Pan.Visible = False
         OpzCli02.Pan.Visible = False
@@ -198,6 +205,8 @@ Partial Public Class Fr_Option
                 OpzSrv06.Pan.Visible = True
             Case "srv_07"
                 OpzSrv07.Pan.Visible = True
+            Case "srv_08"
+                OpzSrv08.Pan.Visible = True
 
             Case "cli_01"
                 OpzCli01.Pan.Visible = True
@@ -222,7 +231,7 @@ Partial Public Class Fr_Option
         OpzSrv05.Opzioni_Load()
         OpzSrv06.Opzioni_Load()
         OpzSrv07.Opzioni_Load()
-
+        OpzSrv08.Opzioni_Load()
 
         OpzCli01.Opzioni_Load()
         OpzCli02.Opzioni_Load()
@@ -286,6 +295,12 @@ Partial Public Class Fr_Option
         If OpzSrv05.Opzioni_Check() = False Then
             Nascondi_Tutto()
             OpzSrv05.Pan.Visible = True
+            Return False
+        End If
+
+        If OpzSrv08.Opzioni_Check() = False Then
+            Nascondi_Tutto()
+            OpzSrv08.Pan.Visible = True
             Return False
         End If
 

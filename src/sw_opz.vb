@@ -195,7 +195,7 @@ Public Class sw_opz
         End If
 
         If Fr.var.Licenza_Codice > "" Then
-            SalvaInav(Fr, "licenza_cod", funz_txt.EncryptString128Bit(Fr.var.Licenza_Codice, funz_txt.TipoCri.Reg_Db))
+            SalvaInav(Fr, "licenza_codice", funz_txt.EncryptString128Bit(Fr.var.Licenza_Codice, funz_txt.TipoCri.Reg_Db))
         End If
 
         SalvaInav(Fr, "clienti_Tessera", Fr.opz.Clienti_Tessera)
