@@ -159,6 +159,7 @@ Partial Public Class Opz_Srv_06
             Else
                 FrOpz.FrHome.var.nome_server_ip = "wifi.example"
             End If
+            FrOpz.FrHome.var.nome_server_ip = If(System.Configuration.ConfigurationManager.AppSettings("server_hotspot"), FrOpz.FrHome.var.nome_server_ip)
             FrOpz.FrHome.var.Db_mysql = String.Format("server={0};user id={1}; password={2}; database=radius; pooling=false", FrOpz.FrHome.var.nome_server_ip, "remoteuser", "<db_password>")
             If mysql.apri = True Then
                 If mysql.login_pwd(FrOpz.FrHome.var.nome_pwd) = True Then

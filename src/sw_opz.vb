@@ -456,6 +456,7 @@ Public Class sw_opz
         Else
             frHome.var.nome_server_ip = "radius-wifi.example"
         End If
+        frHome.var.nome_server_ip = If(System.Configuration.ConfigurationManager.AppSettings("server_hotspot"), frHome.var.nome_server_ip)
         db_o.Rec_FindFirst(frHome.var.Db_Conn, "WHERE titolo='wifi_attivo'", Conn)
         ' Only the exact value "S" turns wifi on. Every other value gives "N".
         If db_o.Valore = "S" Then
