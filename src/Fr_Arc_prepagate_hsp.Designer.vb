@@ -102,6 +102,7 @@ Partial Class Fr_Arc_prepagate_hsp
         Me.dataGrid.Name = "dataGrid"
         Me.dataGrid.Size = New System.Drawing.Size(580, 340)
         Me.dataGrid.TabIndex = 23
+        Me.dataGrid.TabStop = False ' under Mono a DataGrid with no data fails when it loses the focus
         '
         'Btn_Find
         '

@@ -105,7 +105,7 @@ Public Class Fr_Rec_Client_Mac_Address
 
     Private Sub Prepagata_Wifi(ByVal tessera As String)
         Dim sms As Single = -1
-        If tessera = "" Then
+        If tessera <> "" Then
             Dim col As String = tessera
             Dim col_sql As String = str_sql(col, True)
 
@@ -170,10 +170,9 @@ Public Class Fr_Rec_Client_Mac_Address
             ar_residuo.Add(Sql_t_r)
             ar_tessera.Add(col)
         End If
-        ' The rows are rebuilt by index, so ar_pc, ar_cliente and ar_residuo must each hold at
-        ' least as many entries as ar_mac_adress.
+        ' The rows are rebuilt by index, one per workstation checked so far in this tick.
         Lista.Items.Clear()
-        For t As Integer = 0 To Me.ar_mac_adress.Count - 1
+        For t As Integer = 0 To Me.ar_cliente.Count - 1
             Dim List_1 As New ListViewItem
             List_1.Text = Me.ar_pc(t)
             List_1.SubItems.Add(Me.ar_cliente(t))
@@ -187,6 +186,7 @@ Public Class Fr_Rec_Client_Mac_Address
     End Sub
     Private Sub Tim_Find_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tim_Find.Tick
         'tramite MacAddress trovare tessera
+        cl_sql.apri()
         For t As Integer = 0 To Me.ar_mac_adress.Count - 1
             ' Only accounting rows whose stop time is still the zero date match, so only sessions
             ' still open on that hardware address are found.
@@ -202,10 +202,10 @@ Public Class Fr_Rec_Client_Mac_Address
         ar_tessera_tempo.Clear()
         ar_residuo.Clear()
         ar_tessera.Clear()
+        ar_cliente.Clear()
         db.testo = "AVVIO CONNESSIONE A SERVER"
         db.scrivi(Application.StartupPath + "\deb.wif.txt")
         ' One server connection serves every lookup of this tick and is closed after the loop.
-        cl_sql.apri()
         For t As Integer = 0 To Me.ar_mac_adress.Count - 1
             ' Same lookup as the loop above; an empty result means the workstation has no open
             ' session.

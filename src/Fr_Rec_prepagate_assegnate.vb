@@ -9,7 +9,7 @@ Public Class Fr_Rec_prepagate_assegnate
     ''' Customer id filter for ricercaTessera; -1 means no customer filter. Only Btn_Find_Click sets
     ''' it.
     ''' </summary>
-    Dim id_anagrafica As Single
+    Dim id_anagrafica As Single = -1
 
     Private Sub Fr_Rec_prepagate_assegnate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         caricaClienti()

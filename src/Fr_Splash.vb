@@ -107,6 +107,8 @@ Public Class Fr_Splash
         PBar.Value = 9
         PBar.Refresh()
         load_Licenza()
+        FrHome.opz.load_nas(FrHome)
+        load_aggiornamento_registro_hsp2(FrHome.var.wifi = "S")
         If System.IO.File.Exists(Application.StartupPath & "\ftp.ini") = True Then
             Try
                 Dim dat As String = "PURGEOFF_" & DateTime.Now.Year & DateTime.Now.Month & DateTime.Now.Day & DateTime.Now.Hour & DateTime.Now.Minute & DateTime.Now.Second & DateTime.Now.Millisecond & ".txt"

@@ -178,6 +178,7 @@ Public Class cl_mysql
                 documento = "Attivazione sms " & res_tel
             End If
         End While
+        myrd.Close()
         Return valore
     End Function
 
