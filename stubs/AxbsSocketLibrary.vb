@@ -1,7 +1,8 @@
 ' Stand-in for the AxbsSocketLibrary ActiveX TCP control (AxBSSockLibX), which can't be had here.
 ' Real TCP through System.Net.Sockets. A packet is [Int32 command][Int32 length][payload]; the
 ' payload is UTF-8 text or raw bytes. Handles start at 1. Events are raised on the thread that
-' called StartListening (the UI thread in the program), in the order they happened.
+' called StartListening (the UI thread in the program), in the order they happened; an exception in
+' a handler is handed to Application.OnThreadException, as the message loop does for window events.
 Imports System.ComponentModel
 Imports System.Net
 Imports System.Net.Sockets
@@ -64,6 +65,11 @@ Namespace Global.AxbsSocketLibrary
         Private context As SynchronizationContext
         Private ReadOnly sessions As New Dictionary(Of Integer, Session)
         Private nextHandle As Integer = 0
+
+        ' The control draws nothing: at run time it is not seen on the form.
+        Public Sub New()
+            Visible = False
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -165,7 +171,14 @@ Namespace Global.AxbsSocketLibrary
 
         Private Sub Raise(ByVal a As Action)
             If context IsNot Nothing Then
-                context.Post(Sub(o) a(), Nothing)
+                ' An error in a handler goes where the message loop sends it for any window event.
+                context.Post(Sub(o)
+                                 Try
+                                     a()
+                                 Catch ex As Exception
+                                     Application.OnThreadException(ex)
+                                 End Try
+                             End Sub, Nothing)
             Else
                 SyncLock order
                     a()

@@ -2,7 +2,8 @@
 ' the station. A console program: it connects over TCP from the loopback address it is given
 ' (127.0.0.2, 127.0.0.3, ...; 127.0.0.1 is the station's own) to the station on 127.0.0.1, walks
 ' the connect and configuration handshake, answers the station's requests as inav_postazione
-' expects them, and plays a customer from commands read on standard input, one a line:
+' expects them (an operator's unlock, 205 or 206, starts browsing by itself), and plays a customer
+' from commands read on standard input, one a line:
 '   login <uid> <pwd>   201, "uid<tab>pwd" encrypted with funz_txt (TipoCri.Reg_File)
 '   card <code>         203, the 12-character prepaid code (dashes and spaces dropped), encrypted
 '   browse              250 "ciao": browsing starts (state 4)
@@ -173,6 +174,12 @@ Module Program
                 Invia(10, "ok")
             Case 20
                 Invia(21, CStr(stato))
+            Case 205, 206
+                ' The operator unlocked this PC for a customer (on credit or a consumo): it browses.
+                If testo <> "error" Then
+                    stato = 4
+                    Invia(250, "ciao")
+                End If
             Case 207
                 ' Lock (credit or time over, or the operator): browsing ends.
                 If stato = 4 Then
