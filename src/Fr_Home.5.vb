@@ -282,6 +282,7 @@ Partial Public Class Fr_Home
         Call load_Schede()
 
         Call load_Postazioni()
+        Scheda_Res()
 
         Call load_stato_client()
 
