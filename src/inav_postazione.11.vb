@@ -86,7 +86,7 @@ Partial Public Class inav_postazione
                 .Extra = ""
                 .Extra = "«privacy»"
                 .LastAgg = ""
-                .Rec_Add(FrHome.var.Db_Conn, False, dbConnection)
+                .Rec_Add(FrHome.var.Db_Conn, True, dbConnection)
                 ' cli_new
                 Dim rec_mov As New db_mov
                 With rec_mov

@@ -508,7 +508,7 @@ Public Class uc_postazione_list
                 Dim vers As New Fr_Rec_Versa
                 vers.FrHome = UcPos.FrHome
 
-                vers.idrec = 0 : vers.idCat = UcPos.Login_Catena_Id : vers.idFil = UcPos.Login_Filiale_Id : vers.idAna = UcPos.Login_User_Id
+                vers.idrec = 0 : vers.idCat = UcPos.Login_Catena_Id : vers.idFil = UcPos.Login_Filiale_Id : vers.idAna = UcPos.Login_Anagrafica_Id
                 vers.ShowDialog()
                 If vers.agg Then
                     ' T_Valuta1 is read with CDbl in the current culture and scaled to cents, so
