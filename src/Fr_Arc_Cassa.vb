@@ -522,9 +522,9 @@ Public Class Fr_Arc_Cassa
                     tmpRec.Rec_Mod(frhome.var.Db_Conn, tmpDBConn)
                     Rec_Find()
                 Case "s"
-                    Dim tmpRec As New db_mov(frhome.var.Db_Arc_Conn, selid, tmpDBConn)
+                    Dim tmpRec As New db_mov(frhome.var.Db_Arc_Conn, selid, Nothing)
                     tmpRec.Pagato = 1
-                    tmpRec.Rec_Mod(frhome.var.Db_Arc_Conn, tmpDBConn)
+                    tmpRec.Rec_Mod(frhome.var.Db_Arc_Conn, Nothing)
                     Rec_Find()
             End Select
             tmpDBConn.Close()
@@ -541,6 +541,7 @@ Public Class Fr_Arc_Cassa
                             Dim tmpDBConn As New OleDbConnection(frhome.var.Db_Conn)
                             tmpDBConn.Open()
                             Rec_Delete(frhome.var.Db_Conn, "db_mov", selid, tmpDBConn)
+                            Rec_Find()
                             tmpDBConn.Close()
                         Case "s"
                             Dim tmpDBConn As New OleDbConnection(frhome.var.Db_Arc_Conn)

@@ -530,8 +530,8 @@ Public Class Fr_Img
         Dim form_zoom As New Fr_Zoom_img
 
         form_zoom.img_str = L_Img.Text
-        form_zoom.ShowDialog()
         form_zoom.FrHome = FrHome
+        form_zoom.ShowDialog()
         form_zoom.Icon = Icon
         form_zoom = Nothing
     End Sub
