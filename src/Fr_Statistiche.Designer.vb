@@ -196,7 +196,7 @@ Partial Class Fr_Statistiche
         Me.L_Risultato.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.L_Risultato.Location = New System.Drawing.Point(16, 368)
         Me.L_Risultato.Name = "L_Risultato"
-        Me.L_Risultato.Size = New System.Drawing.Size(520, 16)
+        Me.L_Risultato.Size = New System.Drawing.Size(520, 20)
         Me.L_Risultato.TabIndex = 14
         '
         'ListView1
