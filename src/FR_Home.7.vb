@@ -167,6 +167,7 @@ Partial Public Class Fr_Home
         frm.Fr_Home = Me
         frm.Icon = Me.Icon
         frm.ShowDialog()
+        frm.Dispose() ' under Mono an undisposed dialog's finalizer touches its owner and ends the program
     End Sub
 
     Private Sub Menu_Help_Registra_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Help_Registra.Click

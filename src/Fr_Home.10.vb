@@ -266,6 +266,7 @@ Partial Public Class Fr_Home
         Rec_Prepagata.FrHome = Me
         Rec_Prepagata.Icon = Me.Icon
         Rec_Prepagata.ShowDialog()
+        Rec_Prepagata.Dispose() ' under Mono an undisposed dialog's finalizer touches its owner and ends the program
         Rec_Prepagata = Nothing
     End Sub
 

@@ -44,6 +44,7 @@ Public Class Fr_Rec_Client_Mac_Address
         f.Fr_MC.Icon = Me.Icon
 
         f.ShowDialog()
+        f.Dispose() ' under Mono an undisposed dialog's finalizer touches its owner and ends the program
     End Sub
     Public Sub del_postazione()
         If Not id_ch = -1 Then

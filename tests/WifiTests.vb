@@ -4,8 +4,17 @@ Imports MySql.Data.MySqlClient
 Imports System.Reflection
 Imports System.Windows.Forms
 
-''' <summary>The Wi-Fi hotspot jobs against the RADIUS database (MariaDB, loaded from stubs/radius.sql).</summary>
+''' <summary>
+''' The Wi-Fi hotspot jobs against the RADIUS database (MariaDB, loaded from stubs/radius.sql). One
+''' server serves every run on the machine: each test names its nas, cards and stations afresh.
+''' </summary>
 Public Class WifiTests
+
+    ' Five random letters: the nas name (its first three letters select the start's import).
+    Private Shared Function Nuovo() As String
+        Dim r As New Random(Guid.NewGuid().GetHashCode())
+        Return New String(Enumerable.Range(0, 5).Select(Function(i) ChrW(AscW("a"c) + r.Next(26))).ToArray())
+    End Function
 
     ' Wi-Fi on with a nas name, as Options > 06 stores them; load_nas builds the RADIUS connection.
     Private Shared Function HomeWifi(nas As String) As Fr_Home
@@ -31,26 +40,25 @@ Public Class WifiTests
         Return f.Controls.Find(nome, True)(0)
     End Function
 
+    Private Shared Sub Chiama(o As Object, metodo As String)
+        o.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, {Nothing, EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub Vendita_prepagata_activates_the_card_on_radius_and_records_the_sale()
-        Dim h As Fr_Home = HomeWifi("t11v")
+        Dim nas As String = Nuovo(), card1 As String = nas & "-1", card2 As String = nas & "-2"
+        Dim h As Fr_Home = HomeWifi(nas)
         Assert.Equal("S", h.var.wifi)
-        For Each t As String In {"radcheck", "radreply", "usergroup"}
-            Sql(h, "DELETE FROM " & t & " WHERE UserName LIKE 'T11V%'")
-        Next
-        Sql(h, "DELETE FROM prepagate WHERE id LIKE 'T11V%'")
-        Sql(h, "DELETE FROM gestionale.societa WHERE nas_shortname='t11v'")
-        Sql(h, "DELETE FROM gestionale.catene_nas WHERE cnas_id='t11v'")
-        Sql(h, "INSERT INTO gestionale.societa (nas_shortname) VALUES ('t11v')")
-        Dim idNas As Integer = CInt(Sql(h, "SELECT id_societa FROM gestionale.societa WHERE nas_shortname='t11v'"))
-        Sql(h, "INSERT INTO gestionale.catene_nas (cnas_id, ccat_id) VALUES ('t11v', 'cat11')")
-        Sql(h, "INSERT INTO prepagate (id, codice, stato, gruppo, roaming, minuti_tot, scadenza, data_scadenza) VALUES ('T11V-1', 'pw1', 'A', 't11v', 'cat11', 3600, 30, '31/12/2030')")
-        Sql(h, "INSERT INTO prepagate (id, codice, stato, gruppo, roaming) VALUES ('T11V-2', 'pw2', 'S', 't11v', 'cat11')")
+        Sql(h, "INSERT INTO gestionale.societa (nas_shortname) VALUES (@p0)", nas)
+        Dim idNas As Integer = CInt(Sql(h, "SELECT id_societa FROM gestionale.societa WHERE nas_shortname=@p0", nas))
+        Sql(h, "INSERT INTO gestionale.catene_nas (cnas_id, ccat_id) VALUES (@p0, @p1)", nas, "c" & nas)
+        Sql(h, "INSERT INTO prepagate (id, codice, stato, gruppo, roaming, minuti_tot, scadenza, data_scadenza) VALUES (@p0, 'pw1', 'A', @p1, @p2, 3600, 30, '31/12/2030')", card1, nas, "c" & nas)
+        Sql(h, "INSERT INTO prepagate (id, codice, stato, gruppo, roaming) VALUES (@p0, 'pw2', 'S', @p1, @p2)", card2, nas, "c" & nas)
         Dim cliente As New db_anagrafiche
         cliente.Cognome = "Rossi" : cliente.Nome = "Mario" : cliente.OnOff = 1
         cliente.Rec_Add(h.var.Db_Conn, True, Nothing)
 
-        For Each card As String In {"T11V-1", "T11V-2"}
+        For Each card As String In {card1, card2}
             Dim f As New Fr_Opt_hsp_01
             f.FrHome = h
             f.n_nas = h.var.nome_nas ' as its Load does (not shown: Load reads the program folder's database)
@@ -64,63 +72,60 @@ Public Class WifiTests
             Ctl(f, "T_Valore").Text = "5,00"
             Ctl(f, "T_durata").Text = "30"
             Ctl(f, "T_validita").Text = "7"
-            CType(Ctl(f, "chk_attiva"), CheckBox).Checked = (card = "T11V-2")
+            CType(Ctl(f, "chk_attiva"), CheckBox).Checked = (card = card2)
+            ' What OK does once the customer is chosen (its message boxes aside).
             Assert.True(f.assegna_prepagate(0))
             GetType(Fr_Opt_hsp_01).GetMethod("Rec_Save", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
             Assert.Equal("U", Sql(h, "SELECT stato FROM prepagate WHERE id=@p0", card))
             Assert.Equal(idNas, CInt(Sql(h, "SELECT sold_by_id FROM prepagate WHERE id=@p0", card)))
-            Assert.Equal(2L, Sql(h, "SELECT COUNT(*) FROM usergroup WHERE UserName=@p0 AND GroupName IN ('t11v','cat11')", card))
+            Assert.Equal(2L, Sql(h, "SELECT COUNT(*) FROM usergroup WHERE UserName=@p0 AND GroupName IN (@p1, @p2)", card, nas, "c" & nas))
             Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Conn, "db_prepagate_vendita", "WHERE serie='" & card & "' AND tipo=1 AND valore=500 AND anagrafica=" & cliente.Id))
             Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Arc_Conn, "db_mov", "WHERE tipomov='ven_pre' AND extra='" & card & "' AND valore=500"))
         Next
         Const Q As String = "SELECT Value FROM radcheck WHERE UserName=@p0 AND Attribute=@p1"
-        Assert.Equal("pw1", Sql(h, Q, "T11V-1", "User-Password"))
-        Assert.Equal("3600", Sql(h, Q, "T11V-1", "Max-All-Session"))
+        Assert.Equal("pw1", Sql(h, Q, card1, "User-Password"))
+        Assert.Equal("3600", Sql(h, Q, card1, "Max-All-Session"))
         ' A card in state S takes the duration (minutes) and validity (days) typed at the sale.
-        Assert.Equal("1800", Sql(h, Q, "T11V-2", "Max-All-Session"))
+        Assert.Equal("1800", Sql(h, Q, card2, "Max-All-Session"))
         Const R As String = "SELECT Value FROM radreply WHERE UserName=@p0 AND Attribute='WISPr-Session-Terminate-Time'"
-        Assert.Equal("2030-12-31T23:59:59", Sql(h, R, "T11V-1"))
-        Assert.StartsWith(Now.AddDays(7).ToString("yyyy-MM-dd"), CStr(Sql(h, R, "T11V-2")))
+        Assert.Equal("2030-12-31T23:59:59", Sql(h, R, card1))
+        Assert.StartsWith(Now.AddDays(7).ToString("yyyy-MM-dd"), CStr(Sql(h, R, card2)))
 
-        ' Utenti nel db: Cerca with no filter lists both cards sold.
+        ' Utenti nel db lists both cards sold as it opens.
         Dim lista As New Fr_Rec_prepagate_assegnate
         lista.FrHome = h
         lista.Show()
-        GetType(Fr_Rec_prepagate_assegnate).GetMethod("Btn_Find_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lista, {Nothing, EventArgs.Empty})
         Assert.Equal(2, CType(Ctl(lista, "lstTessera"), ListView).Items.Count)
         lista.Close()
     End Sub
 
     <Fact>
     Public Sub Access_log_import_copies_radacct_rows_into_db_registro_and_closes_open_ones()
-        Dim h As Fr_Home = HomeWifi("x11a")
-        Sql(h, "DELETE FROM radacct WHERE UserName LIKE 'X11A%'")
-        Sql(h, "DELETE FROM prepagate WHERE id LIKE 'X11A%'")
-        Sql(h, "DELETE FROM gestionale.societa WHERE nas_shortname='x11a'")
-        Sql(h, "DELETE FROM gestionale.anagrafica_sms WHERE crs_numero='x11a'")
-        Sql(h, "INSERT INTO gestionale.anagrafica_sms (nome, cognome, doc_desc, doc_num, doc_rilasc_il, crs_numero) VALUES ('Rossi', 'Mario', 'CI', 'AB1', '20200102', 'x11a')")
-        Dim ana As Integer = CInt(Sql(h, "SELECT id FROM gestionale.anagrafica_sms WHERE crs_numero='x11a'"))
-        Sql(h, "INSERT INTO prepagate (id, gruppo, stato, anagrafica_sms) VALUES ('X11A-1', 'x11a', 'U', @p0)", ana)
-        Sql(h, "INSERT INTO gestionale.societa (nas_shortname, nas_mac) VALUES ('x11a', 'AA-11')")
+        Dim nas As String = Nuovo(), card As String = nas & "-1"
+        Dim h As Fr_Home = HomeWifi(nas)
+        Sql(h, "INSERT INTO gestionale.anagrafica_sms (nome, cognome, doc_desc, doc_num, doc_rilasc_il, crs_numero) VALUES ('Rossi', 'Mario', 'CI', 'AB1', '20200102', @p0)", nas)
+        Dim ana As Integer = CInt(Sql(h, "SELECT id FROM gestionale.anagrafica_sms WHERE crs_numero=@p0", nas))
+        Sql(h, "INSERT INTO prepagate (id, gruppo, stato, anagrafica_sms) VALUES (@p0, @p1, 'U', @p2)", card, nas, ana)
+        Sql(h, "INSERT INTO gestionale.societa (nas_shortname, nas_mac) VALUES (@p0, @p1)", nas, "mac-" & nas)
         Dim oggi As String = Now.ToString("yyyy-MM-dd ")
-        Const INS As String = "INSERT INTO radacct (UserName, AcctStartTime, AcctStopTime, AcctSessionTime, FramedIPAddress, CalledStationId) VALUES ('X11A-1', @p0, @p1, @p2, '10.0.0.5', 'AA-11')"
-        Sql(h, INS, oggi & "00:00:01", oggi & "00:30:01", 1800)
-        Sql(h, INS, oggi & "00:40:00", "0000-00-00 00:00:00", 60)
+        Const INS As String = "INSERT INTO radacct (UserName, AcctStartTime, AcctStopTime, AcctSessionTime, FramedIPAddress, CalledStationId) VALUES (@p0, @p1, @p2, @p3, '10.0.0.5', @p4)"
+        Sql(h, INS, card, oggi & "00:00:01", oggi & "00:30:01", 1800, "mac-" & nas)
+        Sql(h, INS, card, oggi & "00:40:00", "0000-00-00 00:00:00", 60, "mac-" & nas)
 
         ' The start's import: the closed session as it is, the open one marked "c".
         Dim splash As New Fr_Splash
         splash.FrHome = h
         splash.load_aggiornamento_registro_hsp2(True)
-        Assert.Equal(2, sub_db.Rec_Num(h.var.Db_hotSpot, "db_registro", "WHERE UserName='X11A-1' AND nas_shortname='x11a'"))
-        Dim r As New db_registro(h.var.Db_hotSpot, "WHERE AcctStopTime<>'c'", Nothing)
+        Assert.Equal(2, sub_db.Rec_Num(h.var.Db_hotSpot, "db_registro", "WHERE UserName='" & card & "' AND nas_shortname='" & nas & "'"))
+        Dim r As New db_registro(h.var.Db_hotSpot, "WHERE UserName='" & card & "' AND AcctStopTime<>'c'", Nothing)
         Assert.Equal(Now.ToString("yyyyMMdd") & "003001", r.AcctStopTime)
         Assert.Equal("00:30:00", r.AcctSessionTime)
         Assert.Equal("Mario Rossi", r.Nome)
         Assert.Equal("CI num.AB1 - rilasciato da  il 02/01/2020", r.Documento)
-        Assert.Equal(1, sub_db.Rec_Num(h.var.Db_hotSpot, "db_registro", "WHERE AcctStopTime='c'"))
+        Assert.Equal(1, sub_db.Rec_Num(h.var.Db_hotSpot, "db_registro", "WHERE UserName='" & card & "' AND AcctStopTime='c'"))
 
         ' Archivio accessi, Aggiorna: the open session has ended; then the search lists both.
-        Sql(h, "UPDATE radacct SET AcctStopTime=@p0, AcctSessionTime=600 WHERE UserName='X11A-1' AND AcctSessionTime=60", oggi & "00:50:00")
+        Sql(h, "UPDATE radacct SET AcctStopTime=@p0, AcctSessionTime=600 WHERE UserName=@p1 AND AcctSessionTime=60", oggi & "00:50:00", card)
         Dim arc As New Fr_Arc_prepagate_hsp
         arc.FrHome = h
         arc.Show()
@@ -135,31 +140,28 @@ Public Class WifiTests
 
     <Fact>
     Public Sub Mac_table_poll_shows_the_card_open_on_each_workstation()
-        Dim h As Fr_Home = HomeWifi("m11")
-        Sql(h, "DELETE FROM radacct WHERE UserName LIKE 'M11%'")
-        Sql(h, "DELETE FROM radcheck WHERE UserName LIKE 'M11%'")
-        Sql(h, "DELETE FROM prepagate WHERE id LIKE 'M11%'")
-        Sql(h, "DELETE FROM gestionale.anagrafica_sms WHERE crs_numero='m11'")
-        Sql(h, "INSERT INTO gestionale.anagrafica_sms (nome, cognome, crs_numero) VALUES ('Anna', 'Bianchi', 'm11')")
-        Sql(h, "INSERT INTO prepagate (id, anagrafica_sms) SELECT 'M11-1', id FROM gestionale.anagrafica_sms WHERE crs_numero='m11'")
-        Sql(h, "INSERT INTO radcheck (UserName, Attribute, op, Value) VALUES ('M11-1', 'Max-All-Session', ':=', '3600')")
-        Sql(h, "INSERT INTO radacct (UserName, AcctStopTime, AcctSessionTime, CallingStationId) VALUES ('M11-1', NOW(), 600, 'M1-1')")
-        Sql(h, "INSERT INTO radacct (UserName, AcctSessionTime, CallingStationId) VALUES ('M11-1', 60, 'M1-1')")
+        Dim tag As String = Nuovo(), card As String = tag & "-1", mac1 As String = tag & "-m1"
+        Dim h As Fr_Home = HomeWifi(tag)
+        Sql(h, "INSERT INTO gestionale.anagrafica_sms (nome, cognome, crs_numero) VALUES ('Anna', 'Bianchi', @p0)", tag)
+        Sql(h, "INSERT INTO prepagate (id, anagrafica_sms) SELECT @p0, id FROM gestionale.anagrafica_sms WHERE crs_numero=@p1", card, tag)
+        Sql(h, "INSERT INTO radcheck (UserName, Attribute, op, Value) VALUES (@p0, 'Max-All-Session', ':=', '3600')", card)
+        Sql(h, "INSERT INTO radacct (UserName, AcctStopTime, AcctSessionTime, CallingStationId) VALUES (@p0, NOW(), 600, @p1)", card, mac1)
+        Sql(h, "INSERT INTO radacct (UserName, AcctSessionTime, CallingStationId) VALUES (@p0, 60, @p1)", card, mac1)
 
         Dim f As New Fr_Rec_Client_Mac_Address
         f.Fr_Home = h
         f.Show()
-        For Each pc As String() In {({"M1-1", "PC uno"}), ({"M1-2", "PC due"})}
+        For Each pc As String() In {({mac1, "PC uno"}), ({tag & "-m2", "PC due"})}
             Dim aggiungi As New Fr_Rec_PosWifi ' Aggiungi: one dialog per workstation
             aggiungi.Fr_MC = f
             Ctl(aggiungi, "T_1").Text = pc(0)
             Ctl(aggiungi, "T_Desc").Text = pc(1)
-            GetType(Fr_Rec_PosWifi).GetMethod("B_Salva_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(aggiungi, {Nothing, EventArgs.Empty})
+            Chiama(aggiungi, "B_Salva_Click")
         Next
-        ' The poll: the open session on M1-1 gives its card's customer and time left (3600 - 660).
-        For i As Integer = 1 To 2
-            GetType(Fr_Rec_Client_Mac_Address).GetMethod("Tim_Find_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
-        Next
+        ' The poll: the open session on the first station gives its card's customer and time left
+        ' (3600 - 660); the second station is free.
+        Chiama(f, "Tim_Find_Tick")
+        Chiama(f, "Tim_Find_Tick")
         Dim lista As ListView = CType(Ctl(f, "Lista"), ListView)
         Assert.Equal(2, lista.Items.Count)
         Assert.Equal({"PC uno", "Bianchi Anna", "2940"}, {lista.Items(0).Text, lista.Items(0).SubItems(1).Text, lista.Items(0).SubItems(3).Text})
