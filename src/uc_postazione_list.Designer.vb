@@ -180,12 +180,12 @@ Partial Class uc_postazione_list
         'Menu_Reboot
         '
         Me.Menu_Reboot.Index = 11
-        Me.Menu_Reboot.Text = "Spegni Computer Postazione"
+        Me.Menu_Reboot.Text = "Riavvia Computer Postazione"
         '
         'Menu_Arresta
         '
         Me.Menu_Arresta.Index = 12
-        Me.Menu_Arresta.Text = "Riavvia Computer Postazione"
+        Me.Menu_Arresta.Text = "Spegni Computer Postazione"
         '
         'MenuItem4
         '
