@@ -28,10 +28,10 @@ Partial Public Class Fr_Arc_Stampe
     ''' every timer tick.
     ''' </summary>
     Function load_elenco_stampa()
-        Dim con As New OleDbConnection(frhome.var.Db_Conn)
+        Dim con As New OleDbConnection(frhome.var.Db_Stampe)
         con.Open()
         Dim ds As New DataSet
-        Call sub_db.Ricerca(frhome.var.Db_Conn, ds, "SELECT * FROM db_stampe WHERE stampa_stato='A'", con)
+        Call sub_db.Ricerca(frhome.var.Db_Stampe, ds, "SELECT * FROM db_stampe WHERE stampa_stato='A'", con)
         lista.Items.Clear()
 
         For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
@@ -129,17 +129,17 @@ Partial Public Class Fr_Arc_Stampe
     ''' 'A' rows are shown.
     ''' </summary>
     Function aggiorna_db(ByVal id As Integer, ByVal autorizza As Boolean)
-        Dim con As New OleDbConnection(frhome.var.Db_Conn)
+        Dim con As New OleDbConnection(frhome.var.Db_Stampe)
         con.Open()
         Dim sv As New db_stampe
         sv.Id = id
-        sv.Rec_Find(frhome.var.Db_Conn, con)
+        sv.Rec_Find(frhome.var.Db_Stampe, con)
         If autorizza Then
             sv.Stampa_Stato = "CC"
         Else
             sv.Stampa_Stato = "NN"
         End If
-        sv.Rec_Mod(frhome.var.Db_Conn, con)
+        sv.Rec_Mod(frhome.var.Db_Stampe, con)
         con.Close()
     End Function
 

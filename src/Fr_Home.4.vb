@@ -882,7 +882,6 @@ Partial Public Class Fr_Home
         '
         Me.Menu_Arc_Stampe.Index = 13
         Me.Menu_Arc_Stampe.Text = "Stampe"
-        Me.Menu_Arc_Stampe.Visible = False
         '
         'MenuItem19
         '
