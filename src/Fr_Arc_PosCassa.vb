@@ -186,7 +186,7 @@ Public Class Fr_Arc_PosCassa
                     prezzo = mov_p.Valore
                     conn.Close()
 
-                Case "S"
+                Case "A"
                     Dim conn2 As New OleDbConnection(Me.UcPos.FrHome.var.Db_Arc_Conn)
                     conn2.Open()
                     mov_p.Id = CInt(Mid(CStr(Li_Cassa.SelectedItems(0).Tag), 2))
