@@ -88,7 +88,9 @@ Public Class StationCommandTests
             SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         End If
         If Guardia Is Nothing Then
-            ' Answers Yes to every message box, keeping its text, so none blocks a test.
+            ' Answers Yes to every message box, keeping its text, so none blocks a test; an error
+            ' in a socket handler is kept the same way.
+            AddHandler Application.ThreadException, Sub(s, e) Avvisi.Add("errore: " & e.Exception.ToString())
             Guardia = New Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
             AddHandler Guardia.Tick, Sub()
                                          For Each f As Form In New ArrayList(Application.OpenForms)
@@ -150,6 +152,8 @@ Public Class StationCommandTests
 
     Private Shared Sub Chiudi(ByVal h As Fr_Home)
         Sock(h).StopListening()
+        ' The stations' ends are handled before their windows go.
+        Attendi(Function() h.var.ArrPos.Cast(Of inav_postazione).All(Function(x) x.Postazione_aHandle = 0))
         For Each f As Form In New ArrayList(Application.OpenForms)
             If f IsNot h Then f.Dispose()
         Next
