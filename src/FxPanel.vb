@@ -324,6 +324,10 @@
         End If
 
         Dim tm As Double = DateAndTime.Timer
+        ' Under Mono the image would also cover the child controls' windows: keep them out.
+        For Each c As Control In Me.Controls
+            If c.Visible Then e.Graphics.ExcludeClip(c.Bounds)
+        Next
         e.Graphics.DrawImage(bmp, _
             New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel)
     End Sub
