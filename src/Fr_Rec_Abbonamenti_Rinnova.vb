@@ -104,8 +104,8 @@ Public Class Fr_Rec_Abbonamenti_Rinnova
         Dim dbTar As New db_tariffe
         Dim dbAbb As db_abbonamenti
         Dim dbAna As db_anagrafiche
-        Dim Dat1 As Date = Data_1.Value    'data inizio
-        Dim Dat2 As Date = Data_2.Value    'data fine
+        Dim Dat1 As Date = Data_1.Value.Date    'data inizio
+        Dim Dat2 As Date = Data_2.Value.Date    'data fine
         Dim bRet As Boolean = False
         Dim xVal As Integer
         Dim dbMov As db_mov
@@ -115,7 +115,7 @@ Public Class Fr_Rec_Abbonamenti_Rinnova
         ' bRet False, so the warning below always appears.
         Select Case dbTar.Tariffa_Intervallo
             Case 1
-                ' Dates are compared with their time of day included.
+                ' Dates are compared by day: Now differs between two calls.
                 If Dat1 = Dat2 Then bRet = True
             Case 7
                 If Dat2 = DateAdd(DateInterval.Day, 6, Dat1) Then bRet = True
