@@ -322,7 +322,7 @@ Partial Public Class Fr_Rec_Clienti
                 Dim FotoFoto As New PictureBox
                 Dim eloadImg As Image
 
-                Dim PictureImg As New Bitmap(Application.StartupPath + "\immagini\" & Format(rec01("id"), "000000") & ".png")
+                Dim PictureImg As New Bitmap(Application.StartupPath + "/immagini/" & Format(rec01("id"), "000000") & ".png")
 
                 Dim coeff As Double = 0
 

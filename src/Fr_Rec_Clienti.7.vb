@@ -251,7 +251,7 @@ Partial Public Class Fr_Rec_Clienti
             ' Image files are named after the db_img id padded to six digits, so id 42 becomes
             ' 000042.png. Rows whose file is missing are skipped.
             If System.IO.File.Exists(Application.StartupPath & "\immagini\" & Format(DBImr("id"), "000000") & ".png") = True Then
-                Dim Imx As New Bitmap(Application.StartupPath & "\immagini\" & Format(DBImr("id"), "000000") & ".png")
+                Dim Imx As New Bitmap(Application.StartupPath & "/immagini/" & Format(DBImr("id"), "000000") & ".png")
                 Dim pbox As New PictureBox()
                 ' Each thumbnail is scaled to a height of 65 px and keeps its aspect ratio. For
                 ' example, 260×130 gives Zx = 2 and a 130×65 thumbnail.
@@ -279,7 +279,7 @@ Partial Public Class Fr_Rec_Clienti
 
     Private Sub ModificaImmagine_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         If idrec > 0 And System.IO.File.Exists(Application.StartupPath & "\immagini\" & Format(sender.tag, "000000") & ".png") = True Then
-            Dim img As Image = New Bitmap(Application.StartupPath & "\immagini\" & Format(sender.tag, "000000") & ".png")
+            Dim img As Image = New Bitmap(Application.StartupPath & "/immagini/" & Format(sender.tag, "000000") & ".png")
 
             Dim Fimg As New Fr_Img
             Fimg.FrHome = FrHome
