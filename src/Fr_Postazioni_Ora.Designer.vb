@@ -56,7 +56,7 @@ Private Sub InitializeComponent()
     Me.Label1.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.Label1.Location = New System.Drawing.Point(8, 48)
     Me.Label1.Name = "Label1"
-    Me.Label1.Size = New System.Drawing.Size(152, 16)
+    Me.Label1.Size = New System.Drawing.Size(152, 20)
     Me.Label1.TabIndex = 0
     Me.Label1.Text = "Ora Avvio"
     '
@@ -65,7 +65,7 @@ Private Sub InitializeComponent()
     Me.Label2.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.Label2.Location = New System.Drawing.Point(8, 80)
     Me.Label2.Name = "Label2"
-    Me.Label2.Size = New System.Drawing.Size(152, 16)
+    Me.Label2.Size = New System.Drawing.Size(152, 20)
     Me.Label2.TabIndex = 1
     Me.Label2.Text = "Ora Spegnimento"
     '
@@ -99,7 +99,7 @@ Private Sub InitializeComponent()
     Me.Chk_Applica.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold)
     Me.Chk_Applica.Location = New System.Drawing.Point(8, 120)
     Me.Chk_Applica.Name = "Chk_Applica"
-    Me.Chk_Applica.Size = New System.Drawing.Size(336, 16)
+    Me.Chk_Applica.Size = New System.Drawing.Size(336, 20)
     Me.Chk_Applica.TabIndex = 8
     Me.Chk_Applica.Text = "Applica per tutti le postazioni"
     '
