@@ -675,7 +675,6 @@ Partial Public Class Fr_Home
         '
         Me.Menu_Strumenti_Scommesse.Index = 6
         Me.Menu_Strumenti_Scommesse.Text = "Modulo Scommese..."
-        Me.Menu_Strumenti_Scommesse.Visible = False
         '
         'MenuItem7
         '
@@ -790,13 +789,11 @@ Partial Public Class Fr_Home
         Me.Menu_New_Servizi.Index = 8
         Me.Menu_New_Servizi.Shortcut = System.Windows.Forms.Shortcut.CtrlS
         Me.Menu_New_Servizi.Text = "Servizi..."
-        Me.Menu_New_Servizi.Visible = False
         '
         'Menu_File_New_Gruppi
         '
         Me.Menu_File_New_Gruppi.Index = 9
         Me.Menu_File_New_Gruppi.Text = "Gruppi..."
-        Me.Menu_File_New_Gruppi.Visible = False
         '
         'MenuItem10
         '
@@ -850,7 +847,6 @@ Partial Public Class Fr_Home
         Me.Menu_Arc_Servizi.Index = 7
         Me.Menu_Arc_Servizi.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftS
         Me.Menu_Arc_Servizi.Text = "Servizi..."
-        Me.Menu_Arc_Servizi.Visible = False
         '
         'Menu_File_Arc_Prepagate
         '
@@ -866,7 +862,6 @@ Partial Public Class Fr_Home
         '
         Me.Menu_Arc_Gruppi.Index = 10
         Me.Menu_Arc_Gruppi.Text = "Gruppi.."
-        Me.Menu_Arc_Gruppi.Visible = False
         '
         'Menu_Arc_Messaggi
         '
