@@ -414,6 +414,8 @@ Partial Public Class Fr_Home
             load_Button()
             Menu_Enable()
         End If
+        ' Under Mono an undisposed dialog that owned a message box ends the program when collected.
+        fLog.Dispose()
     End Sub
 
     Private Sub load_Record()
