@@ -734,8 +734,8 @@ Public Class Fr_Arc_Registro
     End Sub
 
     ''' <summary>
-    ''' All doc_ positions, pen widths and offsets in this method are millimetres, because PageUnit
-    ''' is set to Millimeter first.
+    ''' All doc_ positions, pen widths and offsets in this method are millimetres, because the world
+    ''' transform is set to millimetres first.
     ''' </summary>
     Private Sub Print_Registro_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_Registro.PrintPage
         Dim Font_Title As Font
@@ -746,7 +746,10 @@ Public Class Fr_Arc_Registro
         Dim more As Boolean
 
         '- seleziona unita di misura (millimetri)
-        e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
+        ' places text ignoring PageUnit, and keeps the transform from page to page.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
 
         '- margini
         If Not e.PageSettings.Landscape Then
@@ -796,8 +799,8 @@ Public Class Fr_Arc_Registro
         more = False
 
         '- font
-        Font_Title = New Font("Verdana", 7, FontStyle.Bold)
-        Dim Font_Small_Normal As New Font("Verdana", 7, FontStyle.Regular)
+        Font_Title = New Font("Verdana", 7 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim Font_Small_Normal As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
 
         '- intestazione
         Doc_Intestazione_Registro(e)
@@ -875,17 +878,17 @@ Public Class Fr_Arc_Registro
         Dim Shadow_Color As SolidBrush = New SolidBrush(Color.FromArgb(220, 220, 220))
 
         '- font
-        Dim Font_Title_Bold As New Font("Verdana", 14, FontStyle.Bold)
-        Dim Font_Title_Normal As New Font("Verdana", 14, FontStyle.Regular)
-        Dim Font_Small_Bold As New Font("Verdana", 8, FontStyle.Bold)
-        Dim Font_Small_Normal As New Font("Verdana", 8, FontStyle.Regular)
+        Dim Font_Title_Bold As New Font("Verdana", 14 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim Font_Title_Normal As New Font("Verdana", 14 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim Font_Small_Bold As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim Font_Small_Normal As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
         Dim pagina As String
 
         '-titolo
         e.Graphics.DrawString("REGISTRO IDENTITA'", Font_Title_Bold, Brushes.Black, doc_00 + 1, 5)
 
         '-pagina
-        pagina = "pag " & doc_pag + 1 & "/" & Int((Li_Registro.Items.Count - 2 + 39) / 40) & " - stampato il " & Format(Now, "dd/MM/yyyy") & " alle " & Format(Now, "HH:mm:ss")
+        pagina = "pag " & doc_pag + 1 & "/" & Int((Li_Registro.Items.Count + 19) / 20) & " - stampato il " & Format(Now, "dd/MM/yyyy") & " alle " & Format(Now, "HH:mm:ss")
         ' The page label is right-aligned to doc_end by measuring its width, and placed 5 mm above
         ' the table top.
         e.Graphics.DrawString(pagina, Font_Small_Normal, Brushes.Black, doc_end - e.Graphics.MeasureString(pagina, Font_Small_Normal).Width, doc_yy0 - 5)
@@ -917,7 +920,7 @@ Public Class Fr_Arc_Registro
 
     'Clipping a text
     Protected Function ClipText(ByVal text As String, ByVal f As Font, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal ToWidth As Integer) As String
-        ' The width is in the page unit of the Graphics object, which PrintPage sets to
+        ' The width is in the world units of the Graphics object, which PrintPage sets to
         ' millimetres. Characters are dropped from the end and "..." is added until the text fits;
         ' the date column, for example, allows doc_01 - doc_00 - 1 = 19 mm.
         If e.Graphics.MeasureString(text, f).Width <= ToWidth Then Return text

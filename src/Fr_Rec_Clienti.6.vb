@@ -15,7 +15,10 @@ Partial Public Class Fr_Rec_Clienti
 
         ' All coordinates below are millimetres. The title is centred in the 15–195 mm band: a 100
         ' mm title starts at 15 + (180 − 100) / 2 = 55.
-        e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
+        ' places text ignoring PageUnit, and keeps the transform from page to page.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
 
 
         'Parametri modalitàpassword, stampa in automatico anche la password.
@@ -24,10 +27,10 @@ Partial Public Class Fr_Rec_Clienti
 
         Dim Pen1 As New Pen(Color.Black, 1.0F)
 
-        Dim FontTitolo As New Font("Verdana", 12, FontStyle.Bold)
-        Dim FontCorpo As New Font("Verdana", 12, FontStyle.Regular)
-        Dim FontFisso As New Font("Verdana", 9, FontStyle.Bold)
-        Dim Font As New Font("Verdana", 9, FontStyle.Regular)
+        Dim FontTitolo As New Font("Verdana", 12 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim FontCorpo As New Font("Verdana", 12 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim FontFisso As New Font("Verdana", 9 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim Font As New Font("Verdana", 9 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
 
 
         Dim Testo As New System.Text.StringBuilder("")
@@ -282,16 +285,19 @@ Partial Public Class Fr_Rec_Clienti
     ''' </summary>
     Private Sub Print_SmartCard_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_SmartCard.PrintPage
 
-        e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
+        ' places text ignoring PageUnit, and keeps the transform from page to page.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
 
 
         Dim penNeroO0 As New Pen(Color.Black, 1.0F)
 
-        Dim fontinitesto As New Font("Verdana", 7, FontStyle.Regular)
-        Dim fontEmail As New Font("Verdana", 7, FontStyle.Bold)
-        Dim fontSpiegazione As New Font("Verdana", 5, FontStyle.Bold)
+        Dim fontinitesto As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim fontEmail As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim fontSpiegazione As New Font("Verdana", 5 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
 
-        Dim fontTitolo As New Font("Verdana", 13, FontStyle.Bold)
+        Dim fontTitolo As New Font("Verdana", 13 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
 
         Dim coloresfondoNAV As Color = Color.FromArgb(5, 40, 40)
         Dim coloresfondogiallo As Color = Color.FromArgb(245, 231, 44)

@@ -71,7 +71,6 @@ Partial Class Opz_Srv_05
         Me.Check_Cassa.Size = New System.Drawing.Size(420, 20)
         Me.Check_Cassa.TabIndex = 124
         Me.Check_Cassa.Text = "Stampa Scontrino "
-        Me.Check_Cassa.Visible = False
         '
         'Check_Report
         '

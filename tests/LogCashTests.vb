@@ -210,12 +210,13 @@ Public Class LogCashTests
     End Sub
 
     ' Renders the document's pages on A4 bitmaps, as a print preview does; returns how many pages it
-    ' printed. Mono's page settings answer only for a printer CUPS lists, and the tests have none:
+    ' printed. Mono's page settings answer only for a printer CUPS lists; where CUPS lists none,
     ' the name "PDF" is added to Mono's list of printers for the document (nothing is printed).
     Private Shared Function Pagine(doc As PrintDocument) As Integer
         Dim stampanti As Type = GetType(PageSettings).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
-        CType(stampanti.GetField("installed_printers", Tutto Or BindingFlags.Static).GetValue(Nothing), Hashtable)("PDF") = "PDF"
-        GetType(PrinterSettings).GetField("printer_name", Tutto).SetValue(doc.PrinterSettings, "PDF")
+        Dim lista As Hashtable = CType(stampanti.GetField("installed_printers", Tutto Or BindingFlags.Static).GetValue(Nothing), Hashtable)
+        If lista.Count = 0 Then lista("PDF") = "PDF"
+        If TypeOf lista("PDF") Is String Then GetType(PrinterSettings).GetField("printer_name", Tutto).SetValue(doc.PrinterSettings, "PDF")
         Dim n As Integer = 0
         Dim pagina As PrintPageEventArgs
         Do
