@@ -49,6 +49,7 @@ Public Class OptionsTests
         C(f.OpzSrv04, "T_Pws_Sblocco_2").Text = "sblocco1"
         C(f.OpzSrv05, "Check_Report").Checked = True
         C(f.OpzSrv05, "T_Mail_Mail").Text = "gestore@cafe.example"
+        C(f.OpzSrv05, "Check_Cassa").Checked = True
         C(f.OpzSrv06, "T_nas_name").Text = "nas-sala"
         C(f.OpzSrv07, "Check_Crs").Checked = True
         C(f.OpzSrv08, "Check_Filtro").Checked = True
@@ -74,6 +75,7 @@ Public Class OptionsTests
         Assert.Equal(h.var.Db_Path, C(g.OpzSrv02, "T_Locale_Path").Text)
         Assert.Equal("sblocco1", C(g.OpzSrv04, "T_Pws_Sblocco_1").Text)
         Assert.Equal("gestore@cafe.example", C(g.OpzSrv05, "T_Mail_Mail").Text)
+        Assert.True(C(g.OpzSrv05, "Check_Cassa").Checked)
         Assert.Equal("nas-sala", C(g.OpzSrv06, "T_nas_name").Text)
         Assert.True(C(g.OpzSrv07, "Check_Crs").Checked)
         Assert.True(C(g.OpzSrv08, "Check_Filtro").Checked)
