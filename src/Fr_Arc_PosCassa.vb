@@ -115,7 +115,9 @@ Public Class Fr_Arc_PosCassa
             ' Reloads the workstation's list and closes, because the rows shown here no longer
             ' match the database.
             Me.UcPos.Carica_Sessione_Cassa()
-            Me.Close()
+            ' Closed after the menu's click returns: Mono's ListView goes on with the mouse event
+            ' that opened the menu.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End If
 
     End Sub
@@ -159,7 +161,7 @@ Public Class Fr_Arc_PosCassa
                     End If
             End Select
         End If
-        Me.Close()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
     End Sub
 

@@ -428,6 +428,7 @@ Public Class StationCommandTests
             Clic(fc, "Menu_Pagato_Click")
             Assert.Equal(1, New db_mov(h.var.Db_Conn, mov.Id, Nothing).Pagato)
             Assert.Equal(1250, New db_anagrafiche(h.var.Db_Conn, cli.Id, Nothing).Saldo)
+            Application.DoEvents()
             Assert.True(fc.IsDisposed)
             Assert.Empty(Avvisi)
         Finally
