@@ -7,7 +7,8 @@
 '   login <uid> <pwd>   201, "uid<tab>pwd" encrypted with funz_txt (TipoCri.Reg_File)
 '   card <code>         203, the 12-character prepaid code (dashes and spaces dropped), encrypted
 '   browse              250 "ciao": browsing starts (state 4)
-'   stop [log]          251 with the browsing log text: browsing ends (state 3)
+'   stop [log]          251 with the browsing log text, padded to 100-character records: browsing
+'                       ends (state 3)
 '   send <cmd> [text]   any packet, text as it stands
 '   sendx <cmd> [text]  any packet, text encrypted as funz_txt does, "\t" read as a tab
 '   quit                closes the connection and ends
@@ -85,7 +86,8 @@ Module Program
                     Invia(250, "ciao")
                 Case "stop"
                     stato = 3
-                    Invia(251, resto)
+                    ' inav_postazione reads the log in records of 100 characters.
+                    Invia(251, resto.PadRight(((resto.Length + 99) \ 100) * 100))
                 Case "send", "sendx"
                     Dim ct() As String = resto.Split(New Char() {" "c}, 2)
                     Dim cmd As Integer
