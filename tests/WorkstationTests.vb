@@ -270,10 +270,13 @@ Public Class WorkstationTests
         pos.Login_NextScatto = Format(Now.AddSeconds(-1), "yyyyMMddHHmmss")
         Privato(h, "Timer_Scatto_Tick")
         Assert.Equal("", a.Attendi(207))
-        a.Invia(251, "")
+        a.Invia(251, "09:00:05 http://www.esempio.it/".PadRight(100))
         Pompa()
         Assert.Equal(inav_postazione.StatoConn_Enum.Connesso, pos.Stato_Connessione)
         Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Conn, "db_mov", "WHERE tipomov = 'nav' AND id = " & movId & " AND valore = 10 AND dataorafine > ''"))
+        ' The browsing log of the logout becomes the session's .weblog, which Registro's log reads.
+        Dim weblog As String = IO.Directory.GetFiles(IO.Path.Combine(h.var.Db_Path, "sessioni"), "*-" & a.Ip & ".weblog", IO.SearchOption.AllDirectories).Single()
+        Assert.Equal("09:00:05 http://www.esempio.it/", IO.File.ReadAllText(weblog).Trim())
         a.Chiudi()
         Ferma(h)
     End Sub
