@@ -385,7 +385,7 @@ Partial Public Class Fr_Home
 
         ' The process name is compared in lower case and without ".exe". While the kiosk client is
         ' running, the form stays hidden and the smart card is not loaded.
-        For Each p As Process In Process.GetProcesses
+        For Each p As Process In Process.GetProcessesByName("VelriTecClient")
             Dim NomeProcesso As String = LCase(p.ProcessName)
             If NomeProcesso = "velritecclient" Then
                 ' Under Mono the end of Load shows the form again, and a ShowInTaskbar change

@@ -559,7 +559,9 @@ Public Class Fr_Splash
         Dim proc_list As Process()
 
 
-        proc_list = Process.GetProcesses
+        ' By name: under Mono, ProcessName of a process that ends meanwhile throws (the by-name
+        ' list skips it).
+        proc_list = Process.GetProcessesByName("Monitor_Stampe")
 
 
         If avvia = False Then
