@@ -651,10 +651,7 @@ Public Class Fr_Arc_Cassa
         End If
     End Sub
     Private Sub Print_Registro_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_Cassa.PrintPage
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
         Dim pntGrigioChiaro As New Drawing.Pen(Color.Black, 0.1)
         Dim pntGrigioScuro As New Drawing.Pen(Color.Black, 0.3)
         Dim powBlueBox As New System.Drawing.SolidBrush(Color.FromArgb(220, 220, 220))
@@ -693,8 +690,8 @@ Public Class Fr_Arc_Cassa
                 doc_yymax = 21 + (4.5 * doc_rig)
         End Select
         LastPageReached = False
-        Dim fntRegularBold As New Drawing.Font("Verdana", 7 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim fntRegular As New Drawing.Font("Verdana", 7 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim fntRegularBold As Drawing.Font = Font_Millimetri("Verdana", 7, FontStyle.Bold)
+        Dim fntRegular As Drawing.Font = Font_Millimetri("Verdana", 7, FontStyle.Regular)
         Doc_Intestazione_Registro(e)
         '****************************************************
         '*** stampa righe
@@ -751,10 +748,10 @@ Public Class Fr_Arc_Cassa
         pntGrigio.Color = Color.Black
         pntGrigio.Width = 0.2
         Dim powTitolo As New System.Drawing.SolidBrush(Color.FromArgb(220, 220, 220))
-        Dim fnt1Bold314 As New Drawing.Font("Verdana", 14 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim fnt1Regular314 As New Drawing.Font("Verdana", 14 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim fnt14001 As New Drawing.Font("Verdana", 8 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim fnt1R As New Drawing.Font("Verdana", 8 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim fnt1Bold314 As Drawing.Font = Font_Millimetri("Verdana", 14, FontStyle.Bold)
+        Dim fnt1Regular314 As Drawing.Font = Font_Millimetri("Verdana", 14, FontStyle.Regular)
+        Dim fnt14001 As Drawing.Font = Font_Millimetri("Verdana", 8, FontStyle.Bold)
+        Dim fnt1R As Drawing.Font = Font_Millimetri("Verdana", 8, FontStyle.Regular)
 
         e.Graphics.DrawString("ARCHIVIO CASSA", fnt1Bold314, Drawing.Brushes.Black, doc_00 + 1, 5)
 

@@ -746,10 +746,7 @@ Public Class Fr_Arc_Registro
         Dim more As Boolean
 
         '- seleziona unita di misura (millimetri)
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
 
         '- margini
         If Not e.PageSettings.Landscape Then
@@ -799,8 +796,8 @@ Public Class Fr_Arc_Registro
         more = False
 
         '- font
-        Font_Title = New Font("Verdana", 7 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font_Small_Normal As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Font_Title = Font_Millimetri("Verdana", 7, FontStyle.Bold)
+        Dim Font_Small_Normal As Font = Font_Millimetri("Verdana", 7, FontStyle.Regular)
 
         '- intestazione
         Doc_Intestazione_Registro(e)
@@ -878,10 +875,10 @@ Public Class Fr_Arc_Registro
         Dim Shadow_Color As SolidBrush = New SolidBrush(Color.FromArgb(220, 220, 220))
 
         '- font
-        Dim Font_Title_Bold As New Font("Verdana", 14 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font_Title_Normal As New Font("Verdana", 14 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim Font_Small_Bold As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font_Small_Normal As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim Font_Title_Bold As Font = Font_Millimetri("Verdana", 14, FontStyle.Bold)
+        Dim Font_Title_Normal As Font = Font_Millimetri("Verdana", 14, FontStyle.Regular)
+        Dim Font_Small_Bold As Font = Font_Millimetri("Verdana", 8, FontStyle.Bold)
+        Dim Font_Small_Normal As Font = Font_Millimetri("Verdana", 8, FontStyle.Regular)
         Dim pagina As String
 
         '-titolo

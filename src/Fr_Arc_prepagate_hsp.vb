@@ -550,10 +550,7 @@ Public Class Fr_Arc_prepagate_hsp
         e.PageSettings.Landscape = True
         ' From here on all coordinates and widths are in millimetres, including the widths passed
         ' to ClipText.
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
 
         Dim pen_cell As New Pen(Color.Black, 0.1)
         Dim pen_bordo As New Pen(Color.Black, 0.3)
@@ -595,8 +592,8 @@ Public Class Fr_Arc_prepagate_hsp
         End If
         Dim b_Comp As Boolean = False
 
-        Dim myFontITitolo As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim myFont As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim myFontITitolo As Font = Font_Millimetri("Verdana", 7, FontStyle.Bold)
+        Dim myFont As Font = Font_Millimetri("Verdana", 7, FontStyle.Regular)
 
         Call Doc_Intestazione_Registro(e)
 
@@ -645,17 +642,16 @@ Public Class Fr_Arc_prepagate_hsp
 
         Dim brush As New SolidBrush(Color.FromArgb(220, 220, 220))
 
-        Dim myFont2 As New Font("Verdana", 14 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim myFont2_1 As New Font("Verdana", 14 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim myFontITitolo As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim myFontNTitolo As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim myFont2 As Font = Font_Millimetri("Verdana", 14, FontStyle.Bold)
+        Dim myFont2_1 As Font = Font_Millimetri("Verdana", 14, FontStyle.Regular)
+        Dim myFontITitolo As Font = Font_Millimetri("Verdana", 8, FontStyle.Bold)
+        Dim myFontNTitolo As Font = Font_Millimetri("Verdana", 8, FontStyle.Regular)
 
         Dim cpag As String
 
         e.Graphics.DrawString("Registro di navigazione su catena " & nas, myFont2, System.Drawing.Brushes.Black, doc_00 + 1, 5)
-        ' The page total divides by a fixed 40, which matches the landscape doc_rig, so changing
-        ' the rows per page means changing this figure too. The + binds before &, so the page
-        ' number shown is doc_pag + 1 and counts from 1.
+        ' The page total is the rows divided by doc_rig, rounded up. The + binds before &, so the
+        ' page number shown is doc_pag + 1 and counts from 1.
         cpag = "pag " & doc_pag + 1 & "/" & Int((CType(lstRegistro.Items.Count, Integer) + doc_rig - 1) / doc_rig) & " - stampato il " & Format(Now(), "dd/MM/yyyy") & " alle " & Format(Now(), "HH:mm:ss")
         e.Graphics.DrawString(cpag, myFontNTitolo, System.Drawing.Brushes.Black, doc_end - e.Graphics.MeasureString(cpag, myFontNTitolo).Width, doc_yy0 - 5)
 

@@ -205,18 +205,15 @@ Partial Public Class Fr_Home
     Private Sub Print_Ricevuta_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_Ricevuta.PrintPage
         Const Pagina_Ritratto As Boolean = False
         Dim Pagina_Paesaggio As Boolean = True
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
 
         Dim MyPen As New Pen(Color.Black, 0.1)
         Dim MyHPen As New Pen(Color.Black, 0.3)
         Dim MyBrush As New SolidBrush(Color.FromArgb(220, 220, 220))
-        Dim Font1I As New Font("Verdana", 10 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font1N As New Font("Verdana", 10 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim Font2I As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font2N As New Font("Verdana", 8 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim Font1I As Font = Font_Millimetri("Verdana", 10, FontStyle.Bold)
+        Dim Font1N As Font = Font_Millimetri("Verdana", 10, FontStyle.Regular)
+        Dim Font2I As Font = Font_Millimetri("Verdana", 8, FontStyle.Bold)
+        Dim Font2N As Font = Font_Millimetri("Verdana", 8, FontStyle.Regular)
 
         Dim Orientamento As Boolean = e.PageSettings.Landscape
 
@@ -519,18 +516,15 @@ Partial Public Class Fr_Home
     End Sub
 
     Private Sub Print_Pagina_Report_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_Pagina_Report.PrintPage
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
 
         Dim MyPen As New Pen(Color.Black, 0.1)
         Dim MyHPen As New Pen(Color.Black, 0.3)
         Dim MyBrush As New SolidBrush(Color.FromArgb(220, 220, 220))
-        Dim Font1I As New Font("Verdana", 20 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font1N As New Font("Verdana", 20 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim Font2I As New Font("Verdana", 18 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font2N As New Font("Verdana", 18 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim Font1I As Font = Font_Millimetri("Verdana", 20, FontStyle.Bold)
+        Dim Font1N As Font = Font_Millimetri("Verdana", 20, FontStyle.Regular)
+        Dim Font2I As Font = Font_Millimetri("Verdana", 18, FontStyle.Bold)
+        Dim Font2N As Font = Font_Millimetri("Verdana", 18, FontStyle.Regular)
 
         ' *** in pagina ritratto ***
         e.Graphics.DrawString("REPORT PAGINE STAMPATE", Font1N, Brushes.Black, 15 + ((180 - e.Graphics.MeasureString("REPORT PAGINE STAMPATE", Font1I).Width) / 2), 40)

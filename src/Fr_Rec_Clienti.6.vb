@@ -15,10 +15,7 @@ Partial Public Class Fr_Rec_Clienti
 
         ' All coordinates below are millimetres. The title is centred in the 15–195 mm band: a 100
         ' mm title starts at 15 + (180 − 100) / 2 = 55.
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
 
 
         'Parametri modalitàpassword, stampa in automatico anche la password.
@@ -27,10 +24,10 @@ Partial Public Class Fr_Rec_Clienti
 
         Dim Pen1 As New Pen(Color.Black, 1.0F)
 
-        Dim FontTitolo As New Font("Verdana", 12 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim FontCorpo As New Font("Verdana", 12 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim FontFisso As New Font("Verdana", 9 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim Font As New Font("Verdana", 9 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+        Dim FontTitolo As Font = Font_Millimetri("Verdana", 12, FontStyle.Bold)
+        Dim FontCorpo As Font = Font_Millimetri("Verdana", 12, FontStyle.Regular)
+        Dim FontFisso As Font = Font_Millimetri("Verdana", 9, FontStyle.Bold)
+        Dim Font As Font = Font_Millimetri("Verdana", 9, FontStyle.Regular)
 
 
         Dim Testo As New System.Text.StringBuilder("")
@@ -285,19 +282,16 @@ Partial Public Class Fr_Rec_Clienti
     ''' </summary>
     Private Sub Print_SmartCard_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_SmartCard.PrintPage
 
-        ' Millimetres as world units over points, with the fonts in world units: Mono's libgdiplus
-        ' places text ignoring PageUnit, and keeps the transform from page to page.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+        Pagina_Millimetri(e.Graphics)
 
 
         Dim penNeroO0 As New Pen(Color.Black, 1.0F)
 
-        Dim fontinitesto As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
-        Dim fontEmail As New Font("Verdana", 7 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
-        Dim fontSpiegazione As New Font("Verdana", 5 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim fontinitesto As Font = Font_Millimetri("Verdana", 7, FontStyle.Regular)
+        Dim fontEmail As Font = Font_Millimetri("Verdana", 7, FontStyle.Bold)
+        Dim fontSpiegazione As Font = Font_Millimetri("Verdana", 5, FontStyle.Bold)
 
-        Dim fontTitolo As New Font("Verdana", 13 * 25.4F / 72, FontStyle.Bold, GraphicsUnit.World)
+        Dim fontTitolo As Font = Font_Millimetri("Verdana", 13, FontStyle.Bold)
 
         Dim coloresfondoNAV As Color = Color.FromArgb(5, 40, 40)
         Dim coloresfondogiallo As Color = Color.FromArgb(245, 231, 44)

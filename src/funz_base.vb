@@ -1,7 +1,7 @@
 ''' <summary>
 ''' General helpers shared by the forms: dates as the tables store them (yyyyMMdd and
 ''' yyyyMMddHHmmss) turned into text, durations, key filters for text boxes, licence counts and
-''' the export of the files embedded in the program.
+''' the export of the files embedded in the program, and printed pages laid out in millimetres.
 ''' </summary>
 Public Class funz_base
 
@@ -95,5 +95,20 @@ Public Class funz_base
             If due > 0 AndAlso IsNumeric(Mid(voce, due + 1)) Then totale += CInt(Mid(voce, due + 1))
         Next
         Return totale
+    End Function
+
+    ''' <summary>
+    ''' Lays a printed page out in millimetres, as world units over points. Mono's libgdiplus places
+    ''' text ignoring PageUnit, so the page's fonts come from Font_Millimetri; the transform is set, not
+    ''' multiplied, because Mono hands every page of a job the same Graphics.
+    ''' </summary>
+    Public Shared Sub Pagina_Millimetri(ByVal g As Graphics)
+        g.PageUnit = GraphicsUnit.Point
+        g.Transform = New Drawing2D.Matrix(72 / 25.4F, 0, 0, 72 / 25.4F, 0, 0)
+    End Sub
+
+    ''' <summary>A font of so many points for a page laid out by Pagina_Millimetri.</summary>
+    Public Shared Function Font_Millimetri(ByVal nome As String, ByVal punti As Single, ByVal stile As FontStyle) As Font
+        Return New Font(nome, punti * 25.4F / 72, stile, GraphicsUnit.World)
     End Function
 End Class
