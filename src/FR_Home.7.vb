@@ -130,7 +130,7 @@ Partial Public Class Fr_Home
                     Case inav_postazione.StatoConn_Enum.Connesso
                         Dim Npos As String = Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString
                         Dim stream As System.IO.Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Npos & ".VelriTecClient.exe")
-                        Dim Blocco_Bytes() As Byte = New Byte(stream.Length) {}
+                        Dim Blocco_Bytes() As Byte = New Byte(stream.Length - 1) {}
                         stream.Read(Blocco_Bytes, 0, stream.Length)
                         VelriTec_pos.Invia_Byte(302, Blocco_Bytes)
 

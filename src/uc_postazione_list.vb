@@ -626,7 +626,7 @@ Public Class uc_postazione_list
                 ' The client executable must be embedded as a manifest resource named "<assembly
                 ' name>.VelriTecClient.exe".
                 Dim stream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(nome & ".VelriTecClient.exe")
-                Dim bytedata(CInt(stream.Length)) As Byte
+                Dim bytedata(CInt(stream.Length) - 1) As Byte
                 stream.Read(bytedata, 0, CInt(stream.Length))
                 '1/10/07
                 UcPos.Invia_Byte(inav_comunicazione.IcpCommType.icpUpdate, bytedata)

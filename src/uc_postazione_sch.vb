@@ -618,7 +618,7 @@ Public Class uc_postazione_sch
                 ' The resource name is the assembly name followed by ".VelriTecClient.exe".
                 ' GetManifestResourceStream returns Nothing when no resource has that name.
                 st_file = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(nome_ass & ".VelriTecClient.exe")
-                ReDim buf(st_file.Length)
+                ReDim buf(st_file.Length - 1)
                 st_file.Read(buf, 0, st_file.Length)
                 UcPos.Invia_Byte(302, buf)
         End Select

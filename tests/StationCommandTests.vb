@@ -317,11 +317,14 @@ Public Class StationCommandTests
             Dim pos As inav_postazione = Collega(h, "127.0.0.6", peer)
             Dim exe As New IO.MemoryStream
             GetType(Fr_Home).Assembly.GetManifestResourceStream("VelriTec.VelriTecClient.exe").CopyTo(exe)
-            Clic(pos.UcLis, "Menu_Aggiorna_Click")
-            Dim dati() As Byte = Nothing
-            Assert.Equal(302, peer.Ricevi(dati).Key)
             Assert.True(exe.Length > 1000)
-            Assert.Equal(exe.ToArray(), dati.Take(CInt(exe.Length)).ToArray())
+            ' The list's and the card's menu, and Strumenti > Aggiorna for all: the exact file.
+            For Each invia As Action In {Sub() Clic(pos.UcLis, "Menu_Aggiorna_Click"), Sub() Clic(pos.UcSch, "Menu_Manutenzione_Aggiorna_Click"), Sub() h.aggiorna_postazioni_opt()}
+                invia()
+                Dim dati() As Byte = Nothing
+                Assert.Equal(302, peer.Ricevi(dati).Key)
+                Assert.Equal(exe.ToArray(), dati)
+            Next
         Finally
             Chiudi(h)
         End Try
