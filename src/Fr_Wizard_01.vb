@@ -65,7 +65,7 @@ Public Class Fr_Wizard_01
         ' is added.
         _optIta = New db_option(FrHome.var.Db_Conn, "WHERE titolo = 'server_lingua'", Nothing)
         If _optIta.Id > 0 Then
-            _optIta.Valore = Co_Lingua.SelectedIndex
+            _optIta.Valore = _ArrLng(Co_Lingua.SelectedIndex)
             _optIta.Rec_Mod(FrHome.var.Db_Conn, Nothing)
         Else
             _optIta = New db_option

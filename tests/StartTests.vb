@@ -125,6 +125,8 @@ Public Class StartTests
     <Fact>
     Public Sub Wizard_stores_its_pages_once_and_the_next_start_skips_it_while_Cancel_stores_nothing()
         Dim h As Fr_Home = TestDb.NuovaHome()
+        ' A language row already there (saved options) is updated with the language's code.
+        sw_opz.SalvaInav(h, "server_lingua", "eng")
         Dim w As New Fr_Wizard With {.FrHome = h}
         Chiama(w, "_CaricaPanel")
         CType(Ctl(w, "Co_Valuta"), ComboBox).SelectedIndex = 1
@@ -145,6 +147,7 @@ Public Class StartTests
         Assert.Contains("<usr9>", funz_txt.DecryptString128Bit(u.Chiavi, funz_txt.TipoCri.Pwd))
         Assert.Equal(1, u.OnOff)
         Assert.Equal("usd", sw_opz.CaricaInav(h, "server_valuta", ""))
+        Assert.Equal("ita", sw_opz.CaricaInav(h, "server_lingua", ""))
         Assert.Equal(funz_txt.EncryptString128Bit("sblocco1", funz_txt.TipoCri.Pwd), sw_opz.CaricaInav(h, "postazioni_sblocco", ""))
         Assert.Equal("19400", sw_opz.CaricaInav(h, "server_porta", ""))
         Assert.Equal("k1", sw_opz.CaricaInav(h, "server_chiave", ""))
