@@ -324,9 +324,10 @@
         End If
 
         Dim tm As Double = DateAndTime.Timer
-        ' Under Mono the image would also cover the child controls' windows: keep them out.
+        ' Under Mono the image would also cover the child controls' windows: keep them out. A
+        ' transparent child shows the image behind it (Mono paints it through this OnPaint).
         For Each c As Control In Me.Controls
-            If c.Visible Then e.Graphics.ExcludeClip(c.Bounds)
+            If c.Visible And c.BackColor.A = 255 Then e.Graphics.ExcludeClip(c.Bounds)
         Next
         e.Graphics.DrawImage(bmp, _
             New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel)
