@@ -25,6 +25,8 @@ Partial Public Class Fr_Home
 
             ' Load Splash
             load_Splash()
+            ' Esci on the splash or Annulla in the wizard has closed the program.
+            If Me.IsDisposed Then Exit Sub
 
             'processo di avvio di client postazione
             load_processo_avvio()
@@ -105,6 +107,8 @@ Partial Public Class Fr_Home
 
             ' Load Splash
             load_Splash()
+            ' Esci on the splash or Annulla in the wizard has closed the program.
+            If Me.IsDisposed Then Exit Sub
 
             ' Load Server
             load_Server()

@@ -17,7 +17,13 @@ Partial Public Class Fr_Home
     Public Shared Sub Main()
         ' Run blocks in the message loop and returns only when this form closes, which ends the
         ' program.
-        System.Windows.Forms.Application.Run(New Fr_Home())
+        Dim home As New Fr_Home()
+        Try
+            System.Windows.Forms.Application.Run(home)
+        Catch ex As NullReferenceException When home.IsDisposed
+            ' Under Mono, Run goes on creating the window that its Load closed (Esci on the
+            ' splash, Annulla in the wizard): the program ends as asked.
+        End Try
     End Sub
 
     Public Sub New()
