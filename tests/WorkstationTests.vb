@@ -101,8 +101,8 @@ Public Class WorkstationTests
     End Class
 
     ''' <summary>A main form listening on a free loopback port, its timers left to the test.</summary>
-    Private Shared Function Server(Optional numClient As Integer = 10) As Fr_Home
-        Dim h As Fr_Home = TestDb.NuovaHome()
+    Private Shared Function Server(Optional numClient As Integer = 10, Optional h As Fr_Home = Nothing) As Fr_Home
+        If h Is Nothing Then h = TestDb.NuovaHome()
         h.isTest = False
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         h.var.Asp = New db_aspetto(h.var.Db_Conn, 1, Nothing)
@@ -417,7 +417,7 @@ Public Class WorkstationTests
         a.Connetti("PC-A")
         Dim pos As inav_postazione = Stazione(h, "127.0.0.2")
         pos.login_Cliente_A_Debito(0, False, 0)
-        a.Attendi(206)
+        Dim sessione As String = Split(funz_txt.DecryptString128Bit(a.Attendi(206), funz_txt.TipoCri.Reg_File), vbTab)(0) & vbTab & "9"
         Assert.StartsWith("-5" & vbTab, a.Attendi(209))
         a.Invia(251, "")
         a.Attendi(250)
@@ -433,11 +433,23 @@ Public Class WorkstationTests
         Dim h2 As New Fr_Home
         h2.var.Db_Conn = h.var.Db_Conn
         h2.var.Db_Arc_Conn = h.var.Db_Arc_Conn
-        Privato(h2, "load_Schede")
+        Server(10, h2)
         h2.load_Postazioni()
         Dim p2 As inav_postazione = Stazione(h2, "127.0.0.2")
         Assert.Equal(inav_postazione.StatoConn_Enum.Disconnesso, p2.Stato_Connessione)
         Assert.Equal("PC-A", Testo(p2.UcSch, "L_Nome"))
         Assert.Equal("pagare", Testo(p2.UcLis, "L_Icona"))
+
+        ' The workstation connects again and hands its session back (210: the id the answer 206
+        ' gave, login type a consumo): the station takes it up again.
+        Dim a2 As New Peer("127.0.0.2", h2.opz.Server_Porta)
+        a2.Connetti("PC-A")
+        a2.Invia(210, Cifra(sessione))
+        Assert.StartsWith("-1" & vbTab & "Amministratore" & vbTab, funz_txt.DecryptString128Bit(a2.Attendi(237), funz_txt.TipoCri.Reg_File))
+        a2.Attendi(209)
+        Assert.Equal("OK", a2.Attendi(701))
+        Assert.Equal(inav_postazione.TipoLoginEnum.SbloccoManualeScalare, p2.Login_Tipo_login)
+        a2.Chiudi()
+        Ferma(h2)
     End Sub
 End Class

@@ -16,6 +16,11 @@
 ' shown as \t \r \n; a text that decrypts with Reg_File is shown as "[dec] <clear text>"; long
 ' texts are cut). Other lines start with "info". A packet is [Int32 command][Int32 length][payload],
 ' little-endian, text in UTF-8, as in stubs/AxbsSocketLibrary.vb.
+' It waits for the station and, when the connection drops, connects again until the station is
+' back and walks the handshake anew; a session it was in (learnt from the station's answer to a
+' login or unlock) is handed back with 210, as inav_postazione.6.vb reads it, and browsing goes on.
+' It ends on quit, on the station's close, reboot or shut down (301, 351, 352), or when refused.
+' Its process is named VelriTecClient, as the program looks for the kiosk client (Fr_Home.5.vb).
 ' Arguments: <local address> [port, 9074] [station name, PC-<last byte>].
 Imports System.Net
 Imports System.Net.Sockets
@@ -38,6 +43,14 @@ Module Program
     Private stato As Integer = 2
     ' The code that asked for an image with "send"; the next 105-107 packet is that image.
     Private immagine As Integer = 0
+    Private porta As Integer
+    ' The session this PC is in, "id<tab>login type" as case 210 splits it ("" when none); the
+    ' card code sent with "card"; whether browsing goes on once the session is back.
+    Private sessione As String = ""
+    Private carta As String = ""
+    Private riprendi As Boolean = False
+    ' Set when the client ends for good: it does not connect again.
+    Private fine As Boolean = False
 
     Function Main(ByVal args() As String) As Integer
         Dim local As IPAddress = Nothing
@@ -47,17 +60,10 @@ Module Program
             Return 2
         End If
         localIp = local.ToString()
-        Dim port As Integer = If(args.Length > 1, CInt(args(1)), 9074)
+        porta = If(args.Length > 1, CInt(args(1)), 9074)
         nome = If(args.Length > 2, args(2), "PC-" & local.GetAddressBytes()(3))
-        Try
-            client = New TcpClient(New IPEndPoint(local, 0))
-            client.Connect(IPAddress.Loopback, port)
-            stream = client.GetStream()
-        Catch ex As Exception
-            Scrivi("info error " & ex.Message)
-            Return 1
-        End Try
-        Scrivi("info connected " & localIp & " -> 127.0.0.1:" & port)
+        Rinomina(args)
+        Collega()
         Dim t As New Thread(AddressOf Ricevi)
         t.IsBackground = True
         t.Start()
@@ -80,12 +86,14 @@ Module Program
                     Invia(201, funz_txt.EncryptString128Bit(up(0) & vbTab & If(up.Length > 1, up(1), ""), funz_txt.TipoCri.Reg_File))
                 Case "card"
                     ' inav_postazione_process.vb login_Prepagata reads three groups of four characters.
-                    Invia(203, funz_txt.EncryptString128Bit(resto.Replace("-", "").Replace(" ", ""), funz_txt.TipoCri.Reg_File))
+                    carta = resto.Replace("-", "").Replace(" ", "")
+                    Invia(203, funz_txt.EncryptString128Bit(carta, funz_txt.TipoCri.Reg_File))
                 Case "browse"
                     stato = 4
                     Invia(250, "ciao")
                 Case "stop"
                     stato = 3
+                    sessione = ""
                     ' inav_postazione reads the log in records of 100 characters.
                     Invia(251, resto.PadRight(((resto.Length + 99) \ 100) * 100))
                 Case "send", "sendx"
@@ -100,6 +108,7 @@ Module Program
                     Invia(cmd, testo)
                 Case "quit"
                     Scrivi("info quit")
+                    fine = True
                     client.Close()
                     Return 0
                 Case Else
@@ -108,21 +117,61 @@ Module Program
         Loop
     End Function
 
-    ' Reads packets until the connection ends, then ends the program.
+    ' The program finds the kiosk client by its process name, which Mono reads from the path of the
+    ' process's executable (/proc/<pid>/exe): unless already so, the client runs again, as the same
+    ' process with the same input and output, through a link to the runtime named VelriTecClient.
+    Private Sub Rinomina(ByVal args() As String)
+        Dim runtime As String = Mono.Unix.UnixPath.ReadLink("/proc/self/exe")
+        If IO.Path.GetFileName(runtime) = "VelriTecClient" Then Exit Sub
+        Dim link As String = IO.Path.Combine(IO.Path.GetTempPath(), "velritec-client", "VelriTecClient")
+        If Not IO.File.Exists(link) Then
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(link))
+            ' A hard link keeps the name; across file systems, a copy.
+            If Mono.Unix.Native.Syscall.link(runtime, link) <> 0 Then
+                IO.File.Copy(runtime, link)
+                Mono.Unix.Native.Syscall.chmod(link, Mono.Unix.Native.FilePermissions.ACCESSPERMS)
+            End If
+        End If
+        Dim argv As New List(Of String) From {link, Reflection.Assembly.GetExecutingAssembly().Location}
+        argv.AddRange(args)
+        Mono.Unix.Native.Syscall.execv(link, argv.ToArray())
+    End Sub
+
+    ' Connects from the local address, trying again every 2 seconds until the station listens.
+    Private Sub Collega()
+        Do
+            Try
+                client = New TcpClient(New IPEndPoint(IPAddress.Parse(localIp), 0))
+                client.Connect(IPAddress.Loopback, porta)
+                stream = client.GetStream()
+                Scrivi("info connected " & localIp & " -> 127.0.0.1:" & porta)
+                Exit Sub
+            Catch ex As Exception
+                Scrivi("info waiting for the station: " & ex.Message)
+                Thread.Sleep(2000)
+            End Try
+        Loop
+    End Sub
+
+    ' Reads packets; when the connection ends, connects again, unless the client ends.
     Private Sub Ricevi()
-        Try
-            Do
-                Dim head As Byte() = Leggi(8)
-                If head Is Nothing Then Exit Do
-                Dim data As Byte() = Leggi(BitConverter.ToInt32(head, 4))
-                If data Is Nothing Then Exit Do
-                Gestisci(BitConverter.ToInt32(head, 0), data)
-            Loop
-        Catch ex As Exception
-            ' The connection dropped or was closed here.
-        End Try
-        Scrivi("info closed")
-        Environment.Exit(0)
+        Do
+            Try
+                Do
+                    Dim head As Byte() = Leggi(8)
+                    If head Is Nothing Then Exit Do
+                    Dim data As Byte() = Leggi(BitConverter.ToInt32(head, 4))
+                    If data Is Nothing Then Exit Do
+                    Gestisci(BitConverter.ToInt32(head, 0), data)
+                Loop
+            Catch ex As Exception
+                ' The connection dropped or was closed here.
+            End Try
+            Scrivi("info closed")
+            If fine Then Environment.Exit(0)
+            client.Close()
+            Collega()
+        Loop
     End Sub
 
     Private Function Leggi(ByVal n As Integer) As Byte()
@@ -151,6 +200,7 @@ Module Program
             Case 1
                 ' "ok" from Postazione_InConnessione (inav_postazione.vb); "clientfull" is a refusal.
                 ' ric_Connessione (inav_postazione.7.vb) splits on "\": ip, name, mac, version, os, pc name.
+                If testo = "clientfull" Then fine = True
                 If testo = "ok" Then
                     Invia(2, localIp & "\" & nome & "\" & MacDa(localIp) & "\" & Versione & "\" & Environment.OSVersion.ToString() & "\" & Environment.MachineName)
                 End If
@@ -172,13 +222,29 @@ Module Program
                 Invia(cmd, "ok")
             Case 10
                 ' End of configuration; the station then marks the workstation connected and pings.
+                ' A session from before the station went away is handed back (case 210: customer
+                ' id or card code, login type); its answer ends with 701.
+                riprendi = (stato = 4)
                 stato = 3
                 Invia(10, "ok")
+                If sessione <> "" Then Invia(210, funz_txt.EncryptString128Bit(sessione, funz_txt.TipoCri.Reg_File))
+            Case 701
+                If riprendi Then
+                    stato = 4
+                    Invia(250, "ciao")
+                End If
             Case 20
                 Invia(21, CStr(stato))
+            Case 201, 203
+                ' A login the station accepted: the customer's id (201, password, login type 2),
+                ' or the card sent (203, prepaid, type 4).
+                Dim id As String = Sessione_Da(testo)
+                If id <> "" Then sessione = If(cmd = 201, id & vbTab & "2", carta & vbTab & "4")
             Case 205, 206
-                ' The operator unlocked this PC for a customer (on credit or a consumo): it browses.
+                ' The operator unlocked this PC for a customer (on credit, type 8, or a consumo,
+                ' type 9): it browses.
                 If testo <> "error" Then
+                    sessione = Sessione_Da(testo) & vbTab & If(cmd = 205, "8", "9")
                     stato = 4
                     Invia(250, "ciao")
                 End If
@@ -186,6 +252,7 @@ Module Program
                 ' Lock (credit or time over, or the operator): browsing ends.
                 If stato = 4 Then
                     stato = 3
+                    sessione = ""
                     Invia(251, "")
                 End If
             Case 252
@@ -199,6 +266,7 @@ Module Program
             Case 301, 351, 352
                 ' Close the client, reboot, shut down: acknowledged, then this client goes away.
                 Invia(cmd, "ok")
+                fine = True
                 client.Close()
             Case 261
                 ' Asks to end a process by name; the stand-in ends nothing on this machine.
@@ -221,6 +289,17 @@ Module Program
             Scrivi("info send failed " & cmd & ": " & ex.Message)
         End Try
     End Sub
+
+    ' The customer id, first field of an accepted login's encrypted answer; "" for a refusal.
+    Private Function Sessione_Da(ByVal testo As String) As String
+        Try
+            Dim d As String = funz_txt.DecryptString128Bit(testo, funz_txt.TipoCri.Reg_File)
+            If d.Contains(vbTab) Then Return d.Split(CChar(vbTab))(0)
+        Catch ex As Exception
+            ' Not encrypted: "error", "nocredito", ...
+        End Try
+        Return ""
+    End Function
 
     ' This machine's process names, one a line, as Fr_Processi splits them.
     Private Function Processi() As String
