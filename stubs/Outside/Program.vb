@@ -10,7 +10,7 @@ Module Program
         Dim exe As String = Environment.GetCommandLineArgs()(0)
         Dim riga As String = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & IO.Path.GetFileName(exe) & " " & String.Join(" ", args)
         If LCase(IO.Path.GetFileName(exe)) = "do_bck_velritec.exe" Then
-            Dim cartella As String = AppDomain.CurrentDomain.BaseDirectory
+            Dim cartella As String = IO.Path.GetDirectoryName(IO.Path.GetFullPath(exe))
             Dim pathdb As String = IO.Path.Combine(cartella, "pathdb.inav")
             If IO.File.Exists(pathdb) Then
                 Dim altra As String = IO.File.ReadLines(pathdb).FirstOrDefault()
