@@ -178,7 +178,10 @@ Public Class ColumnCollection
             Return CType(List(index), Column)
         End Get
         Set(ByVal Value As Column)
+            RemoveHandler CType(List(index), Column).Changed, AddressOf OnChanged
             List(index) = Value
+            AddHandler Value.Changed, AddressOf OnChanged
+            OnChanged(Me, New EventArgs())
         End Set
     End Property
 
@@ -218,11 +221,13 @@ Public Class ColumnCollection
 
     Public Sub Insert(ByVal index As Integer, ByVal value As Column)
         List.Insert(index, value)
+        AddHandler value.Changed, AddressOf OnChanged
         OnChanged(Me, New EventArgs())
     End Sub
 
     Public Sub Remove(ByVal value As Column)
         List.Remove(value)
+        RemoveHandler value.Changed, AddressOf OnChanged
         OnChanged(Me, New EventArgs())
     End Sub
 
