@@ -297,6 +297,8 @@ Public Class Fr_Arc_Clienti
     End Sub
 
     Sub Rec_Find()
+        ' A search still running is stopped, so only one search fills the list.
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ' Btn_DelFind sits at the same place as Btn_Find, so the two swap while a search runs.
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
@@ -357,12 +359,12 @@ Public Class Fr_Arc_Clienti
 
         '--- SALDO
         If IsNumeric(T_Credito1.Text) Then
-            ' Adding to 0 turns the text into a number before it goes into the SQL. Empty or
-            ' non-numeric fields add no bound.
-            WhereC.Append(" AND saldo >= " & 0 + T_Credito1.Text & " ")
+            ' Adding to 0 turns the text into a number, which is scaled to hundredths like saldo
+            ' before it goes into the SQL. Empty or non-numeric fields add no bound.
+            WhereC.Append(" AND saldo >= " & CLng((0 + T_Credito1.Text) * 100) & " ")
         End If
         If IsNumeric(T_Credito2.Text) Then
-            WhereC.Append(" AND saldo <= " & 0 + T_Credito2.Text & " ")
+            WhereC.Append(" AND saldo <= " & CLng((0 + T_Credito2.Text) * 100) & " ")
         End If
 
 
@@ -380,6 +382,7 @@ Public Class Fr_Arc_Clienti
 
         Dim Tmp_Conn As OleDb.OleDbConnection = New OleDb.OleDbConnection(FrHome.var.Db_Conn)
         Tmp_Conn.Open()
+        Try
 
 
         Dim Dataset1 As New DataSet
@@ -506,7 +509,9 @@ Public Class Fr_Arc_Clienti
 
             PBar.Value = n + 1
         Next
-        Tmp_Conn.Close()
+        Finally
+            Tmp_Conn.Close()
+        End Try
 
         ' The buttons swap back once all rows are listed.
         Btn_Find.Visible = True
