@@ -111,6 +111,7 @@ Partial Public Class Fr_Arc_HappyHour
         Me.Btn_DelFind.Visible = True
 
         ' The search runs on its own thread, and Find swaps the two buttons back when it finishes.
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ThreadFind = New System.Threading.Thread(AddressOf Me.Find)
         ThreadFind.Start()
     End Sub
@@ -122,6 +123,10 @@ Partial Public Class Fr_Arc_HappyHour
         Me.Btn_DelFind.Visible = False
     End Sub
     Public Sub Find()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Find))
+            Exit Sub
+        End If
         Me.Li_HappyHour.Items.Clear()
 
         Dim str_where As New System.Text.StringBuilder("", 100)
