@@ -7,6 +7,11 @@ Public Class Fr_Arc_Prepagate
     Inherits System.Windows.Forms.Form
     Public FrHome As Fr_Home
     Public ThreadFind As Thread
+    Private Find_Cognome As String
+    Private Find_Nome As String
+    Private Find_Serie As String
+    Private Delegate Sub CountDelegate(ByVal Count As Integer)
+    Private Delegate Sub RowDelegate(ByVal Rowset As ListViewItem, ByVal Value As Integer)
 
 
     Private Sub Fr_Arc_Prepagate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -52,10 +57,14 @@ Public Class Fr_Arc_Prepagate
         End Select
     End Sub
     Sub Rec_Find()
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ' Both buttons sit at the same position, so exactly one of them is visible at a time.
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
 
+        Find_Cognome = T_Cognome.Text
+        Find_Nome = T_Nome.Text
+        Find_Serie = T_Serie.Text
         ThreadFind = New Thread(AddressOf Me.Find)
         ThreadFind.Start()
     End Sub
@@ -67,20 +76,21 @@ Public Class Fr_Arc_Prepagate
         Btn_DelFind.Visible = False
     End Sub
     Private Sub Find()
-        Li_Prepagate.Items.Clear()
+        Me.Invoke(New MethodInvoker(AddressOf Clear_List))
 
         Dim cmd1 As New OleDbConnection(FrHome.var.Db_Conn)
         cmd1.Open()
+        Try
 
         Dim Sql As New Text.StringBuilder("", 100)
         Dim Sql_pre As New Text.StringBuilder
 
-        If T_Cognome.Text > "" Or T_Nome.Text > "" Then
+        If Find_Cognome > "" Or Find_Nome > "" Then
             Dim Sql_cli As New Text.StringBuilder
             Dim Sql_pre_ana As New Text.StringBuilder
 
-            If T_Cognome.Text > "" Then Sql_cli.Append(" AND cognome LIKE '%" & Replace(T_Cognome.Text, "'", "''") & "%'")
-            If T_Nome.Text > "" Then Sql_cli.Append(" AND nome LIKE '%" & Replace(T_Nome.Text, "'", "''") & "%'")
+            If Find_Cognome > "" Then Sql_cli.Append(" AND cognome LIKE '%" & Replace(Find_Cognome, "'", "''") & "%'")
+            If Find_Nome > "" Then Sql_cli.Append(" AND nome LIKE '%" & Replace(Find_Nome, "'", "''") & "%'")
 
             Dim ds_ana As New DataSet
             ' Mid from position 5 drops the leading " AND" of the first clause.
@@ -99,9 +109,11 @@ Public Class Fr_Arc_Prepagate
                     If ds_pre.Tables(0).Rows(b).Item("filiale") = 0 Or ds_pre.Tables(0).Rows(b).Item("filiale") = FrHome.var.Licenza_Filiale Then Sql_pre.Append("OR serie = '" & Replace(ds_pre.Tables(0).Rows(b).Item("serie"), "'", "''") & "' ")
                 Next
             End If
+            ' A name that leads to no sale of these branches lists no card.
+            If Sql_pre.ToString = "" Then Sql_pre.Append("OR 1 = 0 ")
         End If
 
-        If T_Serie.Text > "" Then Sql.Append(" AND serie LIKE '%" & Replace(T_Serie.Text, "'", "''") & "%' ")
+        If Find_Serie > "" Then Sql.Append(" AND serie LIKE '%" & Replace(Find_Serie, "'", "''") & "%' ")
 
         If Sql_pre.ToString > "" Then Sql.Append(" AND (" & Mid(Sql_pre.ToString, 3) & ") ")
 
@@ -115,9 +127,7 @@ Public Class Fr_Arc_Prepagate
         Sql.Append(" ORDER BY serie")
         Dim ds As New DataSet
         Ricerca(FrHome.var.Db_Conn, ds, "SELECT * FROM db_prepagate " & Sql.ToString, cmd1)
-        PBar.Minimum = 0
-        PBar.Maximum = ds.Tables(0).Rows.Count
-        PBar.Value = 0
+        Me.Invoke(New CountDelegate(AddressOf Start_Bar), ds.Tables(0).Rows.Count)
 
         For a = 0 To ds.Tables(0).Rows.Count - 1
             Dim Rowset As New ListViewItem
@@ -151,15 +161,30 @@ Public Class Fr_Arc_Prepagate
                 Rowset.SubItems.Add("")
             End If
 
-            Li_Prepagate.Items.Add(Rowset)
-
             ' Maximum equals the row count, so the bar is full after the last row; with no rows it
             ' stays at 0.
-            PBar.Value = a + 1
+            Me.Invoke(New RowDelegate(AddressOf Add_Row), Rowset, a + 1)
         Next
 
-        cmd1.Close()
+        Finally
+            cmd1.Close()
+        End Try
 
+        Me.Invoke(New MethodInvoker(AddressOf End_Find))
+    End Sub
+    Private Sub Clear_List()
+        Li_Prepagate.Items.Clear()
+    End Sub
+    Private Sub Start_Bar(ByVal Count As Integer)
+        PBar.Minimum = 0
+        PBar.Maximum = Count
+        PBar.Value = 0
+    End Sub
+    Private Sub Add_Row(ByVal Rowset As ListViewItem, ByVal Value As Integer)
+        Li_Prepagate.Items.Add(Rowset)
+        PBar.Value = Value
+    End Sub
+    Private Sub End_Find()
         Btn_Find.Visible = True
         Btn_DelFind.Visible = False
     End Sub
