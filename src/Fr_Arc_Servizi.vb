@@ -107,6 +107,7 @@ Public Class Fr_Arc_Servizi
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
 
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ThreadFind = New Threading.Thread(AddressOf Find)
         ThreadFind.Start()
 
@@ -122,6 +123,10 @@ Public Class Fr_Arc_Servizi
     ''' Runs on ThreadFind and brings the Find button back when the search ends.
     ''' </summary>
     Sub Find()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Find))
+            Exit Sub
+        End If
         Find_Servizi()
         Btn_Find.Visible = True
         Btn_DelFind.Visible = False
