@@ -108,6 +108,10 @@ Public Class Fr_Arc_Sicurezza
     End Sub
 
     Public Sub Find()
+        If InvokeRequired Then
+            Invoke(New MethodInvoker(AddressOf Find))
+            Return
+        End If
         Li_Sicurezza.Items.Clear()
         Dim StrSQLWhere As New System.Text.StringBuilder("", 100)
         ' Apostrophes are doubled so a name like O'Neil stays inside the SQL string literal.
@@ -188,6 +192,7 @@ Public Class Fr_Arc_Sicurezza
             If Li_Sicurezza.SelectedItems(0).Tag > 1 Then
                 If MessageBox.Show("Siete sicuri di voler eliminare questa impostazione di sicurezza?" & Chr(13) & Chr(10) & "A tutti i clienti con questa impostazione di sicurezza sarà associata quella di Default.", "", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes Then
                     Dim cn As OleDbConnection = Funz_Db.Apri_Connessione(FrHome.var.Db_Conn)
+                    Try
                     Dim Ds As New DataSet
                     sub_db.Ricerca(FrHome.var.Db_Conn, Ds, "SELECT * FROM db_anagrafiche WHERE sicurezza = " & Li_Sicurezza.SelectedItems(0).Tag, cn)
                     Dim A As db_anagrafiche
@@ -201,7 +206,9 @@ Public Class Fr_Arc_Sicurezza
                         A.Rec_Mod(FrHome.var.Db_Conn, cn)
                     Next j
                     sub_db.Rec_Delete(FrHome.var.Db_Conn, "db_sicurezza", Li_Sicurezza.SelectedItems(0).Tag, cn)
+                    Finally
                     If Not IsNothing(cn) Then cn.Close()
+                    End Try
                 End If
             End If
 
