@@ -114,6 +114,7 @@ Public Class Fr_Arc_Tariffe
         ' back when it finishes.
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ThreadFind = New Threading.Thread(New Threading.ThreadStart(AddressOf Find))
         ThreadFind.Start()
     End Sub
@@ -127,6 +128,10 @@ Public Class Fr_Arc_Tariffe
     End Sub
 
     Public Sub Find()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Find))
+            Exit Sub
+        End If
         Select Case tipo
             Case 1 '  Tariffe
                 Find_Tariffa()
