@@ -105,6 +105,9 @@ Public Class Fr_Arc_User
         ' button again when it ends.
         Me.Btn_Find.Visible = False
         Me.Btn_DelFind.Visible = True
+        If IsNothing(Me.ThreadFind) = False Then
+            Me.ThreadFind.Abort()
+        End If
         Me.ThreadFind = New Threading.Thread(AddressOf Find)
         Me.ThreadFind.Start()
     End Sub
@@ -117,6 +120,10 @@ Public Class Fr_Arc_User
     End Sub
 
     Private Sub Find()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Find))
+            Exit Sub
+        End If
         Dim dba As New db_anagrafiche
         ' Svuoto lista
         Me.Li_User.Items.Clear()
