@@ -71,7 +71,7 @@ Public Class Fr_Arc_gruppi
     Private Sub load_Colonne()
         Dim i As Integer
         For i = 0 To Li_Servizi.Columns.Count - 1
-            If FrHome.var.tar_col(i) > 0 Then Li_Servizi.Columns(i).Width = FrHome.var.tar_col(i)
+            If FrHome.var.ser_col(i) > 0 Then Li_Servizi.Columns(i).Width = FrHome.var.ser_col(i)
         Next
     End Sub
     Private Sub load_Liste()
@@ -113,6 +113,9 @@ Public Class Fr_Arc_gruppi
         ' place of the search button.
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
+        If Not IsNothing(ThreadFind) Then
+            ThreadFind.Abort()
+        End If
         ThreadFind = New System.Threading.Thread(AddressOf Find)
         ThreadFind.Start()
     End Sub
@@ -123,6 +126,10 @@ Public Class Fr_Arc_gruppi
         Btn_DelFind.Visible = False
     End Sub
     Public Sub Find()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Find))
+            Exit Sub
+        End If
         Find_Servizi()
         ' Once the list is filled, the search button comes back in place of the cancel button.
         Btn_Find.Visible = True
