@@ -64,6 +64,8 @@ Partial Public Class Fr_FindGenitore
         Li_Result.Items.Clear()
 
         Dim Db_Conn As New OleDbConnection(Fr_Home.var.Db_Conn)
+        Dim Db_Reader As OleDbDataReader = Nothing
+        Try
         Db_Conn.Open()
         Dim Db_Command As New OleDbCommand("SELECT * FROM db_anagrafiche " & DbFiltro & " ORDER BY cognome, nome", Db_Conn)
         ' OLE DB ignores the "?" names and binds by position, so DbParametri must stay in the same
@@ -71,7 +73,7 @@ Partial Public Class Fr_FindGenitore
         For Each Valore As String In DbParametri
             Db_Command.Parameters.AddWithValue("?", Valore)
         Next
-        Dim Db_Reader As OleDbDataReader = Db_Command.ExecuteReader(CommandBehavior.SingleResult)
+        Db_Reader = Db_Command.ExecuteReader(CommandBehavior.SingleResult)
         Do While Db_Reader.Read()
 
             Item = New ListViewItem
@@ -81,9 +83,11 @@ Partial Public Class Fr_FindGenitore
             Li_Result.Items.Add(Item)
 
         Loop
-        Db_Reader.Close()
-        Db_Conn.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            If Db_Reader IsNot Nothing Then Db_Reader.Close()
+            Db_Conn.Close()
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
