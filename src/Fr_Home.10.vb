@@ -32,6 +32,7 @@ Partial Public Class Fr_Home
         Dim cs, cf As String
         cnMDBten = New OleDbConnection(var.Db_Conn)
         cnMDBten.Open()
+        Try
         Dim user As New db_user
 
         Dim Tot_ent, Tot_use, tot_nav, tot, tot_bonus As Integer
@@ -162,7 +163,9 @@ Partial Public Class Fr_Home
             testo = testo & "Navigazioni: " & FormatNumber(tot_nav / 100, 2) & Chr(10) & Chr(13)
             testo = testo & "Bonus: " & FormatNumber(tot_bonus / 100, 2) & Chr(10) & Chr(13)
         Next
-        cnMDBten.Close()
+        Finally
+            cnMDBten.Close()
+        End Try
         Dim msg As New MailMessage()
 
         ' Sender and recipient are the same configured address.
@@ -474,6 +477,8 @@ Partial Public Class Fr_Home
         Dim mStream As New System.IO.MemoryStream(Convert.FromBase64String(var.stampa_testo_new))
         Dim objImage As Image = New Bitmap(mStream)
         e.Graphics.DrawImage(objImage, 0, 0, 210, 297)
+        objImage.Dispose()
+        mStream.Dispose()
 
         ' Always a single page.
         e.HasMorePages = False
