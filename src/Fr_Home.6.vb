@@ -172,7 +172,7 @@ Partial Public Class Fr_Home
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
