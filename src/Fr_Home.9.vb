@@ -46,10 +46,8 @@ Partial Public Class Fr_Home
                 tmparray = Split(opz.BackUp_Locale, vbTab)
                 If IsNumeric(tmparray(0)) = True And IsNumeric(tmparray(1)) = True Then
                     ' The helper starts three minutes before the configured local time, so a
-                    ' setting of 22:30 launches it at 22:27. Configured minutes 0 to 2 give -3 to
-                    ' -1, which never equal Now.Minute, so the helper is not started for those
-                    ' times.
-                    If 0 + tmparray(0) = Now.Hour And 0 + tmparray(1) - 3 = Now.Minute Then
+                    ' setting of 22:30 launches it at 22:27, and 0:01 launches it at 23:58.
+                    If Today.AddMinutes((0 + tmparray(0)) * 60 + tmparray(1) - 3).Hour = Now.Hour And Today.AddMinutes((0 + tmparray(0)) * 60 + tmparray(1) - 3).Minute = Now.Minute Then
                         'backup locale
                         cFunzBase = New funz_base
                         ' The next line starts the file at the same path given here as the second
@@ -184,14 +182,22 @@ Partial Public Class Fr_Home
         copysuccess_landelia = 0
         copysuccess_sessioni = 0
 
-        If Not System.IO.Directory.Exists(Me.fai_locale) Then System.IO.Directory.CreateDirectory(Me.fai_locale)
+        Try
+            If Not System.IO.Directory.Exists(Me.fai_locale) Then System.IO.Directory.CreateDirectory(Me.fai_locale)
+        Catch exc As Exception
+            Exit Sub
+        End Try
 
         Dim mycartella As String
         ' There is one folder per day, named from day, month and two-digit year. Every run on the
         ' same day shares that folder.
         mycartella = Me.fai_locale & "/Velritec_" & Format(Now, "ddMMyy")
 
-        If Not System.IO.Directory.Exists(mycartella) Then System.IO.Directory.CreateDirectory(mycartella)
+        Try
+            If Not System.IO.Directory.Exists(mycartella) Then System.IO.Directory.CreateDirectory(mycartella)
+        Catch exc As Exception
+            Exit Sub
+        End Try
 
 
         'copio il database db_velritec.mdb
@@ -386,7 +392,11 @@ Partial Public Class Fr_Home
                     ' machine.
                     System.Web.Mail.SmtpMail.SmtpServer = "127.0.0.1"
                 End If
-                System.Web.Mail.SmtpMail.Send(msg)
+                Try
+                    System.Web.Mail.SmtpMail.Send(msg)
+                Catch exc As Exception
+
+                End Try
                 Exit Do
 
             Else
