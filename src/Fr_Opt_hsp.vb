@@ -43,6 +43,16 @@ Public Class Fr_Opt_hsp
 
         c.Rec_FindFirst(f.var.Db_Conn, "WHERE titolo='login_client_pwd'", Rs)
         T_Nas_Pwd.Text = c.Valore
+
+        c.Rec_FindFirst(f.var.Db_Conn, "WHERE titolo='condivisione_anagrafiche'", Rs)
+        If c.Valore = "SI" Then
+            chk_Condivisione.Checked = True
+        Else
+            chk_Condivisione.Checked = False
+        End If
+
+        c.Rec_FindFirst(f.var.Db_Conn, "WHERE titolo='condivisione_host'", Rs)
+        TextBox2.Text = c.Valore
     End Sub
 
     ''' <summary>
