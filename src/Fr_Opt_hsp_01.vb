@@ -153,6 +153,7 @@ Public Class Fr_Opt_hsp_01
         Li_Result.Items.Clear()
 
         myConn = New OleDbConnection(FrHome.var.Db_Conn)
+        Try
         myConn.Open()
         myCmd = New OleDbCommand("SELECT * FROM db_anagrafiche " & DbFiltro & " ORDER BY cognome, nome", myConn)
         myReader = myCmd.ExecuteReader(CommandBehavior.SingleResult)
@@ -172,10 +173,12 @@ Public Class Fr_Opt_hsp_01
 
         Loop
 
-        myReader.Close()
+        Finally
+        If myReader IsNot Nothing Then myReader.Close()
         myConn.Close()
 
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
@@ -320,6 +323,7 @@ Public Class Fr_Opt_hsp_01
         Dim tempo_giorn_max As String
         Dim ora_acquisto As String
         Dim scadenza As String
+        Dim trans As MySqlTransaction
         Try
             conn.Open()
 
@@ -328,6 +332,8 @@ Public Class Fr_Opt_hsp_01
                 'recupero l'id_nas che ha venduto la scheda
                 sql = "SELECT id_societa FROM gestionale.societa WHERE nas_shortname=?nas;"
                 Dim cmd_id As MySqlCommand = New MySqlCommand(sql, conn)
+                trans = conn.BeginTransaction()
+                cmd_id.Transaction = trans
                 cmd_id.Parameters.Add(New MySqlParameter("?nas", Me.n_nas & ""))
 
                 Dim reader_id As MySqlDataReader = cmd_id.ExecuteReader()
@@ -437,32 +443,33 @@ salta_update:
                 ' Builds yyyy-MM-ddTHH:mm:ss, padding each part to two digits. Adding whole days
                 ' leaves the hour, minute and second unchanged, so taking those from Now or from
                 ' Now plus the days gives the same digits.
-                scadenza = CStr(System.DateTime.Now.AddDays(giorni_val).Year)
-                If System.DateTime.Now.AddDays(giorni_val).Month <= 9 Then
-                    scadenza = scadenza + "-0" + CStr(System.DateTime.Now.AddDays(giorni_val).Month)
+                Dim dt_scadenza As DateTime = System.DateTime.Now.AddDays(giorni_val)
+                scadenza = CStr(dt_scadenza.Year)
+                If dt_scadenza.Month <= 9 Then
+                    scadenza = scadenza + "-0" + CStr(dt_scadenza.Month)
                 Else
-                    scadenza = scadenza + "-" + CStr(System.DateTime.Now.AddDays(giorni_val).Month)
+                    scadenza = scadenza + "-" + CStr(dt_scadenza.Month)
                 End If
-                If System.DateTime.Now.AddDays(giorni_val).Day <= 9 Then
-                    scadenza = scadenza + "-0" + CStr(System.DateTime.Now.AddDays(giorni_val).Day)
+                If dt_scadenza.Day <= 9 Then
+                    scadenza = scadenza + "-0" + CStr(dt_scadenza.Day)
                 Else
-                    scadenza = scadenza + "-" + CStr(System.DateTime.Now.AddDays(giorni_val).Day)
+                    scadenza = scadenza + "-" + CStr(dt_scadenza.Day)
                 End If
                 scadenza = scadenza + "T"
-                If System.DateTime.Now.Hour <= 9 Then
-                    scadenza = scadenza + "0" + CStr(System.DateTime.Now.Hour)
+                If dt_scadenza.Hour <= 9 Then
+                    scadenza = scadenza + "0" + CStr(dt_scadenza.Hour)
                 Else
-                    scadenza = scadenza + CStr(System.DateTime.Now.Hour)
+                    scadenza = scadenza + CStr(dt_scadenza.Hour)
                 End If
-                If System.DateTime.Now.Minute <= 9 Then
-                    scadenza = scadenza + ":0" + CStr(System.DateTime.Now.AddDays(giorni_val).Minute)
+                If dt_scadenza.Minute <= 9 Then
+                    scadenza = scadenza + ":0" + CStr(dt_scadenza.Minute)
                 Else
-                    scadenza = scadenza + ":" + CStr(System.DateTime.Now.AddDays(giorni_val).Minute)
+                    scadenza = scadenza + ":" + CStr(dt_scadenza.Minute)
                 End If
-                If System.DateTime.Now.Second <= 9 Then
-                    scadenza = scadenza + ":0" + CStr(System.DateTime.Now.AddDays(giorni_val).Second)
+                If dt_scadenza.Second <= 9 Then
+                    scadenza = scadenza + ":0" + CStr(dt_scadenza.Second)
                 Else
-                    scadenza = scadenza + ":" + CStr(System.DateTime.Now.AddDays(giorni_val).Second)
+                    scadenza = scadenza + ":" + CStr(dt_scadenza.Second)
                 End If
 
 
@@ -528,6 +535,7 @@ salta_update:
                     cmd.ExecuteNonQuery()
                 End If
 
+                trans.Commit()
                 conn.Close()
 
 
@@ -539,6 +547,14 @@ salta_update:
             ' Any exception ends here. The function then returns False, so the caller does not
             ' record the sale.
             MsgBox("Impossibile connettersi al server hotspot", MsgBoxStyle.Critical)
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
+            If trans IsNot Nothing Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
+            conn.Close()
 
 
         End Try
@@ -590,7 +606,7 @@ salta_update:
                 cl_debug.scrivi(Application.StartupPath + "\debug_wif.txt")
                 Exit While
             Catch ex As Exception
-
+                Throw
             End Try
         End While
 
@@ -755,7 +771,7 @@ salta_update:
     End Sub
 
     Private Sub Btn_Annulla_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Annulla.Click
-        mody = True
+        mody = False
         Me.Close()
     End Sub
 
