@@ -21,13 +21,19 @@ Public Class Fr_Postazioni_Impo
 
         Dim va_add As Boolean = False
         ' Flags are built only on the first load, all "Sì". Later reloads reuse the stored flags
-        ' by id, so a station added afterwards gets no third column.
+        ' by id, and a station added afterwards starts at "Sì".
         If pos_cli_id.Count = 0 Then va_add = True
+        Dim new_id As New ArrayList
+        Dim new_stato As New ArrayList
 
         Dim db_conn As New OleDbConnection(Fr_Home.var.Db_Conn)
         db_conn.Open()
         Dim ds As New DataSet
-        sub_db.Ricerca(Fr_Home.var.Db_Conn, ds, "SELECT * FROM db_postazioni ORDER BY client_nome", db_conn)
+        Try
+            sub_db.Ricerca(Fr_Home.var.Db_Conn, ds, "SELECT * FROM db_postazioni ORDER BY client_nome", db_conn)
+        Finally
+            db_conn.Close()
+        End Try
 
 
         Dim ora_avvio, ora_fine As String
@@ -59,17 +65,26 @@ Public Class Fr_Postazioni_Impo
                 pos_cli_id.Add(lvwitem.Tag)
                 pos_cli_stato.Add("Sì")
             Else
+                Dim stato As String = "Sì"
                 For i2 As Integer = 0 To pos_cli_id.Count - 1
                     If Int(lvwitem.Tag) = Int(pos_cli_id.Item(i2)) Then
-                        lvwitem.SubItems.Add(pos_cli_stato.Item(i2))
+                        stato = pos_cli_stato.Item(i2)
                     End If
                 Next
+                lvwitem.SubItems.Add(stato)
+                new_id.Add(lvwitem.Tag)
+                new_stato.Add(stato)
             End If
 
             ListView1.Items.Add(lvwitem)
             lvwitem = Nothing
 
         Next
+
+        If va_add = False Then
+            pos_cli_id = new_id
+            pos_cli_stato = new_stato
+        End If
 
 
     End Sub
@@ -99,7 +114,7 @@ Public Class Fr_Postazioni_Impo
         For i As Integer = 0 To Fr_Home.var.ArrPos.Count - 1
             ' Flags are read by ArrPos position, so both lists must order stations the same way.
             If pos_cli_stato.Item(i) = "Sì" Then
-                If Fr_Home.var.ArrPos(i).Stato_Connessione <> inav_postazione.StatoConn_Enum.Chiusura Or Fr_Home.var.ArrPos(i).Stato_Connessione <> inav_postazione.StatoConn_Enum.Disconnesso Or Fr_Home.var.ArrPos(i).Stato_Connessione < 1 Then
+                If (Fr_Home.var.ArrPos(i).Stato_Connessione <> inav_postazione.StatoConn_Enum.Chiusura AndAlso Fr_Home.var.ArrPos(i).Stato_Connessione <> inav_postazione.StatoConn_Enum.Disconnesso) Or Fr_Home.var.ArrPos(i).Stato_Connessione < 1 Then
                     Fr_Home.var.ArrPos(i).Invia_Dati(352, "")
                 End If
             End If
