@@ -46,31 +46,31 @@ Public Class Fr_Rec_Abbonamenti_Rinnova
             Select Case dbTar.Tariffa_Intervallo
                 Case 1
                     Data_1.Value = Now
-                    Data_2.Value = Now
+                    Data_2.Value = Data_1.Value
                 Case 7
                     Data_1.Value = Now
-                    Data_2.Value = DateAdd(DateInterval.Day, 6, Now)
+                    Data_2.Value = DateAdd(DateInterval.Day, 6, Data_1.Value)
                 Case 30
                     Data_1.Value = Now
                     ' The period ends the day before the same date N months later, so the start
                     ' day counts, e.g. 15 Mar plus one month is 15 Apr, giving 14 Apr. From 31 Jan
                     ' the month step lands on the last day of February, then moves back one day.
-                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, Now))
+                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, Data_1.Value))
                 Case 60
                     Data_1.Value = Now
-                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 2, Now))
+                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 2, Data_1.Value))
                 Case 90
                     Data_1.Value = Now
-                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 3, Now))
+                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 3, Data_1.Value))
                 Case 120
                     Data_1.Value = Now
-                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 4, Now))
+                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 4, Data_1.Value))
                 Case 180
                     Data_1.Value = Now
-                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 6, Now))
+                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 6, Data_1.Value))
                 Case 365
                     Data_1.Value = Now
-                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 12, Now))
+                    Data_2.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 12, Data_1.Value))
             End Select
             ' The plan price is held in cents and split into whole units and a two-digit cents
             ' part, e.g. 1250 shows as "12" and "50".
