@@ -550,7 +550,7 @@ Public Class Fr_Rec_Abbonamento
         Tar.Tariffa_Tipo = 3
 
         ' Int truncates the hundredths, e.g. "12.345" becomes 1234.
-        Tar.Tariffa_Prezzo = Int(0 + CType(Me.T_Prezzo.Text, Double) * 100)
+        Tar.Tariffa_Prezzo = Int(0 + CType(Me.T_Prezzo.Text, Decimal) * 100)
 
         'scatto 
         Tar.Tariffa_Scatto = 0
@@ -707,7 +707,7 @@ Public Class Fr_Rec_Abbonamento
         Tar.OnOff = 1
 
         'extra ore
-        If Me.T_Extra_Ore.Text = "" Then
+        If Not IsNumeric(Me.T_Extra_Ore.Text) Then
             Tar.Ex_Tempo = 0
         Else
             Tar.Ex_Tempo = CInt(Me.T_Extra_Ore.Text)
