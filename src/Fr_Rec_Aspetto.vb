@@ -307,6 +307,7 @@ Public Class Fr_Rec_Aspetto
         Fr.Icon = FrHome.Icon
         Fr.client = client
         Fr.ShowDialog()
+        Fr.Dispose()
         Fr = Nothing
     End Sub
 #End Region
@@ -548,6 +549,7 @@ Public Class Fr_Rec_Aspetto
         ' The label is updated only when the image dialog reports a change, so cancelling keeps
         ' the current image.
         If frm.mody = True Then L_Logo.Text = frm.L_Img.Text
+        frm.Dispose()
     End Sub
     Private Sub Btn_Sfondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Sfondo.Click
         Dim frm As New Fr_Img
@@ -555,6 +557,7 @@ Public Class Fr_Rec_Aspetto
         frm.L_Img.Text = L_Sfondo.Text
         frm.ShowDialog()
         If frm.mody = True Then L_Sfondo.Text = frm.L_Img.Text
+        frm.Dispose()
     End Sub
     Private Sub Btn_Desktop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Desktop.Click
         Dim frm As New Fr_Img
@@ -562,6 +565,7 @@ Public Class Fr_Rec_Aspetto
         frm.L_Img.Text = L_Desktop.Text
         frm.ShowDialog()
         If frm.mody = True Then L_Desktop.Text = frm.L_Img.Text
+        frm.Dispose()
     End Sub
 
     Private Sub L_Logo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles L_Logo.Click
@@ -594,16 +598,20 @@ Public Class Fr_Rec_Aspetto
             Dim img As Image
 
             img = bmp.GetThumbnailImage(Int(bmp.Width / perc), Int(bmp.Height / perc), Nothing, System.IntPtr.Zero)
+            bmp.Dispose()
+            streamOut1.Dispose()
 
             Pic_Logo.Size = New System.Drawing.Size(Int(img.Width), Int(img.Height))
             ' This centres the preview horizontally. For a 65-wide image, x = 5 + Int((140 - 65 -
             ' 10) / 2) = 37.
             Pic_Logo.Location = New Point((5 + Int((Pan_Logo.Width - img.Width - 10) / 2)), 25)
 
+            If Pic_Logo.Image IsNot Nothing Then Pic_Logo.Image.Dispose()
             Pic_Logo.Image = img
             Pic_Logo.Visible = True
 
         Else
+            If Pic_Logo.Image IsNot Nothing Then Pic_Logo.Image.Dispose()
             Pic_Logo.Image = Nothing
             Pic_Logo.Visible = False
         End If
@@ -635,14 +643,18 @@ Public Class Fr_Rec_Aspetto
             Dim img As Image
 
             img = bmp.GetThumbnailImage(Int(bmp.Width / perc), Int(bmp.Height / perc), Nothing, System.IntPtr.Zero)
+            bmp.Dispose()
+            streamOut1.Dispose()
 
             Pic_Sfondo.Size = New System.Drawing.Size(Int(img.Width), Int(img.Height))
             Pic_Sfondo.Location = New Point((5 + Int((Pan_Sfondo.Width - img.Width - 10) / 2)), 25)
 
+            If Pic_Sfondo.Image IsNot Nothing Then Pic_Sfondo.Image.Dispose()
             Pic_Sfondo.Image = img
             Pic_Sfondo.Visible = True
 
         Else
+            If Pic_Sfondo.Image IsNot Nothing Then Pic_Sfondo.Image.Dispose()
             Pic_Sfondo.Image = Nothing
             Pic_Sfondo.Visible = False
         End If
@@ -673,14 +685,18 @@ Public Class Fr_Rec_Aspetto
             Dim img As Image
 
             img = bmp.GetThumbnailImage(Int(bmp.Width / perc), Int(bmp.Height / perc), Nothing, System.IntPtr.Zero)
+            bmp.Dispose()
+            streamOut1.Dispose()
 
             Pic_Desktop.Size = New System.Drawing.Size(Int(img.Width), Int(img.Height))
             Pic_Desktop.Location = New Point((5 + Int((Pan_Desktop.Width - img.Width - 10) / 2)), 25)
 
+            If Pic_Desktop.Image IsNot Nothing Then Pic_Desktop.Image.Dispose()
             Pic_Desktop.Image = img
             Pic_Desktop.Visible = True
 
         Else
+            If Pic_Desktop.Image IsNot Nothing Then Pic_Desktop.Image.Dispose()
             Pic_Desktop.Image = Nothing
             Pic_Desktop.Visible = False
         End If
