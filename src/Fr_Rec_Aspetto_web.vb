@@ -104,6 +104,7 @@ Public Class Fr_Rec_Aspetto_web
             Dim Rec As New db_wallet_garden
             Dim Rec_DataSet As New DataSet
             sub_db.Ricerca(fr_home.var.Db_Conn, Rec_DataSet, "DELETE * FROM db_wallet_garden WHERE id=" & id_ch, MyConn)
+            MyConn.Close()
             MsgBox("Il sito è stato cancellato con successo!", MsgBoxStyle.Information)
         End If
 
@@ -126,7 +127,7 @@ Public Class Fr_Rec_Aspetto_web
         Try
 
 
-            Dim MyConn As New System.Data.OleDb.OleDbConnection(fr_home.var.Db_Conn)
+            Using MyConn As New System.Data.OleDb.OleDbConnection(fr_home.var.Db_Conn)
             MyConn.Open()
 
             Dim Rec As New db_wallet_garden
@@ -141,6 +142,7 @@ Public Class Fr_Rec_Aspetto_web
                 t_url.Text = Rec_DataSet.Tables(0).Rows(i).Item("indirizzo_web")
                 id_ch = Lista.SelectedItems(0).Tag
             Next
+            End Using
 
 
         Catch ex As Exception

@@ -9,6 +9,7 @@ Imports System.Text.RegularExpressions
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
+        Implements IDisposable
         Public Property ConnectionString As String
         Friend Sq As SqliteConnection
         Friend ReadOnly Readers As New List(Of OleDbDataReader)
@@ -47,6 +48,10 @@ Namespace Global.System.Data.OleDb
                 r.Close()
             Next
             If Sq IsNot Nothing Then Sq.Close() : Sq = Nothing
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
         End Sub
     End Class
 
