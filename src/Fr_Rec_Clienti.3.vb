@@ -106,6 +106,7 @@ Partial Public Class Fr_Rec_Clienti
 
         conn = New OleDbConnection(FrHome.var.Db_Conn)
         conn.Open()
+        Try
 
         gruppi = New db_flash_gruppi()
         d_set = New DataSet()
@@ -123,8 +124,10 @@ Partial Public Class Fr_Rec_Clienti
 
         d_set = Nothing
 
+        Finally
         conn.Close()
         conn = Nothing
+        End Try
 
         If f Then
             Co_Filtri.Text = nome
@@ -147,6 +150,7 @@ Partial Public Class Fr_Rec_Clienti
         Dim i As Integer
 
         conn.Open()
+        Try
 
         gruppi = New db_flash_gruppi()
         d_set = New DataSet()
@@ -164,8 +168,10 @@ Partial Public Class Fr_Rec_Clienti
 
         d_set = Nothing
 
+        Finally
         conn.Close()
         conn = Nothing
+        End Try
 
     End Function
 
