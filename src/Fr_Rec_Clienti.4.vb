@@ -16,6 +16,8 @@ Partial Public Class Fr_Rec_Clienti
 
             Dim myconn As New OleDbConnection(FrHome.var.Db_Conn)
             myconn.Open()
+            Dim tmpFiltro As String = ""
+            Try
 
             Dim myRec As New db_anagrafiche(FrHome.var.Db_Conn, idrec, myconn)
 
@@ -237,7 +239,7 @@ Partial Public Class Fr_Rec_Clienti
             t_id_nas.Text = myRec.Id_nas
             ' Filtro_flash is copied before myRec is released and the connection closed, because
             ' gruppo_load runs after both.
-            Dim tmpFiltro As String = myRec.Filtro_flash
+            tmpFiltro = myRec.Filtro_flash
 
             ' This runs after the smart-card block, so for CRS customers it overrides the
             ' visibility set there and shows L_Crs instead.
@@ -249,7 +251,9 @@ Partial Public Class Fr_Rec_Clienti
             End If
 
             myRec = Nothing
-            myconn.Close()
+            Finally
+                myconn.Close()
+            End Try
 
             gruppo_load(tmpFiltro)
         Else ' NEW
