@@ -54,7 +54,7 @@ Partial Public Class Fr_Rec_Clienti
 
         If Mid(FrHome.opz.Clienti_Obb, 3, 1) = "1" Then
             If (Radio_Sesso_M.Checked = False And Radio_Sesso_F.Checked = False) Then
-                MessageBox.Show("Il campo " & UCase(L_Nome.Text.Trim) & " è obbligatorio", "errore salvataggio cliente", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("Il campo " & UCase(L_Sesso.Text.Trim) & " è obbligatorio", "errore salvataggio cliente", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Record_Check = False
                 Exit Function
             End If
@@ -211,14 +211,14 @@ Partial Public Class Fr_Rec_Clienti
             End If
         End If
         If Mid(FrHome.opz.Clienti_Obb, 22, 1) = "1" Then
-            If T_Uid.Text = "" Then
+            If T_Uid.Text.Trim = "" Then
                 MessageBox.Show("Il campo " & UCase(L_Log_UserId.Text.Trim) & " è obbligatorio", "errore salvataggio cliente", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 T_Uid.Focus()
                 Record_Check = False
                 Exit Function
 
             End If
-            If T_Pwd.Text = "" Then
+            If T_Pwd.Text.Trim = "" Then
                 MessageBox.Show("Il campo " & UCase(L_Log_Password.Text.Trim) & " è obbligatorio", "errore salvataggio cliente", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 T_Pwd.Focus()
                 Record_Check = False
@@ -228,11 +228,11 @@ Partial Public Class Fr_Rec_Clienti
 
         ' This runs whatever the mandatory flags say: any non-empty user id must be unique among
         ' customers.
-        If T_Uid.Text > "" Then
+        If T_Uid.Text.Trim > "" Then
             ' The id <> idrec condition leaves out the record being edited, so re-saving a
             ' customer with its own login does not count as a duplicate. Single quotes are doubled
             ' so the user id stays inside the SQL literal.
-            If Rec_Num(FrHome.[Var].Db_Conn, "db_anagrafiche", "WHERE Login_Uid = '" & Replace(T_Uid.Text, "'", "''") & "' AND id <> " & idrec, Nothing) > 0 Then
+            If Rec_Num(FrHome.[Var].Db_Conn, "db_anagrafiche", "WHERE Login_Uid = '" & Replace(T_Uid.Text.Trim, "'", "''") & "' AND id <> " & idrec, Nothing) > 0 Then
                 MessageBox.Show("Il campo " & UCase(L_Log_UserId.Text.Trim) & " è già in uso per un'altro cliente", "errore salvataggio cliente", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 T_Uid.Focus()
                 Record_Check = False
@@ -266,6 +266,7 @@ Partial Public Class Fr_Rec_Clienti
             ' The "cli_new" movement is written only for new customers, never on edits.
             Record_Mov(cli)
         End If
+        cmd.Close()
 
         Dim sc As New db_smartcard
         ' The smartcard row is the one whose user_tipo equals the customer id. It receives the
