@@ -246,7 +246,13 @@ Partial Public Class Fr_Rec_Clienti
         ' CloseConnection makes closing the reader also close DBImc.
         Dim DBImr As OleDbDataReader = DBImm.ExecuteReader(CommandBehavior.CloseConnection)
         Dim Px As Integer = 0
+        Dim oldCtrls(Pan_Galleria.Controls.Count - 1) As Control
+        Pan_Galleria.Controls.CopyTo(oldCtrls, 0)
         Pan_Galleria.Controls.Clear()
+        For Each c As Control In oldCtrls
+            If TypeOf c Is PictureBox AndAlso CType(c, PictureBox).Image IsNot Nothing Then CType(c, PictureBox).Image.Dispose()
+            c.Dispose()
+        Next
         Do While DBImr.Read()
             ' Image files are named after the db_img id padded to six digits, so id 42 becomes
             ' 000042.png. Rows whose file is missing are skipped.
@@ -303,6 +309,8 @@ Partial Public Class Fr_Rec_Clienti
                     System.IO.File.Delete(Application.StartupPath & "\immagini\" & Format(sender.tag, "000000") & ".png")
                 End If
                 load_Immagini()
+            Else
+                img.Dispose()
             End If
         End If
     End Sub
