@@ -8,10 +8,10 @@ Partial Public Class Fr_Rec_Clienti
     '###############################################################################
     Private Sub T_DataNascita_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T_DataNascita.ValueChanged
         Dim gruppo As Integer
-        ' DateDiff by year counts calendar years crossed, not full years lived. A birth date in
-        ' late December already gives 1 on the next first of January, so the category can change
-        ' early.
+        ' DateDiff by year counts calendar years crossed, not full years lived, so one year is
+        ' taken off while this year's birthday has not yet been reached.
         gruppo = DateDiff(DateInterval.Year, T_DataNascita.Value, Now)
+        If T_DataNascita.Value.Date.AddYears(gruppo) > Now.Date Then gruppo -= 1
         Co_Filtri.Text = gruppo_nome(gruppo)
     End Sub
 
@@ -29,5 +29,6 @@ Partial Public Class Fr_Rec_Clienti
         If nome_genitore > "" Then
             T_Note_2.Text = frFind.genitore
         End If
+        frFind.Dispose()
     End Sub
 End Class
