@@ -64,6 +64,7 @@ Public Class Fr_Rec_Gruppi
 
             lista.Items.Add(ds.Tables(0).Rows(riga).Item("client_nome"), flag_select)
         Next riga
+        db.Close()
     End Sub
 
     Private Sub Btn_Annulla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Annulla.Click
