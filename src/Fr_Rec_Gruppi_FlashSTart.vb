@@ -15,7 +15,7 @@ Public Class Fr_Rec_Gruppi_FlashSTart
 
     End Sub
     Public Sub gruppo_salva()
-        Dim conn2 As New OleDbConnection(Fr_Home.var.Db_Conn)
+        Using conn2 As New OleDbConnection(Fr_Home.var.Db_Conn)
         conn2.Open()
         Dim rs2 As New db_flash_gruppi
         Dim dsData2 As New DataSet
@@ -37,6 +37,7 @@ Public Class Fr_Rec_Gruppi_FlashSTart
         End If
 
         conn2.Close()
+        End Using
     End Sub
     Public Sub gruppo_load()
         Dim conn2 As New OleDbConnection(Fr_Home.var.Db_Conn)
@@ -68,6 +69,7 @@ Public Class Fr_Rec_Gruppi_FlashSTart
             Dim rs2 As New db_flash_gruppi
             Dim dsData2 As New DataSet
             sub_db.Ricerca(Fr_Home.var.Db_Conn, dsData2, "DELETE * FROM db_flash_gruppi WHERE id=" & id_ch, conn2)
+            conn2.Close()
             MsgBox("Il gruppo è stato cancellato con successo!", MsgBoxStyle.Information)
         End If
 
@@ -79,7 +81,7 @@ Public Class Fr_Rec_Gruppi_FlashSTart
     Public id_ch As Integer
     Private Sub Lista_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lista.SelectedIndexChanged
         Try
-            Dim conn2 As New OleDbConnection(Fr_Home.var.Db_Conn)
+            Using conn2 As New OleDbConnection(Fr_Home.var.Db_Conn)
             conn2.Open()
             Dim rs2 As New db_flash_gruppi
             Dim dsData2 As New DataSet
@@ -98,6 +100,7 @@ Public Class Fr_Rec_Gruppi_FlashSTart
                 t_Eta_fini.Text = dsData2.Tables(0).Rows(i)("eta_fini")
                 id_ch = CInt(Lista.SelectedItems(0).Tag)
             Next
+            End Using
 
         Catch ex As Exception
 
@@ -142,10 +145,10 @@ Public Class Fr_Rec_Gruppi_FlashSTart
 
         Else
 
-            If e.KeyCode = Keys.Back Then
+            If e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.End Then
             Else
 
-                e.Handled = 0
+                e.SuppressKeyPress = True
 
             End If
         End If
@@ -163,10 +166,10 @@ Public Class Fr_Rec_Gruppi_FlashSTart
 
         Else
 
-            If e.KeyCode = Keys.Back Then
+            If e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.End Then
             Else
 
-                e.Handled = 0
+                e.SuppressKeyPress = True
 
             End If
         End If
