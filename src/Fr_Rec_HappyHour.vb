@@ -33,6 +33,7 @@ Public Class Fr_Rec_HappyHour
         '--
         ct = New OleDb.OleDbConnection(frhome.var.Db_Conn)
         ct.Open()
+        Try
         cmd = New OleDb.OleDbCommand("SELECT * FROM db_tariffe WHERE tariffa_tipo = 1 ORDER BY nome", ct)
         rec = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Check_Tariffe.Items.Clear()
@@ -51,7 +52,10 @@ Public Class Fr_Rec_HappyHour
 
             End If
         Loop
-        ct.Close()
+        Finally
+            If rec IsNot Nothing Then rec.Close()
+            ct.Close()
+        End Try
     End Sub
     Private Sub Load_Record()
         If idrec > 0 Then
