@@ -50,12 +50,15 @@ Public Class Fr_Rec_Prepagate_Del
         Cursor = Cursors.WaitCursor
         Li_Result.Items.Clear()
         Dim DbConn As New OleDbConnection(FrHome.var.Db_Conn)
+        Dim DbConn2 As OleDbConnection = Nothing
+        Dim ReadDati As OleDbDataReader = Nothing
+        Try
         DbConn.Open()
         Dim DbCmd As New OleDbCommand("SELECT * FROM db_prepagate_vendita " & DbFiltro & " ORDER BY serie", DbConn)
-        Dim ReadDati As OleDbDataReader = DbCmd.ExecuteReader(CommandBehavior.SingleResult)
+        ReadDati = DbCmd.ExecuteReader(CommandBehavior.SingleResult)
         ' A second connection is needed because DbConn is held by the open reader while each row
         ' triggers further lookups.
-        Dim DbConn2 As New OleDbConnection(FrHome.var.Db_Conn)
+        DbConn2 = New OleDbConnection(FrHome.var.Db_Conn)
         DbConn2.Open()
         Do While ReadDati.Read()
             ' Rows from other chains or branches are read from the database but never listed.
@@ -88,10 +91,12 @@ Public Class Fr_Rec_Prepagate_Del
                 End If
             End If
         Loop
-        ReadDati.Close()
+        Finally
+        If ReadDati IsNot Nothing Then ReadDati.Close()
         DbConn.Close()
-        DbConn2.Close()
+        If DbConn2 IsNot Nothing Then DbConn2.Close()
         Cursor = Cursors.Default
+        End Try
     End Sub
     '***************************************************************************************************
     ' RECORD: Pulsante OK
