@@ -31,12 +31,12 @@ Public Class Fr_Rec_Scommesse
             End If
         Else
             ' No option row exists yet, so the module starts off and a "NO" row is stored.
-            Radio_No.Checked = True
-            Radio_Si.Checked = False
             myRec = New db_option
             myRec.Titolo = "scommesse"
             myRec.Valore = "NO"
             myRec.Rec_Add(frhome.var.Db_Conn, False, Conn)
+            Radio_No.Checked = True
+            Radio_Si.Checked = False
         End If
         Conn.Close()
 
@@ -88,6 +88,7 @@ Public Class Fr_Rec_Scommesse
     Sub Rec_Find()
 
         'Avvia Thread per la ricerca
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ThreadFind = New Thread(AddressOf Find)
         ThreadFind.Start()
 
@@ -100,10 +101,14 @@ Public Class Fr_Rec_Scommesse
     Sub Find()
         'Ricerca i record nel db
         Dim Conn As OleDbConnection = New OleDbConnection(frhome.var.Db_Conn)
-        Conn.Open()
         Dim ds As New DataSet
         Dim i As Integer
-        sub_db.Ricerca(frhome.var.Db_Conn, ds, "SELECT * FROM db_scommesse ORDER BY nome ", Conn)
+        Try
+            Conn.Open()
+            sub_db.Ricerca(frhome.var.Db_Conn, ds, "SELECT * FROM db_scommesse ORDER BY nome ", Conn)
+        Finally
+            Conn.Close()
+        End Try
 
         Li_Scommesse.Items.Clear()
 
@@ -118,7 +123,6 @@ Public Class Fr_Rec_Scommesse
             Li_Scommesse.Items.Add(item)
         Next
 
-        Conn.Close()
         ' After the list is rebuilt, the home form reloads its betting sites.
         frhome.load_Scommesse()
 
