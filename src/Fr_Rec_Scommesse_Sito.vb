@@ -25,7 +25,8 @@ Public Class Fr_Rec_Scommesse_Sito
         load_Lingua()
 
         ' Load_Liste must run first. Load_Record picks entries by position, so item order fixes
-        ' the meaning of each index: POST=0, GET=1, and Input=0, Image=1, Form=2, Redirect=3.
+        ' the meaning of each index: POST=0, GET=1, and Input=0, Image=1, Form=2, then Javascript=3
+        ' for login, or Redirect=3 and Javascript=4 for logout.
         Load_Liste()
         Load_Record()
 
@@ -49,6 +50,7 @@ Public Class Fr_Rec_Scommesse_Sito
         Co_Login_Btn.Items.Add("Input")
         Co_Login_Btn.Items.Add("Image")
         Co_Login_Btn.Items.Add("Form")
+        Co_Login_Btn.Items.Add("Javascript")
         Co_Login_Btn.SelectedIndex = 0
 
         Co_Logout_Azione.Items.Clear()
@@ -61,6 +63,7 @@ Public Class Fr_Rec_Scommesse_Sito
         Co_Logout_Btn.Items.Add("Image")
         Co_Logout_Btn.Items.Add("Form")
         Co_Logout_Btn.Items.Add("Redirect")
+        Co_Logout_Btn.Items.Add("Javascript")
         Co_Logout_Btn.SelectedIndex = 0
 
     End Sub
@@ -131,7 +134,7 @@ Public Class Fr_Rec_Scommesse_Sito
                 Case "redirect"
                     Co_Logout_Btn.SelectedIndex = 3
                 Case "javascript"
-                    Co_Login_Btn.SelectedIndex = 4
+                    Co_Logout_Btn.SelectedIndex = 4
                 Case Else
                     Co_Logout_Btn.SelectedIndex = 0
             End Select
@@ -229,6 +232,7 @@ Public Class Fr_Rec_Scommesse_Sito
         ' This one connection is opened here and shared by the read and write calls below.
         Dim tmp_conn As New OleDbConnection(FrHome.Var.Db_Conn)
         tmp_conn.Open()
+        Try
         If idrec > 0 Then
             Bet = New db_scommesse(FrHome.Var.Db_Conn, idrec, tmp_conn)
             'modifica
@@ -243,7 +247,9 @@ Public Class Fr_Rec_Scommesse_Sito
             idrec = Bet.Rec_Add(FrHome.Var.Db_Conn, True, tmp_conn)
         End If
         Bet = Nothing
-        tmp_conn.Close()
+        Finally
+            tmp_conn.Close()
+        End Try
     End Sub
 
     ''' <summary>
