@@ -271,51 +271,51 @@ Public Class Fr_Rec_Servizi
         ' that way only under a culture that uses a comma. Input that does not parse is saved as 0
         ' rather than raising.
         If IsNumeric(T_A3Bn_1.Text & "," & T_A3Bn_2.Text) = True Then
-            ' & binds looser than +, so the whole joined text is what gets converted into Riga.
+            ' The whole joined text is what gets converted into Riga.
             ' For example, "1" and "50" give 1,50, which becomes 150 hundredths.
-            Riga = 0.0 + CDbl(T_A3Bn_1.Text) & "," & T_A3Bn_2.Text
+            Riga = 0.0 + CDbl(T_A3Bn_1.Text & "," & T_A3Bn_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "a3b" & vbTab & Riga & vbTab
         Else
             Ser.Descrizione &= "a3b" & vbTab & 0 & vbTab
         End If
         If IsNumeric(T_A3C_1.Text & "," & T_A3C_2.Text) = True Then
-            Riga = 0.0 + CDbl(T_A3C_1.Text) & "," & T_A3C_2.Text
+            Riga = 0.0 + CDbl(T_A3C_1.Text & "," & T_A3C_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "a3c" & vbTab & Riga & vbTab
         Else
             Ser.Descrizione &= "a3c" & vbTab & 0 & vbTab
         End If
         If IsNumeric(T_A4Bn_1.Text & "," & T_A4Bn_2.Text) = True Then
-            Riga = 0.0 + CDbl(T_A4Bn_1.Text) & "," & T_A4Bn_2.Text
+            Riga = 0.0 + CDbl(T_A4Bn_1.Text & "," & T_A4Bn_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "a4b" & vbTab & Riga & vbTab
         Else
             Ser.Descrizione &= "a4b" & vbTab & 0 & vbTab
         End If
         If IsNumeric(T_A4C_1.Text & "," & T_A4C_2.Text) = True Then
-            Riga = 0.0 + CDbl(T_A4C_1.Text) & "," & T_A4C_2.Text
+            Riga = 0.0 + CDbl(T_A4C_1.Text & "," & T_A4C_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "a4c" & vbTab & Riga & vbTab
         Else
             Ser.Descrizione &= "a4c" & vbTab & 0 & vbTab
         End If
         If IsNumeric(T_A5Bn_1.Text & "," & T_A5Bn_2.Text) = True Then
-            Riga = 0.0 + CDbl(T_A5Bn_1.Text) & "," & T_A5Bn_2.Text
+            Riga = 0.0 + CDbl(T_A5Bn_1.Text & "," & T_A5Bn_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "a5b" & vbTab & Riga & vbTab
         Else
             Ser.Descrizione &= "a5b" & vbTab & 0 & vbTab
         End If
         If IsNumeric(T_A5C_1.Text & "," & T_A5C_2.Text) = True Then
-            Riga = 0.0 + CDbl(T_A5C_1.Text) & "," & T_A5C_2.Text
+            Riga = 0.0 + CDbl(T_A5C_1.Text & "," & T_A5C_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "a5c" & vbTab & Riga & vbTab
         Else
             Ser.Descrizione &= "a5c" & vbTab & 0 & vbTab
         End If
         If IsNumeric(T_Ax_1.Text & "," & T_Ax_2.Text) = True Then
-            Riga = 0.0 + CDbl(T_Ax_1.Text) & "," & T_Ax_2.Text
+            Riga = 0.0 + CDbl(T_Ax_1.Text & "," & T_Ax_2.Text)
             Riga = Int(Riga * 100)
             Ser.Descrizione &= "ax" & vbTab & Riga & vbTab
         Else
