@@ -10,11 +10,11 @@ Public Class Fr_Rec_SmartCard
         ' With no idsc, the fields keep their designer defaults "0" and "00".
         If Me.idsc > 0 Then
             Dim objrecord As New db_smartcard(FrHome.Var.Db_Conn, Me.idsc, Nothing)
-            If objrecord.Caparra > 0 Then
-                Me.T_Valuta1.Text = Int(objrecord.Caparra / 100)
+            If objrecord.Caparra <> 0 Then
+                Me.T_Valuta1.Text = Fix(objrecord.Caparra / 100)
                 ' Cents are what remains after removing the whole units, e.g. 1234 gives "12" and
                 ' "34".
-                Me.T_Valuta2.Text = Format(Int((objrecord.Caparra - ((0 + CDbl(Me.T_Valuta1.Text)) * 100))), "00")
+                Me.T_Valuta2.Text = Format(Math.Abs(Int((objrecord.Caparra - ((0 + CDbl(Me.T_Valuta1.Text)) * 100)))), "00")
             Else
                 Me.T_Valuta1.Text = "0"
                 Me.T_Valuta2.Text = "0"
