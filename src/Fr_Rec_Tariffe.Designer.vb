@@ -549,7 +549,7 @@ Partial Class Fr_Rec_Tariffe
         Me.Check_Prepagate.CheckOnClick = True
         Me.Check_Prepagate.Location = New System.Drawing.Point(5, 25)
         Me.Check_Prepagate.Name = "Check_Prepagate"
-        Me.Check_Prepagate.Size = New System.Drawing.Size(640, 119)
+        Me.Check_Prepagate.Size = New System.Drawing.Size(475, 119)
         Me.Check_Prepagate.TabIndex = 61
         '
         'Fr_Rec_Tariffe
