@@ -386,8 +386,8 @@ Public Class Fr_Rec_Tariffe
         Tar.Nome = T_NomeTariffa.Text.Trim() 'varchar(50)      NOT NULL,
         Tar.Tariffa_Tipo = 1 'int(6)          NOT NULL
         ' Converted to hundredths, and Int drops any fraction. For example, 1.50 becomes 150.
-        Tar.Tariffa_Prezzo = Int(CDbl(T_Prezzo.Text) * 100)
-        Tar.Tariffa_Scatto = Int(CDbl(T_Scatto.Text) * 100)
+        Tar.Tariffa_Prezzo = Int(CDec(T_Prezzo.Text) * 100)
+        Tar.Tariffa_Scatto = Int(CDec(T_Scatto.Text) * 100)
         Tar.Tariffa_Intervallo = Co_Intervallo.SelectedIndex + 1
         Select Case Co_TempoMax.SelectedIndex
             Case 0 : Tar.Tariffa_TimeMax = 0
@@ -433,7 +433,7 @@ Public Class Fr_Rec_Tariffe
         If Check_Debito.Checked = True Then
             Tar.Extra = Tar.Extra & "«debito»"
             If T_Debito.Text.Trim > "" And IsNumeric(T_Debito.Text.Trim()) Then
-                Tar.Extra = Tar.Extra & "«debito:" & Int(CDbl(T_Debito.Text.Trim) * 100) & "»"
+                Tar.Extra = Tar.Extra & "«debito:" & CLng(Int(CDec(T_Debito.Text.Trim) * 100)) & "»"
             Else
                 Tar.Extra = Tar.Extra & "«debito:0»"
             End If
