@@ -64,11 +64,12 @@ Partial Public Class Fr_Rec_Telefonia
 
         Dim MyLi As ListViewItem
         Dim Cmd As OleDbCommand
-        Dim Dr As OleDbDataReader
-        Dim Cn As OleDbConnection
+        Dim Dr As OleDbDataReader = Nothing
+        Dim Cn As OleDbConnection = Nothing
 
         Li_Result.Items.Clear()
 
+        Try
         Cn = New OleDbConnection(frhome.var.Db_Conn)
         Cn.Open()
         Cmd = New OleDbCommand("SELECT * FROM db_anagrafiche " & DbFiltro & " ORDER BY cognome, nome", Cn)
@@ -88,10 +89,12 @@ Partial Public Class Fr_Rec_Telefonia
 
             Li_Result.Items.Add(MyLi)
         End While
-        Dr.Close()
-        Cn.Close()
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            If Cn IsNot Nothing Then Cn.Close()
 
-        Me.Cursor = System.Windows.Forms.Cursors.Default
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+        End Try
     End Sub
 
     Private Function Rec_Check() As Boolean
