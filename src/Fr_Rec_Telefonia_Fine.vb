@@ -139,7 +139,7 @@ Public Class Fr_Rec_Telefonia_Fine
 
         If T_Importo_1.Text.Trim = "" _
         Or T_Importo_2.Text.Trim = "" _
-        Or IsNumeric(T_Importo_1.Text.Trim & "," & T_Importo_2.Text.Trim) > 0 Then
+        Or Not IsNumeric(T_Importo_1.Text.Trim & "," & T_Importo_2.Text.Trim) Then
             MessageBox.Show("Il campo IMPORTO SPESO è obbligatorio")
             T_Importo_1.Focus()
             Return False
