@@ -359,7 +359,7 @@ Partial Class Fr_Rec_User
         '
         'Check_Ser9
         '
-        Me.Check_Ser9.Location = New System.Drawing.Point(20, 260)
+        Me.Check_Ser9.Location = New System.Drawing.Point(20, 275)
         Me.Check_Ser9.Name = "Check_Ser9"
         Me.Check_Ser9.Size = New System.Drawing.Size(320, 15)
         Me.Check_Ser9.TabIndex = 39
