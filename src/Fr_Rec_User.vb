@@ -202,7 +202,7 @@ Partial Public Class Fr_Rec_User
             MessageBox.Show("Il campo PASSWORD è obbligatorio.", "Errore Inserimento", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             T_Pwd1.Focus()
             Return False
-        ElseIf idrec = 0 And T_Pwd1.Text.Trim <> T_Pwd2.Text.Trim Then
+        ElseIf T_Pwd1.Text.Trim <> T_Pwd2.Text.Trim Then
             MessageBox.Show("I campi PASSWORD non sonouguale.", "Errore Inserimento", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             T_Pwd1.Focus()
             Return False
