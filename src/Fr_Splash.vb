@@ -173,7 +173,7 @@ Public Class Fr_Splash
 
 
         Dim cont As Integer = 0
-        Do Until FrHome.var.webok1 = True And FrHome.var.webok1 = True
+        Do Until FrHome.var.webok1 = True Or FrHome.var.webok2 = True
             System.Threading.Thread.Sleep(1000)
             cont = cont + 1
             If cont = 10 Then
@@ -237,7 +237,7 @@ Public Class Fr_Splash
             FrHome.var.Db_Conn = "Provider=Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password='<DB_PASSWORD>'; Data Source=" & browse_path & "\db_velritec.mdb"
             FrHome.var.Db_Arc_Conn = "Provider=Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password='<DB_PASSWORD>'; Data Source=" & browse_path & "\db_velritec_arc.mdb"
 
-            FrHome.var.Db_hotSpot = "Provider=Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password='<DB_PASSWORD>'; Data Source=" & Application.StartupPath & "\db_hotspot.mdb"
+            FrHome.var.Db_hotSpot = "Provider=Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password='<DB_PASSWORD>'; Data Source=" & browse_path & "\db_hotspot.mdb"
             FrHome.var.Db_Stampe = "Provider=Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password='<DB_PASSWORD>'; Data Source=" & browse_path & "\db_stampe.mdb"
         End If
 
@@ -859,6 +859,12 @@ Public Class Fr_Splash
         Return nome_nas
     End Function
 
+    Private Sub taglia_liste(ByVal n As Integer, ByVal ParamArray liste() As ArrayList)
+        For Each l As ArrayList In liste
+            If l.Count > n Then l.RemoveRange(n, l.Count - n)
+        Next
+    End Sub
+
     Public Sub load_aggiornamento_registro_hsp(ByVal inf As Boolean, ByVal fr As Fr_Arc_prepagate_hsp)
         Dim Ri_AcctStartTime As ArrayList
         Dim Ri_AcctStopTime As ArrayList
@@ -895,7 +901,7 @@ Public Class Fr_Splash
             'recupero l'ultimo numero valido nel campo radacctid
             Dim Reg_wrk As New db_registro
             Dim conn_hsp As New OleDb.OleDbConnection(FrHome.var.Db_hotSpot)
-            Dim nt_RadAcctId As Single
+            Dim nt_RadAcctId As Long
 
             conn_hsp.Open()
             Reg_wrk.Rec_FindFirst(FrHome.var.Db_Conn, "ORDER BY RadAcctId desc;", conn_hsp)
@@ -928,7 +934,8 @@ Public Class Fr_Splash
             conn_mysq.Open()
 
             Dim mysql_command As New MySql.Data.MySqlClient.MySqlCommand(mysql_query_select, conn_mysq)
-            Dim mysqlDataReader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim mysqlDataReader As MySql.Data.MySqlClient.MySqlDataReader = Nothing
+            Try
             mysqlDataReader = mysql_command.ExecuteReader()
 
             Ri_AcctStartTime = New ArrayList
@@ -944,6 +951,7 @@ Public Class Fr_Splash
             fr.PBar.Value = 1
 
             Do While mysqlDataReader.Read()
+                Dim n_riga As Integer = Ri_RadAcctId.Count
                 Try
                     If mysqlDataReader.IsDBNull(0) = True Then
                         Ri_AcctStartTime.Add("Errore")
@@ -985,9 +993,11 @@ Public Class Fr_Splash
                     Ri_RadAcctId.Add(mysqlDataReader(6))
 
 
+                    If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1
                     fr.PBar.Value = fr.PBar.Value + 1
 
                 Catch ex As Exception
+                    taglia_liste(n_riga, Ri_AcctStartTime, Ri_AcctStopTime, Ri_AcctSessionTime, Ri_UserName, Ri_FramedIPAddress, Ri_nas_shortname, Ri_RadAcctId)
                     Ri_AcctStopTime.Add("c")
                     If mysqlDataReader.IsDBNull(0) = True Then
                         Ri_AcctStartTime.Add("Errore")
@@ -1022,6 +1032,7 @@ Public Class Fr_Splash
                     Ri_RadAcctId.Add(mysqlDataReader(6))
 
 
+                    If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1
                     fr.PBar.Value = fr.PBar.Value + 1
 
                 End Try
@@ -1036,7 +1047,7 @@ Public Class Fr_Splash
             Dim tel As String
             Dim luogonascita, datanascita As String
 
-            fr.PBar.Maximum = Ri_UserName.Count - 1
+            fr.PBar.Maximum = Ri_UserName.Count + 1
             fr.PBar.Value = 1
             For j As Integer = 0 To Ri_UserName.Count - 1
                 Dim an As Integer = -1
@@ -1152,7 +1163,7 @@ Public Class Fr_Splash
             Next
             conn_mysq.Open()
 
-            fr.PBar.Maximum = Ri_RadAcctId.Count - 1
+            fr.PBar.Maximum = Ri_RadAcctId.Count + 1
             fr.PBar.Value = 1
             For j As Integer = 0 To Ri_RadAcctId.Count - 1
 
@@ -1183,6 +1194,10 @@ Public Class Fr_Splash
 
             conn_mysq.Close()
             conn_hsp_agg.Close()
+            Finally
+                If mysqlDataReader IsNot Nothing AndAlso Not mysqlDataReader.IsClosed Then mysqlDataReader.Close()
+                conn_mysq.Close()
+            End Try
 
 
             fr.pic.Visible = False
@@ -1221,7 +1236,7 @@ Public Class Fr_Splash
                 'recupero l'ultimo numero valido nel campo radacctid
                 Dim Reg_wrk As New db_registro
                 Dim conn_hsp As New OleDb.OleDbConnection(FrHome.var.Db_hotSpot)
-                Dim nt_RadAcctId As Single
+                Dim nt_RadAcctId As Long
 
                 conn_hsp.Open()
                 Reg_wrk.Rec_FindFirst(FrHome.var.Db_Conn, "ORDER BY RadAcctId desc;", conn_hsp)
@@ -1517,8 +1532,8 @@ Public Class Fr_Splash
             System.IO.Directory.CreateDirectory(FrHome.var.Db_Path & "\sessioni\" & Format(Now, "yy MM dd"))
         End If
 
-        If System.IO.File.Exists(Application.StartupPath & "\sessioni\LEGGIMI.TXT") = False Then
-            Dim fs As New System.IO.StreamWriter(Application.StartupPath & "\sessioni\LEGGIMI.TXT")
+        If System.IO.File.Exists(FrHome.var.Db_Path & "\sessioni\LEGGIMI.TXT") = False Then
+            Dim fs As New System.IO.StreamWriter(FrHome.var.Db_Path & "\sessioni\LEGGIMI.TXT")
             fs.WriteLine("CARETLLA SESSIONE")
             fs.WriteLine("")
             fs.WriteLine("Questa cartella contiene, suddivisi per giorni, i log di navigazione delle postazione gestite tramite VelriTec.")
