@@ -124,6 +124,7 @@ Public Class Fr_Statistiche
         Dim ds_tmp As DataSet
         Dim dc As New System.Data.OleDb.OleDbConnection(frhome.var.Db_Conn)
         dc.Open()
+        Try
         ds_tmp = New DataSet
         Ricerca(frhome.var.Db_Conn, ds_tmp, "SELECT * FROM db_mov " & wh_tmp, dc)
 
@@ -151,10 +152,8 @@ Public Class Fr_Statistiche
                     ' with the current culture, so a day-first locale is assumed.
                     data_nascita = (Mid(anagr.Nato_Data, 7, 2) & "/" & (Mid(anagr.Nato_Data, 5, 2)) & "/" & (Mid(anagr.Nato_Data, 1, 4)))
                     data_navigazione = (Mid(ds_tmp2.Tables(0).Rows(i)("dataorainizio"), 7, 2) & "/" & (Mid(ds_tmp2.Tables(0).Rows(i)("dataorainizio"), 5, 2)) & "/" & (Mid(ds_tmp2.Tables(0).Rows(i)("dataorainizio"), 1, 4)))
-                    ' DateDiff by year counts calendar-year boundaries crossed, not completed
-                    ' years. Someone born in the last month of one year and browsing in the first
-                    ' month of the next gets 1.
-                    diff_ore = DateDiff(DateInterval.Year, data_nascita, data_navigazione)
+                    ' The age is the number of completed years on the day of the session.
+                    diff_ore = anni_compiuti(data_nascita, data_navigazione)
 
 
                 End If
@@ -206,7 +205,7 @@ Public Class Fr_Statistiche
                         If anagr.Nato_Data > "" Then
                             data_nascita = (Mid(anagr.Nato_Data, 7, 2) & "/" & (Mid(anagr.Nato_Data, 5, 2)) & "/" & (Mid(anagr.Nato_Data, 1, 4)))
                             data_navigazione = (Mid(ds_tmp2.Tables(0).Rows(i)("dataorainizio"), 7, 2) & "/" & (Mid(ds_tmp2.Tables(0).Rows(i)("dataorainizio"), 5, 2)) & "/" & (Mid(ds_tmp2.Tables(0).Rows(i)("dataorainizio"), 1, 4)))
-                            diff_ore = DateDiff(DateInterval.Year, data_nascita, data_navigazione)
+                            diff_ore = anni_compiuti(data_nascita, data_navigazione)
                         End If
                     End If
                     lvi = New ListViewItem
@@ -233,7 +232,7 @@ Public Class Fr_Statistiche
                 If anagr.Nato_Data > "" Then
                     data_nascita = (Mid(anagr.Nato_Data, 7, 2) & "/" & (Mid(anagr.Nato_Data, 5, 2)) & "/" & (Mid(anagr.Nato_Data, 1, 4)))
                     data_navigazione = (Mid(ds_tmp.Tables(0).Rows(i)("dataorainizio"), 7, 2) & "/" & (Mid(ds_tmp.Tables(0).Rows(i)("dataorainizio"), 5, 2)) & "/" & (Mid(ds_tmp.Tables(0).Rows(i)("dataorainizio"), 1, 4)))
-                    diff_ore = DateDiff(DateInterval.Year, data_nascita, data_navigazione)
+                    diff_ore = anni_compiuti(data_nascita, data_navigazione)
                 End If
                 Select Case act
                     Case 0
@@ -278,7 +277,7 @@ Public Class Fr_Statistiche
                         If anagr.Nato_Data > "" Then
                             data_nascita = (Mid(anagr.Nato_Data, 7, 2) & "/" & (Mid(anagr.Nato_Data, 5, 2)) & "/" & (Mid(anagr.Nato_Data, 1, 4)))
                             data_navigazione = (Mid(ds_tmp.Tables(0).Rows(i)("dataorainizio"), 7, 2) & "/" & (Mid(ds_tmp.Tables(0).Rows(i)("dataorainizio"), 5, 2)) & "/" & (Mid(ds_tmp.Tables(0).Rows(i)("dataorainizio"), 1, 4)))
-                            diff_ore = DateDiff(DateInterval.Year, data_nascita, data_navigazione)
+                            diff_ore = anni_compiuti(data_nascita, data_navigazione)
                         End If
                     End If
                     lvi = New ListViewItem
@@ -295,8 +294,15 @@ Public Class Fr_Statistiche
         Next
 
 
-        dc.Close()
         L_Risultato.Text = "Trovate " & uu & " navigazioni per un totale di " & funzz.ora_secondi(ris_ore) & "."
+        Finally
+            dc.Close()
+        End Try
+    End Function
+    Private Function anni_compiuti(ByVal nascita As Date, ByVal riferimento As Date) As Integer
+        Dim anni As Integer = DateDiff(DateInterval.Year, nascita, riferimento)
+        If riferimento < nascita.AddYears(anni) Then anni -= 1
+        Return anni
     End Function
     Private Sub Btn_Navigazioni_Minori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Navigazioni_Minori.Click
         navigazioni_ore(1)
