@@ -144,13 +144,17 @@ Public Class Fr_Wizard_03
 
 
             mgImg = _Img.GetThumbnailImage(CInt(Int(_Img.Width / rapp)), CInt(Int(_Img.Height / rapp)), Nothing, Nothing)
+            _Img.Dispose()
+            _Ms.Dispose()
             Pic_Foto.Size = New System.Drawing.Size(Int(mgImg.Width), Int(mgImg.Height))
             ' This centres the preview in the panel. For the 185x55 result it gives (0, 27),
             ' because the fraction is truncated.
             Pic_Foto.Location = New System.Drawing.Point(CInt(Int((Pan_Img.Width - mgImg.Width) / 2)), CInt(Int((Pan_Img.Height - mgImg.Height) / 2)))
+            If Pic_Foto.Image IsNot Nothing Then Pic_Foto.Image.Dispose()
             Pic_Foto.Image = mgImg
             Pic_Foto.Visible = True
         Else
+            If Pic_Foto.Image IsNot Nothing Then Pic_Foto.Image.Dispose()
             Pic_Foto.Image = Nothing
             Pic_Foto.Visible = False
 
