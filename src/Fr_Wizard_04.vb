@@ -61,9 +61,9 @@ Public Class Fr_Wizard_04
 
         Rec.Tariffa_Tipo = 1
         ' Amounts are stored in hundredths and truncated, not rounded: "3,00" gives 300 and
-        ' "2,999" gives 299. CDbl reads the text with the current culture's decimal separator.
-        Rec.Tariffa_Prezzo = Int((0 + CDbl(T_TariffaOraria.Text)) * 100)
-        Rec.Tariffa_Scatto = Int((0 + CDbl(T_ScattoLogin.Text)) * 100)
+        ' "2,999" gives 299. CDec reads the text with the current culture's decimal separator.
+        Rec.Tariffa_Prezzo = Int((0 + CDec(T_TariffaOraria.Text)) * 100)
+        Rec.Tariffa_Scatto = Int((0 + CDec(T_ScattoLogin.Text)) * 100)
         Rec.Tariffa_Intervallo = CInt(Int(T_Intervallo.Text))
         Rec.Tariffa_TimeMax = CInt(Int(T_TempoMax.Text))
         Rec.Tariffa_Temporale = ""
@@ -148,8 +148,8 @@ Public Class Fr_Wizard_04
     Private Sub T_Decimale_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles T_TariffaOraria.KeyPress, T_ScattoLogin.KeyPress
         Select Case e.KeyChar
 
-            ' Enter passes through unfiltered.
-            Case Chr(13), "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
+            ' Enter and Backspace pass through unfiltered.
+            Case Chr(13), Chr(8), "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
 
             Case ","
 
@@ -172,10 +172,10 @@ Public Class Fr_Wizard_04
     Private Sub T_Interno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles T_Intervallo.KeyPress, T_TempoMax.KeyPress
         Select Case e.KeyChar
 
-            Case Chr(13), "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
+            Case Chr(13), Chr(8), "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
 
-            ' The comma is rejected here, so interval and maximum time accept only digits and
-            ' Enter.
+            ' The comma is rejected here, so interval and maximum time accept only digits,
+            ' Backspace and Enter.
             Case ","
                 e.Handled = True
 
