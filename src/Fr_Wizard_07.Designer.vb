@@ -251,8 +251,8 @@ Partial Class Fr_Wizard_07
         Me.L_Desc.Name = "L_Desc"
         Me.L_Desc.Size = New System.Drawing.Size(525, 95)
         Me.L_Desc.TabIndex = 3
-        Me.L_Desc.Text = "Impostare la tipologia di accesso alle postazioni client. é possibile impostare i" & _
-            "l riavvio automatico ad ogni logout dei clienti sulle postazioni."
+        Me.L_Desc.Text = "Impostare la porta di connessione e la chiave di sicurezza delle postazioni client, i" & _
+            "l comportamento in caso di perdita della connessione col Server e la fatturazione delle stampe."
         '
         'Label1
         '
