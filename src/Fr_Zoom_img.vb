@@ -47,16 +47,16 @@ Public Class Fr_Zoom_img
     End Sub
     Private Sub Btn_ZoomPiu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ZoomPiu.Click
         ' The step grows the current size, so steps compound: 530 at 10% becomes 583, then 641.
-        pic_img.Width = pic_img.Width + ((pic_img.Width * Int(T_perc.Text)) / 100)
-        pic_img.Height = pic_img.Height + ((pic_img.Height * Int(T_perc.Text)) / 100)
+        pic_img.Width = pic_img.Width + ((pic_img.Width * Int(Val(T_perc.Text))) / 100)
+        pic_img.Height = pic_img.Height + ((pic_img.Height * Int(Val(T_perc.Text))) / 100)
     End Sub
 
     Private Sub Btn_ZoomMeno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ZoomMeno.Click
 
         ' Only the width is checked as the lower limit for shrinking.
         If pic_img.Width > 100 Then
-            pic_img.Width = pic_img.Width - ((pic_img.Width * Int(T_perc.Text)) / 100)
-            pic_img.Height = pic_img.Height - ((pic_img.Height * Int(T_perc.Text)) / 100)
+            pic_img.Width = pic_img.Width - ((pic_img.Width * Int(Val(T_perc.Text))) / 100)
+            pic_img.Height = pic_img.Height - ((pic_img.Height * Int(Val(T_perc.Text))) / 100)
         End If
 
     End Sub
@@ -82,6 +82,7 @@ Public Class Fr_Zoom_img
             Try
                 FrHome.PrintDialog1.Document.Print()
             Catch ex As System.Exception
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
