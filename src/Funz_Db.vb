@@ -161,6 +161,7 @@ Public Class Funz_Db
             ' Engine Type=5 makes a Jet 4.0 format file, matching the Jet 4.0 provider in
             ' ConnectionString_OleDb.
             cat.Create("Provider=Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password='" & pwd & "';Data Source=" & path & "\" & nomedb & ";Jet OLEDB:Engine Type=5")
+            cat.ActiveConnection.Close()
             cat = Nothing
             Return True
         Else
@@ -186,6 +187,7 @@ Public Class Funz_Db
 
         ogg_ole = New OleDb.OleDbConnection(conn)
         ogg_ole.Open()
+        Try
         'passo su tutte le tabelle
         For i As Integer = 0 To Arr_nomi.Count - 1
             str_struttura = Struttura(arr(i))
@@ -210,7 +212,9 @@ Public Class Funz_Db
             ' added.
             Tabella_Oledb_CheckCampi(Arr_nomi(i), str_struttura, arr(i), ogg_ole)
         Next
-        ogg_ole.Close()
+        Finally
+            ogg_ole.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -229,6 +233,7 @@ Public Class Funz_Db
 
         ogg_ole = New OleDb.OleDbConnection(conn)
         ogg_ole.Open()
+        Try
         'passo su tutte le tabelle
         For i As Integer = 0 To Arr_nomi.Count - 1
             str_struttura = Struttura(arr(i))
@@ -249,7 +254,9 @@ Public Class Funz_Db
 
             Tabella_Oledb_CheckCampi(Arr_nomi(i), str_struttura, arr(i), ogg_ole)
         Next
-        ogg_ole.Close()
+        Finally
+            ogg_ole.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -268,6 +275,7 @@ Public Class Funz_Db
 
         ogg_ole = New OleDb.OleDbConnection(conn)
         ogg_ole.Open()
+        Try
         'passo su tutte le tabelle
         For i As Integer = 0 To Arr_nomi.Count - 1
             str_struttura = Struttura(arr(i))
@@ -288,7 +296,9 @@ Public Class Funz_Db
 
             Tabella_Oledb_CheckCampi(Arr_nomi(i), str_struttura, arr(i), ogg_ole)
         Next
-        ogg_ole.Close()
+        Finally
+            ogg_ole.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Same steps, for db_stampe, which the main list also holds.
@@ -306,6 +316,7 @@ Public Class Funz_Db
 
         ogg_ole = New OleDb.OleDbConnection(conn)
         ogg_ole.Open()
+        Try
         'passo su tutte le tabelle
         For i As Integer = 0 To Arr_nomi.Count - 1
             str_struttura = Struttura(arr(i))
@@ -326,7 +337,9 @@ Public Class Funz_Db
 
             Tabella_Oledb_CheckCampi(Arr_nomi(i), str_struttura, arr(i), ogg_ole)
         Next
-        ogg_ole.Close()
+        Finally
+            ogg_ole.Close()
+        End Try
     End Sub
 
     Private Shared Sub Tabella_OleDb_Crea(ByVal tabella As String, ByVal str_struttura As String, ByVal ogg_mdb As OleDb.OleDbConnection)

@@ -292,12 +292,17 @@ End Namespace
 Namespace Global.ADOX
 
     Public Class Catalog
+        ''' <summary>The connection that Create opens on the new file.</summary>
+        Public Property ActiveConnection As System.Data.OleDb.OleDbConnection
+
         ''' <summary>Makes the empty database file; an existing file is an error, as in Jet.</summary>
         Public Function Create(ByVal connectString As String) As Object
             Dim path As String = System.Data.OleDb.OleDbConnection.FilePath(connectString)
             If System.IO.File.Exists(path) Then Throw New System.IO.IOException("Database already exists: " & path)
             SqliteConnection.CreateFile(path)
-            Return Nothing
+            ActiveConnection = New System.Data.OleDb.OleDbConnection(connectString)
+            ActiveConnection.Open()
+            Return ActiveConnection
         End Function
     End Class
 
