@@ -252,10 +252,8 @@ Partial Public Class FxButton
 
             End Select
 
-            ' Repaints only in the designer; at run time the change shows at the next paint.
-            If MyBase.DesignMode Then
-                Me.Invalidate()
-            End If
+            ' Repaints so the change shows at once.
+            Me.Invalidate()
         End Set
     End Property
     Private _GradientMode As GradientModeEnum = GradientModeEnum.Vertical
@@ -272,10 +270,8 @@ Partial Public Class FxButton
         Set(ByVal Value As Integer)
             Me._Curvature = Value
 
-            ' Repaints only in the designer; at run time the change shows at the next paint.
-            If MyBase.DesignMode Then
-                Me.Invalidate()
-            End If
+            ' Repaints so the change shows at once.
+            Me.Invalidate()
         End Set
     End Property
     Private _Curvature As Integer = 3
@@ -316,6 +312,9 @@ Partial Public Class FxButton
                 End If
             ElseIf Value = True Then
                 _timerid = 0
+                If Not IsNothing(_lampeggiante) Then
+                    _lampeggiante.Dispose()
+                End If
                 _lampeggiante = New Timer
                 ' The timer ticks every 1000 ms and each tick flips _timerid, so the colours
                 ' alternate every second, in a two second cycle.
@@ -327,7 +326,7 @@ Partial Public Class FxButton
     End Property
 #End Region
 #Region " Proprieta BorderShadow "
-    <CategoryAttribute("Appearance"), DescriptionAttribute("Gets or Sets the Text Degree."), DefaultValueAttribute(GetType(FxButton.ShadowEnum), "_No")> Public Property BorderShadow() As FxButton.ShadowEnum
+    <CategoryAttribute("Appearance"), DescriptionAttribute("Gets or Sets the Text Degree."), DefaultValueAttribute(GetType(FxButton.ShadowEnum), "No")> Public Property BorderShadow() As FxButton.ShadowEnum
         Get
             Return _Shadow
         End Get
@@ -445,6 +444,8 @@ Partial Public Class FxButton
         Disegna_Testo(g, Me.Width - 1, Me.Height - 1)
 
         e.Graphics.DrawImage(buffer, New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel)
+        g.Dispose()
+        buffer.Dispose()
 
     End Sub
 
@@ -501,6 +502,7 @@ Partial Public Class FxButton
 
                 ' immagine di sfondo
                 g.FillPath(gpBrush, graphPath)
+                gpBrush.Dispose()
 
                 If Not IsNothing(Me.Image) Then
                     ' The test uses ToArgb because Color equality also compares the known-colour
@@ -525,6 +527,7 @@ Partial Public Class FxButton
 
         Draw_Border(g, pts, graphPath)
         Draw_Region(g, pts)
+        graphPath.Dispose()
 
     End Sub
     ''' <summary>
@@ -645,6 +648,7 @@ Partial Public Class FxButton
 
         ' immagine di sfondo
         g.FillPath(gpBrush, graphPath)
+        gpBrush.Dispose()
 
     End Sub
     ''' <summary>
@@ -817,7 +821,9 @@ Partial Public Class FxButton
                 graphPath.AddArc(pt(3).X + 1, pt(3).Y + 1, _Curvature * 2, _Curvature * 2, 90, 90)
             End If
 
-            g.DrawPath(New Pen(xrgb.TrasformaColore(Me.BackColor, 0, -0.4, 0)), graphPath)
+            Using pn As New Pen(xrgb.TrasformaColore(Me.BackColor, 0, -0.4, 0))
+                g.DrawPath(pn, graphPath)
+            End Using
 
 
             graphPath.Reset()
@@ -832,7 +838,9 @@ Partial Public Class FxButton
                 graphPath.AddArc(pt(3).X + 2, pt(3).Y + 2, _Curvature * 2, _Curvature * 2, 90, 90)
             End If
 
-            g.DrawPath(New Pen(xrgb.TrasformaColore(Me.BackColor, 0, -0.2, 0)), graphPath)
+            Using pn As New Pen(xrgb.TrasformaColore(Me.BackColor, 0, -0.2, 0))
+                g.DrawPath(pn, graphPath)
+            End Using
 
 
         End If
@@ -856,7 +864,9 @@ Partial Public Class FxButton
             graphPath.CloseFigure()
         End If
 
-        g.DrawPath(New Pen(_BorderColor, 1), graphPath)
+        Using bp As New Pen(_BorderColor, 1)
+            g.DrawPath(bp, graphPath)
+        End Using
 
         ' Disegno bordo TAB
         If _Focus = True Then
@@ -886,6 +896,7 @@ Partial Public Class FxButton
             pn.DashStyle = Drawing2D.DashStyle.Dot
 
             g.DrawPath(pn, graphPath)
+            pn.Dispose()
         End If
     End Sub
     Private Sub Draw_Region(ByVal g As Graphics, ByVal pt() As PointF)
@@ -913,6 +924,7 @@ Partial Public Class FxButton
         ' the rounded path above does not shape it.
         Dim rg As Region = New Region()
         Me.Region = rg
+        graphPath.Dispose()
     End Sub
 #End Region
 
@@ -926,6 +938,9 @@ Partial Public Class FxButton
     ''' </summary>
     Private Sub Disegna_Testo(ByVal g As Graphics, ByVal w As Integer, ByVal h As Integer)
         Dim OffsetImg, xyOfset As Integer
+        Dim mg As Graphics = Me.CreateGraphics()
+        Dim sb As New SolidBrush(_ColorA)
+        Dim fb As New SolidBrush(Me.ForeColor)
 #Region " Calcolo Offset Immagine "
         ' Left and right bands reduce the width by Image_Width, and top and bottom bands reduce
         ' the height. MiddleCenter keeps the full area, so text and image share it.
@@ -978,7 +993,7 @@ Partial Public Class FxButton
                     ' Greedy wrap: the next word joins the current line unless the joined string
                     ' would be wider than w. A single word wider than w still gets a line of its
                     ' own and is not broken.
-                    If Me.CreateGraphics.MeasureString(st & " " & s(x), Me.Font).Width > w Then
+                    If mg.MeasureString(st & " " & s(x), Me.Font).Width > w Then
                         nt = nt & st & "[~[br]~]"
                         st = s(x)
                     Else
@@ -996,7 +1011,7 @@ Partial Public Class FxButton
 
                 While x < UBound(s)
                     ' Rotated text runs along the height, so lines wrap against h instead of w.
-                    If Me.CreateGraphics.MeasureString(st & " " & s(x), Me.Font).Width > h Then
+                    If mg.MeasureString(st & " " & s(x), Me.Font).Width > h Then
                         nt = nt & st & "[~[br]~]"
                         st = s(x)
                     Else
@@ -1015,9 +1030,9 @@ Partial Public Class FxButton
         ' block.
         While x < UBound(s)
 
-            tw = Me.CreateGraphics.MeasureString(s(x), Me.Font).Width
+            tw = mg.MeasureString(s(x), Me.Font).Width
 
-            th = Me.CreateGraphics.MeasureString(s(x), Me.Font).Height
+            th = mg.MeasureString(s(x), Me.Font).Height
             Select Case _TextDegree
                 Case TextDegreeEnum._0
                     'Orizzontale
@@ -1064,10 +1079,10 @@ Partial Public Class FxButton
                     x1 = x1 + OffsetImg
                     y1 = y1 + xyOfset
                     ' Disegno Ombra
-                    g.DrawString(s(x), Me.Font, New SolidBrush(_ColorA), x1 + 1, y1 + 1)
+                    g.DrawString(s(x), Me.Font, sb, x1 + 1, y1 + 1)
                     ' The ForeColor text is drawn over the copy in Gradient_Color placed one pixel
                     ' right and down.
-                    g.DrawString(s(x), Me.Font, New SolidBrush(Me.ForeColor), x1, y1)
+                    g.DrawString(s(x), Me.Font, fb, x1, y1)
 
                 Case TextDegreeEnum._90
                     ' Verticale 90
@@ -1112,8 +1127,8 @@ Partial Public Class FxButton
                     g.RotateTransform(90)
 
                     ' Disegno Ombra
-                    g.DrawString(s(x), Me.Font, New SolidBrush(_ColorA), x1 + 1, (-1 * y1) - 1)
-                    g.DrawString(s(x), Me.Font, New SolidBrush(Me.ForeColor), x1, -1 * y1)
+                    g.DrawString(s(x), Me.Font, sb, x1 + 1, (-1 * y1) - 1)
+                    g.DrawString(s(x), Me.Font, fb, x1, -1 * y1)
 
                     ' Undoing the rotation before the next line means every branch starts from an
                     ' unrotated g.
@@ -1167,8 +1182,8 @@ Partial Public Class FxButton
 
                     ' Disegno Ombra
 
-                    g.DrawString(s(x), Me.Font, New SolidBrush(_ColorA), (-1 * x1) - 1, (-1 * y1) - 1)
-                    g.DrawString(s(x), Me.Font, New SolidBrush(Me.ForeColor), (-1 * x1), -1 * y1)
+                    g.DrawString(s(x), Me.Font, sb, (-1 * x1) - 1, (-1 * y1) - 1)
+                    g.DrawString(s(x), Me.Font, fb, (-1 * x1), -1 * y1)
 
                     g.RotateTransform(-180)
 
@@ -1218,14 +1233,17 @@ Partial Public Class FxButton
 
                     ' Disegno Ombra
 
-                    g.DrawString(s(x), Me.Font, New SolidBrush(_ColorA), (-1 * x1) - 1, y1 + 1)
-                    g.DrawString(s(x), Me.Font, New SolidBrush(Me.ForeColor), -1 * x1, y1)
+                    g.DrawString(s(x), Me.Font, sb, (-1 * x1) - 1, y1 + 1)
+                    g.DrawString(s(x), Me.Font, fb, -1 * x1, y1)
 
                     g.RotateTransform(90)
 
             End Select
             x = x + 1
         End While
+        sb.Dispose()
+        fb.Dispose()
+        mg.Dispose()
 #End Region
 
     End Sub
