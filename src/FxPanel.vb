@@ -63,7 +63,7 @@
     Dim _BorderSize As Integer = 0
 
     <System.ComponentModel.Category("Appearance"), _
-    System.ComponentModel.DefaultValue(GetType(System.Windows.Forms.AnchorStyles), "0"), _
+    System.ComponentModel.DefaultValue(GetType(System.Windows.Forms.AnchorStyles), "Top, Bottom, Left, Right"), _
     System.ComponentModel.Description("The gradient direction used to paint the control.")> _
     Public Property BorderVisible() As System.Windows.Forms.AnchorStyles
         Get
@@ -331,6 +331,8 @@
         Next
         e.Graphics.DrawImage(bmp, _
             New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel)
+        g.Dispose()
+        bmp.Dispose()
     End Sub
 
     ''' <summary>
@@ -368,8 +370,11 @@
                 Dim rg As New System.Drawing.RectangleF(0, 0, Me.Width, Me.Height)
                 Dim a As New System.Drawing.Drawing2D.LinearGradientBrush(rg, _BackColorUp_Luminance, _BackColorDown_Luminance, Me._GradientLinearMode)
                 g.FillPath(a, p)
+                a.Dispose()
                 If Me.BorderStyle = Windows.Forms.BorderStyle.FixedSingle Or Me.BorderStyle = Windows.Forms.BorderStyle.Fixed3D Then
-                    g.DrawPath(New Pen(Me.BackColor), p)
+                    Using pn As New Pen(Me.BackColor)
+                        g.DrawPath(pn, p)
+                    End Using
                 End If
             Case GradientModeEnum.Vertical_Back, GradientModeEnum.Horizontal_Back
                 p.Reset()
@@ -382,8 +387,11 @@
                 ' The _Back modes swap the two colours and keep the same direction.
                 Dim b As New System.Drawing.Drawing2D.LinearGradientBrush(rg, _BackColorDown_Luminance, _BackColorUp_Luminance, Me._GradientLinearMode)
                 g.FillPath(b, p)
+                b.Dispose()
                 If Me.BorderStyle = Windows.Forms.BorderStyle.FixedSingle Or Me.BorderStyle = Windows.Forms.BorderStyle.Fixed3D Then
-                    g.DrawPath(New Pen(Me.BackColor), p)
+                    Using pn As New Pen(Me.BackColor)
+                        g.DrawPath(pn, p)
+                    End Using
                 End If
         End Select
 
@@ -420,8 +428,10 @@
                 p.AddLine(gp(2).X, gp(2).Y, gp(3).X, gp(3).Y)
                 p.AddLine(gp(3).X, gp(3).Y, gp(0).X, gp(0).Y)
                 p.CloseFigure()
-                g.FillPath(New SolidBrush(_BackColorDown_Luminance), p)
-            Case GradientModeEnum.Vertical, GradientModeEnum.Horizontal
+                Using sb As New SolidBrush(_BackColorDown_Luminance)
+                    g.FillPath(sb, p)
+                End Using
+            Case GradientModeEnum.Vertical, GradientModeEnum.Horizontal, GradientModeEnum.Vertical_Back, GradientModeEnum.Horizontal_Back
                 p.Reset()
                 p.AddLine(gp(0).X, gp(0).Y, gp(1).X, gp(1).Y)
                 p.AddLine(gp(1).X, gp(1).Y, gp(2).X, gp(2).Y)
@@ -434,14 +444,21 @@
                 ' gradient fill.
                 Dim a As New System.Drawing.Drawing2D.LinearGradientBrush(rg, _BackColorUp_Luminance, _BackColorDown_Luminance, Me._GradientLinearMode)
                 g.FillPath(a, p)
+                a.Dispose()
                 If Me.BorderStyle = Windows.Forms.BorderStyle.FixedSingle Or Me.BorderStyle = Windows.Forms.BorderStyle.Fixed3D Then
-                    g.DrawPath(New Pen(Me.BackColor), p)
+                    Using pn As New Pen(Me.BackColor)
+                        g.DrawPath(pn, p)
+                    End Using
                 End If
         End Select
 
         ' The separator line is centred on the band's bottom edge, so half of its width lies over
         ' the band.
-        If _BorderSize > 0 Then g.DrawLine(New Pen(_BorderColor, _BorderSize), 0, _Titolo_Height, w, _Titolo_Height)
+        If _BorderSize > 0 Then
+            Using pn As New Pen(_BorderColor, _BorderSize)
+                g.DrawLine(pn, 0, _Titolo_Height, w, _Titolo_Height)
+            End Using
+        End If
     End Sub
 
     ''' <summary>
@@ -466,7 +483,7 @@
             ' A line breaks when adding the next word would go past w - 10, which leaves 5 pixels
             ' on each side to match the left and right offsets below. A single word wider than
             ' that still gets a line of its own.
-            If (CreateGraphics.MeasureString(s1 & " " & S(i), _Titolo_Font).Width > (w - 10)) Then
+            If (g.MeasureString(s1 & " " & S(i), _Titolo_Font).Width > (w - 10)) Then
                 h1 = h1 & s1 & "[~[br]~]"
                 s1 = S(i)
             Else
@@ -481,8 +498,8 @@
         While (i < UBound(S))
             ' Each line is measured on its own, so centred and right-aligned rows use that row's
             ' own width.
-            tw = CreateGraphics.MeasureString(S(i), _Titolo_Font).Width
-            th = CreateGraphics.MeasureString(S(i), _Titolo_Font).Height
+            tw = g.MeasureString(S(i), _Titolo_Font).Width
+            th = g.MeasureString(S(i), _Titolo_Font).Height
             Select Case _Titolo_TextAlign
                 Case ContentAlignment.TopLeft
                     riga = 5
@@ -518,9 +535,13 @@
             ' The shadow is drawn first, 1 pixel down and right, so the text drawn next covers all
             ' of it except that offset.
             If _Titolo_Shadow = True Then
-                g.DrawString(S(i), _Titolo_Font, New SolidBrush(_Titolo_ShadowColor), riga + 1, rigadisegno + 1)
+                Using sb As New SolidBrush(_Titolo_ShadowColor)
+                    g.DrawString(S(i), _Titolo_Font, sb, riga + 1, rigadisegno + 1)
+                End Using
             End If
-            g.DrawString(S(i), _Titolo_Font, New SolidBrush(_Titolo_ForeColor), riga, rigadisegno)
+            Using sb As New SolidBrush(_Titolo_ForeColor)
+                g.DrawString(S(i), _Titolo_Font, sb, riga, rigadisegno)
+            End Using
             i = i + 1
         End While
     End Sub
@@ -546,25 +567,28 @@
             bc = Int(_BorderSize / 2) + 1
         End If
 
+        Dim pn As New Pen(_BorderColor, _BorderSize)
+
         If bo >= 8 Then
-            g.DrawLine(New Pen(_BorderColor, _BorderSize), w - bc, 0, w - bc, h)
+            g.DrawLine(pn, w - bc, 0, w - bc, h)
             bo = bo - 8
         End If
 
         If bo >= 4 Then
-            g.DrawLine(New Pen(_BorderColor, _BorderSize), bb, 0, bb, h)
+            g.DrawLine(pn, bb, 0, bb, h)
             bo = bo - 4
         End If
 
         If bo >= 2 Then
-            g.DrawLine(New Pen(_BorderColor, _BorderSize), 0, h - bc, w, h - bc)
+            g.DrawLine(pn, 0, h - bc, w, h - bc)
             bo = bo - 2
         End If
 
         If bo >= 1 Then
-            g.DrawLine(New Pen(_BorderColor, _BorderSize), 0, bb, w, bb)
+            g.DrawLine(pn, 0, bb, w, bb)
             bo = bo - 1
         End If
+        pn.Dispose()
 
     End Sub
 
