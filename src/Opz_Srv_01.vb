@@ -172,6 +172,8 @@ Public Class Opz_Srv_01
         ' PORTA ------------------------------------------------------------
         If T_Porta.Text.Trim > "" Then
             FrOpz.FrHome.opz.Server_Porta = T_Porta.Text.Trim
+        Else
+            FrOpz.FrHome.opz.Server_Porta = 9074
         End If
 
         ' CHIAVE DI SICUREZZA ----------------------------------------------
