@@ -60,7 +60,7 @@ Public Class Opz_Srv_02
             Else
                 T_Remoto_H.Text = ""
             End If
-            If IsNumeric(y(0)) Then
+            If IsNumeric(y(1)) Then
                 T_Remoto_M.Text = Format((0 + y(1)), "00")
             Else
                 T_Remoto_M.Text = ""
@@ -89,7 +89,7 @@ Public Class Opz_Srv_02
             Else
                 T_Mail_H.Text = ""
             End If
-            If IsNumeric(z(0)) Then
+            If IsNumeric(z(1)) Then
                 T_Mail_M.Text = Format((0 + z(1)), "00")
             Else
                 T_Mail_M.Text = ""
