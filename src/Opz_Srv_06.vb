@@ -166,6 +166,7 @@ Partial Public Class Opz_Srv_06
                     mysql.chiudi()
                     Return True
                 Else
+                    mysql.chiudi()
                     Return False
                 End If
             Else
