@@ -15,7 +15,7 @@ Public Class Opz_Srv_08
             Exit Function
         End If
 
-        If Val(Ip_1.Text) > 255 Then
+        If Val(Ip_1.Text) > 255 Or Ip_1.Text Like "*[!0-9]*" Then
             MsgBox("Errore - ip non valido, impostare tra 0 e 255", 48)
             Ip_1.Focus()
             Opzioni_Check = False
@@ -29,7 +29,7 @@ Public Class Opz_Srv_08
             Exit Function
         End If
 
-        If Val(Ip_2.Text) > 255 Then
+        If Val(Ip_2.Text) > 255 Or Ip_2.Text Like "*[!0-9]*" Then
             MsgBox("Errore - ip non valido, impostare tra 0 e 255", 48)
             Ip_2.Focus()
             Opzioni_Check = False
@@ -43,7 +43,7 @@ Public Class Opz_Srv_08
             Exit Function
         End If
 
-        If Val(Ip_3.Text) > 255 Then
+        If Val(Ip_3.Text) > 255 Or Ip_3.Text Like "*[!0-9]*" Then
             MsgBox("Errore - ip non valido, impostare tra 0 e 255", 48)
             Ip_3.Focus()
             Opzioni_Check = False
@@ -57,7 +57,7 @@ Public Class Opz_Srv_08
             Exit Function
         End If
 
-        If Val(Ip_4.Text) > 255 Then
+        If Val(Ip_4.Text) > 255 Or Ip_4.Text Like "*[!0-9]*" Then
             MsgBox("Errore - ip non valido, impostare tra 0 e 255", 48)
             Ip_4.Focus()
             Opzioni_Check = False
