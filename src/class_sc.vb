@@ -89,7 +89,7 @@ Public Class class_sc
         End If
         If SmartCard_tx = "" Then
             SmartCard_tx = Replace(funz_sc.Read, Chr(0), "")
-            If (InStr(SmartCard_tx, " ")) > 0 Then SmartCard_tx = Mid$(SmartCard_tx, 1, InStr(SmartCard_tx, " "))
+            If (InStr(SmartCard_tx, " ")) > 0 Then SmartCard_tx = Mid$(SmartCard_tx, 1, InStr(SmartCard_tx, " ") - 1)
             Try
                 If SmartCard_tx = "" Then
                     Me.SmartCard_Catena = 0
@@ -149,8 +149,11 @@ Public Class class_sc
                         Dim b As New System.Data.OleDb.OleDbConnection(FrHome.var.Db_Conn)
                         b.Open()
                         Dim anag As New db_anagrafiche
-                        anag.Rec_FindFirst(FrHome.var.Db_Conn, "WHERE (Doc_Num='" & Replace(cl.codFiscale, "'", "''") & "' OR Crs_numero='" & Replace(cl.recupera_id_carta(), "'", "''") & "') AND Tipologia='CRS'", b)
-                        b.Close()
+                        Try
+                            anag.Rec_FindFirst(FrHome.var.Db_Conn, "WHERE (Doc_Num='" & Replace(cl.codFiscale, "'", "''") & "' OR Crs_numero='" & Replace(cl.recupera_id_carta(), "'", "''") & "') AND Tipologia='CRS'", b)
+                        Finally
+                            b.Close()
+                        End Try
                         If anag.Id > 0 Then
                             Me.SmartCard_Cliente = anag.Id
                             Cliente_Mod()
@@ -172,7 +175,7 @@ Public Class class_sc
             Select Case MessageBox.Show("Smart Card non compatibile, volete formattarla?", "errore smart card", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 Case Windows.Forms.DialogResult.Yes
                     If funz_sc.Format(FrHome.var.Licenza_ServOnLine) = -1 Then
-                        MessageBox.Show("Il Pin della Smart Card non è corretto oppure la smart card è dismessa." & vbNewLine & "Al terzo tentativo di controllo pin la carta sarà dismessa.", "errore pin smart card", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                        MessageBox.Show("Il Pin della Smart Card non è corretto oppure la smart card è dismessa." & vbNewLine & "Al terzo tentativo di controllo pin la carta sarà dismessa.", "errore pin smart card", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                     Me.SmartCard_tx = ""
             End Select
