@@ -44,7 +44,7 @@ Public Class db_stampe_
 
 
     Public Shared Function dbCampi(ByVal struttura As Boolean) As ArrayList
-        Dim x As New db_stampe
+        Dim x As New db_stampe_
         Return x.dbCampiInt(struttura)
     End Function
     Public Function dbCampiInt(ByVal struttura As Boolean) As ArrayList
