@@ -56,13 +56,14 @@ Public Class Fr_Sblocca
     End Sub
     Public Sub Find_Popola()
         Dim nTime As Double = DateAndTime.Timer
-        Dim Dr As OleDbDataReader, Li As ListViewItem
-        Dim Conn As OleDbConnection
+        Dim Dr As OleDbDataReader = Nothing, Li As ListViewItem
+        Dim Conn As OleDbConnection = Nothing
         Dim Sql As String
         Dim Cm As OleDbCommand
 
         Cursor = Cursors.WaitCursor
         Li_Result.Items.Clear()
+        Try
         Conn = New OleDbConnection(FrHome.var.Db_Conn)
         Conn.Open()
         Sql = "SELECT * FROM db_anagrafiche " & DbFiltro & " ORDER BY cognome, nome"
@@ -82,9 +83,11 @@ Public Class Fr_Sblocca
             Li_Result.Items.Add(Li)
 
         End While
-        Dr.Close()
-        Conn.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            If Conn IsNot Nothing Then Conn.Close()
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
@@ -187,7 +190,12 @@ Public Class Fr_Stampa
         ' The ticket is held as a Base64 string of an image file.
         mimg = New MemoryStream(System.Convert.FromBase64String(Fr_Home.var.stampa_testo_new))
         img = New Bitmap(mimg)
-        e.Graphics.DrawImage(img, 0, 0, 210, 297)
+        Try
+            e.Graphics.DrawImage(img, 0, 0, 210, 297)
+        Finally
+            img.Dispose()
+            mimg.Dispose()
+        End Try
         e.HasMorePages = False
 
 
