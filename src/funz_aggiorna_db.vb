@@ -42,7 +42,7 @@ Public Class funz_aggiorna_db
         ' resets id_vst_new to 1 before its loop.
         id_vst_last = 0
         id_vst = 0
-        id_vst_new = 0
+        id_vst_new = 1
 
         ' The name match is case-insensitive, so a path ending in Velritec.MDB gives one ending in
         ' velritecstat.mdb. The name velritecstat.mdb does not contain velritec.mdb, so at most
@@ -81,6 +81,7 @@ Public Class funz_aggiorna_db
         conn_mdb_int_old = Funz_Db.Apri_Connessione(PathDatabaseOld_Int)
         conn_mdb_arc_old = Funz_Db.Apri_Connessione(PathDatabaseOld_Arc)
 
+        Try
         'ABBONAMENTI
         mio_db = New db_abbonamenti
         ' id_vst_last is the highest id the current table already holds. Below, an old id above it
@@ -98,8 +99,8 @@ Public Class funz_aggiorna_db
         ' ids skip numbers, throwaway records are added and deleted so the counter reaches the old
         ' id before the real row is added.
         For N_Ris = 0 To dt_vst.Tables(0).Rows.Count - 1
-            ' In this first section id_vst_new still holds its initial 0, so the first old id is
-            ' compared with 0 rather than 1.
+            ' In this first section id_vst_new holds its initial 1, the same start as the later
+            ' sections.
             If dt_vst.Tables(0).Rows(N_Ris)("id") > id_vst_new Then
                 'SE ESISTE L'ULTIMO ID INSERITO DA VELRITEC TENGO I RECORD MA AUMENTO DEI NUMERI DI ID
                 'SE NON ESISTE DEVO CANCELLARE I RECORD CHE NON ESISTONO PIù
@@ -982,10 +983,10 @@ Public Class funz_aggiorna_db
             ' An existing movement is recognised by type, start, end and POS address together.
             ' Single quotes are doubled so the values can sit inside the SQL text. Running the
             ' import again overwrites these matches instead of adding duplicates.
-            mio_db_mov.Rec_FindFirst(FrHome.var.Db_Arc_Conn, "WHERE tipomov = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("tipomov"), "'", "''") & "' " &
-                                     "AND dataorainizio = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("dataorainizio"), "'", "''") & "' " &
-                                     "AND dataorafine = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("dataorafine"), "'", "''") & "' " &
-                                     "AND pos_ip = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("pos_ip"), "'", "''") & "' ", conn_mdb_arc)
+            mio_db_mov.Rec_FindFirst(FrHome.var.Db_Arc_Conn, "WHERE tipomov = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("tipomov") & "", "'", "''") & "' " &
+                                     "AND dataorainizio = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("dataorainizio") & "", "'", "''") & "' " &
+                                     "AND dataorafine = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("dataorafine") & "", "'", "''") & "' " &
+                                     "AND pos_ip = '" & Replace(dt_mov.Tables(0).Rows(N_Ris)("pos_ip") & "", "'", "''") & "' ", conn_mdb_arc)
 
             If Not IsDBNull(dt_mov.Tables(0).Rows(N_Ris)("tipomov")) Then mio_db_mov.TipoMov = dt_mov.Tables(0).Rows(N_Ris)("tipomov")
             If Not IsDBNull(dt_mov.Tables(0).Rows(N_Ris)("dataorainizio")) Then mio_db_mov.DataOraInizio = dt_mov.Tables(0).Rows(N_Ris)("dataorainizio")
@@ -1055,21 +1056,18 @@ Public Class funz_aggiorna_db
                         ' empty, is never read.
                         For riga = 0 To UBound(str_spl) - 1
                             ' Each line needs at least two tab-separated fields. A line without a
-                            ' tab makes phase_vali(1) throw, which the outer Try catches, stopping
-                            ' the session step for all remaining sessions.
+                            ' tab is left out of the file.
                             phase_vali = Split(str_spl(riga), vbTab)
                             ' Field 1 holds the time wrapped in one leading character and a
                             ' closing ")". Mid from position 2 drops the first character and
                             ' Replace removes the parenthesis, so "(t)" becomes "t". Lines whose
                             ' time does not parse as a date in the current culture are left out of
                             ' the file.
-                            If IsDate(Replace(Mid(phase_vali(1), 2), ")", "")) Then
+                            If UBound(phase_vali) >= 1 AndAlso IsDate(Replace(Mid(phase_vali(1), 2), ")", "")) Then
                                 phase_vali_d = Replace(Mid(phase_vali(1), 2), ")", "")
 
-                                ' Only the first line sets the file's timestamp. If that line is
-                                ' left out, phase_vali_d_old keeps the value from the previous
-                                ' session, or the DateTime default when there was none.
-                                If riga = 0 Then phase_vali_d_old = phase_vali_d
+                                ' Only the first line kept in the file sets the file's timestamp.
+                                If phase_1 = "" Then phase_vali_d_old = phase_vali_d
 
                                 ' Each output line is "1", the time and then field 0, separated by
                                 ' tabs and ended by CRLF.
@@ -1139,10 +1137,12 @@ Public Class funz_aggiorna_db
 
         dt_option = Nothing
 
-        conn_mdb_int.Close()
-        conn_mdb_arc.Close()
-        conn_mdb_int_old.Close()
-        conn_mdb_arc_old.Close()
+        Finally
+            conn_mdb_int.Close()
+            conn_mdb_arc.Close()
+            conn_mdb_int_old.Close()
+            conn_mdb_arc_old.Close()
+        End Try
 
     End Sub
 
