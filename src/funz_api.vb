@@ -37,8 +37,8 @@ Public Class funz_api
         ' If successful, the system directory will be in the buffer.
         GetSystemDirectory(dirPath, MAX_PATH)
 
-        ' Return the system directory.
-        Return dirPath.ToString()
+        ' Return the cookies directory.
+        Return Environment.GetFolderPath(Environment.SpecialFolder.Cookies)
     End Function
     Public Shared Function IpAddress() As String
         Dim s As String
