@@ -88,7 +88,11 @@ Public Class funz_img
         Dim img As System.Drawing.Image
         Dim mime As String = GetMime(Format)
         img = System.Drawing.Image.FromFile(mSource)
-        img.Save(mDestination, GetEncoderInfo(mime), GetEncoderParameters(mime))
+        Try
+            img.Save(mDestination, GetEncoderInfo(mime), GetEncoderParameters(mime))
+        Finally
+            img.Dispose()
+        End Try
 
         If mDelete Then
             Me.Delete()
@@ -185,7 +189,7 @@ Public Class funz_img
 
         If (CurrentExtension <> MustBe) Then
             'if filename contains current extension, replace it
-            Return Path.Replace(CurrentExtension, MustBe)
+            Return System.IO.Path.ChangeExtension(Path, MustBe)
         Else
             'OK
             Return Path
