@@ -430,12 +430,12 @@ Public Class funz_ini
         'Servizi
         sb.Append("[Form Servizi]" & vbNewLine)
         sb.Append("sercol=")
-        For cont = 0 To UBound(Fr.var.sic_col) - 1
+        For cont = 0 To UBound(Fr.var.ser_col) - 1
             sb.Append(CStr(Fr.var.ser_col(cont)) & ";")
         Next
         sb.Append(vbNewLine)
         sb.Append("serfrm=")
-        For cont = 0 To UBound(Fr.var.sic_frm) - 1
+        For cont = 0 To UBound(Fr.var.ser_frm) - 1
             sb.Append(CStr(Fr.var.ser_frm(cont)) & ";")
         Next
         sb.Append(vbNewLine)
