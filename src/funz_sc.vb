@@ -101,7 +101,7 @@ Public Class funz_sc
 
             ret = SCardComand(0, "Card,MemWrite,32," & Len(testo), 0, testo, Len(testo), 0, 0)
             If num = 0 Then
-                Return 0
+                Return CInt(ret)
             Else
                 Return CInt(num)
             End If
