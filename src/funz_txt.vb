@@ -170,7 +170,6 @@ Public Class funz_txt
 
             End Select
             stream.Read(byt_finale, 0, byt_finale.Length)
-            stream.FlushFinalBlock()
             memStream.Close()
             stream.Close()
         Catch
@@ -190,7 +189,7 @@ Public Class funz_txt
 
         Do While vintPosition > 0
             'get the position of the next null character
-            vintPosition = InStr(vintPosition, vstrStringWithNulls, vbNullChar)
+            vintPosition = InStr(vintPosition, StripNullCharacters, vbNullChar)
             If vintPosition > 0 Then
                 'strip it out by concatenating the Left and Right
                 StripNullCharacters = Left$(StripNullCharacters, vintPosition - 1) _
