@@ -46,6 +46,7 @@ Partial Public Class inav_postazione
             '
             cn = New OleDbConnection(FrHome.var.Db_Conn)
             cn.Open()
+            Try
             '
             '
             deblim = New db_anagrafiche(FrHome.var.Db_Conn, id_cli, cn)
@@ -291,7 +292,9 @@ Partial Public Class inav_postazione
                 Invia_Dati(209, Cliente_SaldoAtt & Chr(9) & _
                                 Format(Now(), "yyyyMMddHHmmss") & Format(Now(), "yyyyMMddHHmmss"))
             End If
-            cn.Close()
+            Finally
+                cn.Close()
+            End Try
             ' Timer counts seconds since midnight, so this logs how long the login took.
             FrHome.test_AddLine(Postazione_Ip, "login cliente = " & FormatNumber(DateAndTime.Timer - reftimer, 4))
         End If
