@@ -31,6 +31,7 @@ Partial Public Class inav_postazione
 
         Dim dbConnection As New System.Data.OleDb.OleDbConnection(FrHome.var.Db_Conn)
         dbConnection.Open()
+        Try
 
         ' The decrypted payload is tab-separated. Field 0 is the card number, 1-18 are personal
         ' data, 19 is the login and 20 the password. Fewer than 21 fields throws an index error
@@ -293,6 +294,9 @@ Partial Public Class inav_postazione
             dbConnection.Close()
 
         End If
+        Finally
+            dbConnection.Close()
+        End Try
 
     End Sub
 
