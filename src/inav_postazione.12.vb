@@ -223,6 +223,8 @@ Partial Public Class inav_postazione
             Else
                 IMPcn.Close()
             End If
+        Else
+            IMPcn.Close()
         End If
     End Sub
 
