@@ -51,7 +51,7 @@ Partial Public Class inav_postazione
                     ' Example: Max 120 and Usato 3600 put the end 3599 s from now.
                     Login_FinePrevista = Format(DateAdd(DateInterval.Second, (Abbonamento_Max * 60) - (Abbonamento_Usato) - 1, Now), "yyyyMMddHHmmss")
                 Else
-                    Login_FinePrevista = Abbonamento_DataOraVal
+                    Login_FinePrevista = Format(Abbonamento_DataOraVal, "yyyyMMddHHmmss")
                 End If
                 ' With at least 60 s of validity left, the next tick comes in 60 s. With less, it
                 ' comes one second after validity ends, so that tick sees the expiry. Once
@@ -142,7 +142,7 @@ FineHappyHour:
                 If Prezzo_Durata >= 1 Then
                     prov0 = Int(Prezzo_Durata) / Prezzo_Durata
                 Else
-                    prov0 = Prezzo_Durata / Prezzo_Durata
+                    prov0 = 1
                 End If
                 Prezzo_Durata = Int(Prezzo_Durata)
                 Prezzo_Minuto = 60 * Cliente_Db_Tar.Tariffa_Intervallo * prov0
@@ -152,6 +152,7 @@ FineHappyHour:
             Dim Db_Conn As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
 
             Db_Conn.Open()
+            Try
             Select Case Login_Tipo_login
                 Case TipoLoginEnum.SmartCard, TipoLoginEnum.Password, TipoLoginEnum.SbloccoManualeSaldo
                     If Login_Catena_Id = FrHome.var.Licenza_Catena And Login_Filiale_Id = FrHome.var.Licenza_Filiale Then
@@ -193,7 +194,7 @@ FineHappyHour:
 
                             ' Chiamata scatto in WEB se cellulare
                             If InStr(FrHome.var.Licenza_ServOnLine, "<scd>", CompareMethod.Text) > 0 And _
-                                FrHome.var.webok1 And Prezzo_Durata > 0 Then
+                                FrHome.var.webok1 And Assegnato_Prezzo > 0 Then
                                 ' Three six-digit ids form an 18-digit key. The amount follows it
                                 ' directly in the URL and is sent negated in the body.
                                 Dim CatFilAna As String = Format(Login_Catena_Id, "000000") & Format(Login_Filiale_Id, "000000") & Format(Login_Anagrafica_Id, "000000")
@@ -245,7 +246,7 @@ FineHappyHour:
 
                             ' Chiamata scatto in WEB se cellulare
                             If InStr(FrHome.var.Licenza_ServOnLine, "<scd>", CompareMethod.Text) > 0 And _
-                                FrHome.var.webok1 And Prezzo_Durata > 0 Then
+                                (FrHome.var.webok1 Or FrHome.var.webok2) And Prezzo_Durata > 0 Then
                                 Dim CatFilAna As String = Format(Login_Catena_Id, "000000") & Format(Login_Filiale_Id, "000000") & Format(Login_Anagrafica_Id, "000000")
                                 Dim sss As String
                                 Select Case True
@@ -471,8 +472,10 @@ FineHappyHour:
                         db_prepagate.Rec_Mod(FrHome.var.Db_Conn, Db_Conn)
                     End If
             End Select
+            Finally
+                Db_Conn.Close()
+            End Try
             ' Only a tick that charged reaches the session save. The 207 exits skip it.
-            Db_Conn.Close()
             Salva_Sessione_Navigazione("", False)
         End If
     End Sub
