@@ -40,6 +40,7 @@ Partial Public Class inav_postazione
         If extra <= 0 Then Exit Sub
         Db_Conn1 = New OleDbConnection(FrHome.var.Db_Conn)
         Db_Conn1.Open()
+        Try
 
         If Me.Login_Tipo_login = TipoLoginEnum.No Then
             ds_anagrafiche = New DataSet
@@ -246,7 +247,7 @@ Partial Public Class inav_postazione
                             End If
                             aa.Saldo = aa.Saldo - extra
                             Cliente_SaldoAtt = aa.Saldo
-                            extrasecondi = login_tar_tempifin * Int(Cliente_SaldoAtt / login_tar_tempiniz)
+                            If login_tar_tempiniz > 0 Then extrasecondi = login_tar_tempifin * Int(Cliente_SaldoAtt / login_tar_tempiniz)
                             Login_FinePrevista = Format(DateAdd(DateInterval.Second, extrasecondi - 1, Now), "yyyyMMddHHmmss")
                             Invia_Dati(EVENTO_TASTIERINO.Saldo_Attuale, CStr(Cliente_SaldoAtt) & vbTab & Login_FinePrevista & Format(Now, "yyyyMMddHHmmss")) ' invio calcolo saldo residuo
                             Call Aggiornat_SchedaPostazione()
@@ -262,7 +263,7 @@ Partial Public Class inav_postazione
                         Else
                             aa.Saldo = aa.Saldo - extra
                             Cliente_SaldoAtt = aa.Saldo
-                            extrasecondi = login_tar_tempifin * Int(Cliente_SaldoAtt / login_tar_tempiniz)
+                            If login_tar_tempiniz > 0 Then extrasecondi = login_tar_tempifin * Int(Cliente_SaldoAtt / login_tar_tempiniz)
                             Login_FinePrevista = Format(DateAdd(DateInterval.Second, extrasecondi - 1, Now), "yyyyMMddHHmmss")
                             Invia_Dati(EVENTO_TASTIERINO.Saldo_Attuale, CStr(Cliente_SaldoAtt) & vbTab & Login_FinePrevista & Format(Now, "yyyyMMddHHmmss")) ' invio calcolo saldo residuo
                             Call Aggiornat_SchedaPostazione()
@@ -293,6 +294,7 @@ Partial Public Class inav_postazione
                                 Db_Conn1.Close()
                                 Exit Sub
                             End If
+                            Cliente_SaldoAtt = Cliente_SaldoAtt - extra
                             If login_tar_ripetizioni > 0 Then
                                 extrasecondi = login_tar_ripe_netta * Int(Cliente_SaldoAtt / login_tar_ripetizioni)
                                 Login_FinePrevista = Format(DateAdd(DateInterval.Second, extrasecondi - 1, Now), "yyyyMMddHHmmss")
@@ -308,6 +310,7 @@ Partial Public Class inav_postazione
                                 End If
                             End If
                         Else
+                            Cliente_SaldoAtt = Cliente_SaldoAtt - extra
                             If login_tar_ripetizioni > 0 Then
                                 extrasecondi = login_tar_ripe_netta * Int(Cliente_SaldoAtt / login_tar_ripetizioni)
                                 Login_FinePrevista = Format(DateAdd(DateInterval.Second, extrasecondi - 1, Now), "yyyyMMddHHmmss")
@@ -399,7 +402,7 @@ Partial Public Class inav_postazione
                     Cliente_SaldoAtt = dbprep.Saldo
                     Cliente_Speso = Cliente_Speso + extra
                     extrasecondi = 0
-                    If extra > 0 Then extrasecondi = extrasecondi + login_tar_ripe_netta * Int(Cliente_SaldoAtt / extra)
+                    If login_tar_ripetizioni > 0 Then extrasecondi = extrasecondi + login_tar_ripe_netta * Int(Cliente_SaldoAtt / login_tar_ripetizioni)
                     Login_FinePrevista = Format(DateAdd(DateInterval.Second, extrasecondi - 1, Now), "yyyyMMddHHmmss")
                     Invia_Dati(EVENTO_TASTIERINO.Saldo_Attuale, CStr(Cliente_SaldoAtt) & vbTab & Login_FinePrevista & Format(Now, "yyyyMMddHHmmss")) ' invio calcolo saldo residuo
                     Call Aggiornat_SchedaPostazione()
@@ -422,7 +425,7 @@ Partial Public Class inav_postazione
                     Cliente_SaldoAtt = dbprep.Saldo
                     Cliente_Speso = Cliente_Speso + extra
                     extrasecondi = 0
-                    If extra > 0 Then extrasecondi = extrasecondi + login_tar_tempifin * Int(Cliente_SaldoAtt / extra)
+                    If login_tar_tempiniz > 0 Then extrasecondi = extrasecondi + login_tar_tempifin * Int(Cliente_SaldoAtt / login_tar_tempiniz)
                     Login_FinePrevista = Format(DateAdd(DateInterval.Second, extrasecondi - 1, Now), "yyyyMMddHHmmss")
                     Invia_Dati(EVENTO_TASTIERINO.Saldo_Attuale, CStr(Cliente_SaldoAtt) & vbTab & Login_FinePrevista & Format(Now, "yyyyMMddHHmmss")) ' invio calcolo saldo residuo
                     Call Aggiornat_SchedaPostazione()
@@ -433,7 +436,9 @@ Partial Public Class inav_postazione
                     Call dbprep.Rec_Mod(FrHome.var.Db_Conn, Db_Conn1)
                 End If
         End Select
+        Finally
         Db_Conn1.Close()
+        End Try
 
         ' This is reached only on paths that did not return early, so charges that exhaust the
         ' balance do not save the session here.
