@@ -32,8 +32,9 @@ Partial Public Class inav_postazione
         Dim Db_Conn As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
         Db_Conn.Open()
         Dim Db_Command As OleDb.OleDbCommand
-        Dim Db_ReadData As OleDb.OleDbDataReader
+        Dim Db_ReadData As OleDb.OleDbDataReader = Nothing
         Dim rDate As Date
+        Try
         ' dataorainizio is compared as text against yesterday's yyyyMMdd, so the window is
         ' yesterday's date onward.
         rDate = DateAdd(DateInterval.Day, -1, Now)
@@ -76,7 +77,10 @@ Partial Public Class inav_postazione
             ' next row.
             elem = New db_mov
         Loop
-        Db_Conn.Close()
+        Finally
+            If Db_ReadData IsNot Nothing Then Db_ReadData.Close()
+            Db_Conn.Close()
+        End Try
 
         Dim Db_ArcConn As New OleDb.OleDbConnection(FrHome.var.Db_Arc_Conn)
         Db_ArcConn.Open()
@@ -129,6 +133,7 @@ Partial Public Class inav_postazione
 
             Dim Rec As New db_mov
 
+            Try
             If Login_MovId > 0 Then
                 Rec.Id = Login_MovId
                 Rec.Rec_Find(FrHome.var.Db_Conn, Db_Conn)
@@ -226,8 +231,10 @@ Partial Public Class inav_postazione
                 Login_MovId = Rec.Rec_Add(FrHome.var.Db_Conn, True, Db_Conn)
                 Invia_Dati(250, Rec.Id)
             End If
-            Db_Conn.Close()
-            Db_ArcConn.Close()
+            Finally
+                Db_Conn.Close()
+                Db_ArcConn.Close()
+            End Try
             If Len(dati) > 0 Then
                 If Not Directory.Exists(FrHome.var.Db_Path & "\sessioni") Then Directory.CreateDirectory(FrHome.var.Db_Path & "\sessioni")
                 If Not Directory.Exists(FrHome.var.Db_Path & "\sessioni\" & Format(Now, "yy MM dd")) Then Directory.CreateDirectory(FrHome.var.Db_Path & "\sessioni\" & Format(Now, "yy MM dd"))
