@@ -3,6 +3,7 @@ Partial Public Class inav_postazione
     Function sblocca_pos(ByVal idcliente As Integer, ByVal idPostazione As String) As Boolean
         Dim objconnection As New System.Data.OleDb.OleDbConnection(FrHome.var.Db_Conn)
         objconnection.Open()
+        Try
         Dim objClienti As New db_anagrafiche
         objClienti.Id = idcliente
         objClienti.Rec_Find(FrHome.var.Db_Conn, objconnection)
@@ -27,6 +28,9 @@ Partial Public Class inav_postazione
                 Return False
             End If
         End If
+        Finally
+            objconnection.Close()
+        End Try
     End Function
 
     Private Sub ricarica_Prepagate(ByVal txpre As String, ByVal sctxt As String, ByVal uid As String, ByVal pwd As String)
@@ -113,6 +117,7 @@ Partial Public Class inav_postazione
 
             Dim objconnection As New System.Data.OleDb.OleDbConnection(FrHome.var.Db_Conn)
             objconnection.Open()
+            Try
 
 
             Dim objPre As New db_prepagate
@@ -233,7 +238,9 @@ Partial Public Class inav_postazione
 
             Calcolo_Fine()
 
-            objconnection.Close()
+            Finally
+                objconnection.Close()
+            End Try
 
         End If
 
@@ -407,6 +414,7 @@ Partial Public Class inav_postazione
             'tutto ok!
 
             objconnection.Open()
+            Try
 
 
             Dim objPre As New db_prepagate
@@ -526,7 +534,9 @@ Partial Public Class inav_postazione
                 Dim OKB As String = funz_html.Leggi(FrHome.var.websrv1 & "prepagata.asp?a100" & objPre.Codice & "~" & objPre.Serie & "~" & objPre.Saldo & "~" & cat_new & "~" & fil_new)
             End If
 
-            objconnection.Close()
+            Finally
+                objconnection.Close()
+            End Try
 
         End If
 
