@@ -120,6 +120,7 @@ Partial Public Class inav_postazione
 
         Dim dc As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
         dc.Open()
+        Try
         Dim db As New db_anagrafiche(FrHome.var.Db_Conn, filtro, dc)
 
         If db.Id <= 0 Then
@@ -151,6 +152,9 @@ Partial Public Class inav_postazione
             dc.Close()
             FrHome.test_AddLine(Postazione_Ip, "login cliente = " & FormatNumber(DateAndTime.Timer - ti, 4))
         End If
+        Finally
+            dc.Close()
+        End Try
     End Sub
     Public Sub Gettoniera_Cliente_Catena(ByVal idcat As Integer, ByVal idfil As Integer, ByVal idcli As Integer, ByVal idsc As Integer, ByVal reinvio As Boolean)
         Dim ti As Double = DateAndTime.Timer
@@ -194,6 +198,7 @@ Partial Public Class inav_postazione
             Case TipoLoginEnum.SmartCard ' card	
                 Dim mydb As New System.Data.OleDb.OleDbConnection(FrHome.var.Db_Conn)
                 mydb.Open()
+                Try
                 If sctxt > "" Then
                     info = funz_txt.DecryptString128Bit(sctxt, funz_txt.TipoCri.Sc)
                     Dim rs As String = Mid(info, 1, 4)
@@ -201,6 +206,7 @@ Partial Public Class inav_postazione
                         idcat = 0.0# + CDbl(Mid(info, 5, 10))
                         idfil = 0.0# + CDbl(Mid(info, 15, 10))
                         idcli = 0.0# + CDbl(Mid(info, 25, 8))
+                        idsc = 0.0# + CDbl(Mid(info, 33, 8))
                         Dim sapp As Integer = 0
                         If idcat = FrHome.var.Licenza_Catena And idfil = FrHome.var.Licenza_Filiale Then
 
@@ -262,6 +268,9 @@ Partial Public Class inav_postazione
                     Exit Sub
                 End If
                 mydb.Close()
+                Finally
+                    mydb.Close()
+                End Try
             Case TipoLoginEnum.Password
                 idcat = FrHome.var.Licenza_Catena
                 idfil = FrHome.var.Licenza_Filiale
