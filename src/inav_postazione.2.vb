@@ -175,18 +175,20 @@ Partial Public Class inav_postazione
                     End If
                 End If
 
+                Dim idRel As Long = 0
+                Long.TryParse(Trim(a(0)), idRel)
                 Select Case (0 + a(1))
                     Case 1
-                        login_Cliente_Conto("WHERE id = " & a(0) & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, True, pointtot)
+                        login_Cliente_Conto("WHERE id = " & idRel & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, True, pointtot)
 
                     Case 2
-                        login_Cliente_Conto("WHERE id = " & a(0) & " AND onoff > 0", 201, TipoLoginEnum.Password, True, pointtot)
+                        login_Cliente_Conto("WHERE id = " & idRel & " AND onoff > 0", 201, TipoLoginEnum.Password, True, pointtot)
 
                     Case 3, 4
                         login_Prepagata(a(0), True, pointtot)
 
                     Case 8
-                        login_Cliente_Conto("WHERE id = " & a(0) & " AND onoff > 0", 236, TipoLoginEnum.SbloccoManualeSaldo, True, pointtot)
+                        login_Cliente_Conto("WHERE id = " & idRel & " AND onoff > 0", 236, TipoLoginEnum.SbloccoManualeSaldo, True, pointtot)
 
                     Case 9
                         Me.login_Cliente_A_Debito(a(0), True, pointtot)
@@ -327,11 +329,11 @@ Partial Public Class inav_postazione
                 End If
                 If Login_Tipo_login = TipoLoginEnum.PrepagataWifi Then
                     If Mid(dati, 1, 4) = "ciao" Then
-                        dati = Mid(dati, 4 + Len(Login_tessera))
+                        dati = Mid(dati, 5 + Len(Login_tessera))
                     End If
                 End If
                 Dim sNav As String = ""
-                For i As Integer = 0 To (Len(dati) / 100) - 1
+                For i As Integer = 0 To ((Len(dati) + 99) \ 100) - 1
 
                     sNav = sNav & Mid(dati, 1 + (i * 100), 100)
                     If Trim(Mid(dati, 1 + (i * 100), 100)) = "" Then Exit For
@@ -391,7 +393,7 @@ Partial Public Class inav_postazione
                 a(0) = Replace(a(0), " ", "") 'username
                 a(1) = Replace(a(1), "'", "''")
                 a(1) = Replace(a(1), " ", "") 'pwd
-                login_Cliente_Conto("WHERE Login_Uid = '" & Replace(a(0), "'", "''") & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(a(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+                login_Cliente_Conto("WHERE Login_Uid = '" & a(0) & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(a(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
 
 
             Case 203 'login prepagata existing card
@@ -463,9 +465,11 @@ crs_login:
                     If anaCrs.Id > 0 Then
                         Dim scCrs As New db_smartcard(FrHome.var.Db_Conn, anaCrs.SmartCard, ConCrs)
                         If scCrs.Sc_Pwd = crsPwd Then login_Cliente_Conto("WHERE id = " & anaCrs.Id & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, False, 0)
+                        If scCrs.Sc_Pwd <> crsPwd Then Invia_Dati(202, "error")
                     Else
                         Invia_Dati(202, "error")
                     End If
+                    ConCrs.Close()
                 End If
                 Exit Select
 
@@ -678,6 +682,7 @@ log_tess_err:
                 anax.Rec_Mod(FrHome.var.Db_Conn, Nothing)
                 anax = Nothing
                 Salva_Sessione_stampa(ids, codice, True, Ima, cnom, ff)
+                ConeX.Close()
 
             Case 505
                 Dim ConAnaX As OleDb.OleDbConnection
@@ -689,6 +694,7 @@ log_tess_err:
                 If anax.Id > 0 Then
                     Invia_Dati(505, anax.Nome & " " & anax.Cognome)
                 End If
+                ConAnaX.Close()
             Case 506
                 Dim siz As Single = 0
                 Dim toky As Single = 1
@@ -848,8 +854,8 @@ log_tess_err:
                 Login_ExtraTxt = tipouser
                 Login_Inizio = orain
                 Login_Fine = orafin
-                UcLis.Aggiorna_Stato()
-                UcSch.Aggiorna_Stato()
+                If Not IsNothing(UcLis) Then UcLis.Aggiorna_Stato()
+                If Not IsNothing(UcSch) Then UcSch.Aggiorna_Stato()
 
             Case 262 'Var WEb
                 Salva_Sessione_Navigazione(dati, False)
@@ -988,8 +994,8 @@ log_tess_err:
                 End If
                 idt.Rec_Mod(FrHome.var.Db_Conn, ConAn8)
                 ConAn8.Close()
-                UcSch.Aggiorna_Stato()
-                UcLis.Aggiorna_Stato()
+                If Not IsNothing(UcSch) Then UcSch.Aggiorna_Stato()
+                If Not IsNothing(UcLis) Then UcLis.Aggiorna_Stato()
                 Calcolo_Fine()
             Case 213 'verifica tessera CRS
                 Dim ConVer As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
@@ -1013,7 +1019,9 @@ log_tess_err:
                     Else
                         Invia_Dati(213, "nopwd")
                     End If
+                    ConVer.Close()
                 Else
+                    ConVer.Close()
                     FrHome.opz.load_crs(FrHome)
                     FrHome.opz.load_nas(FrHome)
                     If FrHome.var.crs_impo_1 = "S" Then
@@ -1021,7 +1029,9 @@ log_tess_err:
                         dbCrs.Fr_home = FrHome
                         If dbCrs.apri() Then
                             dbCrs.sql = "SELECT nome,cognome,sesso,nato_citta,nato_data,nazionalita,res_indirizzo,res_cap,res_citta,res_prov,res_nazione,res_tel,res_mail,doc_desc,doc_num,doc_rilasc_il,doc_rilasc_da,doc_scadenza,login_uid, login_pwd, login_scadenza,tariffa, abbonamento, sicurezza, extra, annotazioni, lastagg, onoff,crs_numero FROM gestionale.anagrafica_sms WHERE crs_numero='" & Replace(Replace(numVer, "\", "\\"), "'", "''") & "';"
-                            If dbCrs.anagrafica_find(dbCrs.sql) Then GoTo crs_login
+                            Dim trovatoCrs As Boolean = dbCrs.anagrafica_find(dbCrs.sql)
+                            dbCrs.chiudi()
+                            If trovatoCrs Then GoTo crs_login
                         End If
                     Else
                         Invia_Dati(202, "error")
