@@ -316,12 +316,12 @@ Partial Public Class inav_postazione
 
                 If Me.Login_Tipo_login = TipoLoginEnum.PrepagataWifi Then
                     If Mid(dati, 1, 4) = "ciao" Then
-                        dati = Mid(dati, (4 + Len(Me.Login_tessera)))
+                        dati = Mid(dati, (5 + Len(Me.Login_tessera)))
                     End If
                 End If
                 Dim ris As String = ""
                 Dim ciclo As Integer
-                For ciclo = 0 To (Len(dati) / 100) - 1
+                For ciclo = 0 To ((Len(dati) + 99) \ 100) - 1
                     ris = ris & Mid(dati, (1 + (ciclo * 100)), 100)
                     If Trim(Mid(dati, (1 + (ciclo * 100)), 100)) = "" Then GoTo abcd
                 Next
@@ -616,6 +616,7 @@ abcd:
                 tmpcli.Rec_Mod(FrHome.var.Db_Conn, Nothing)
                 tmpcli = Nothing
 
+                conn_Inav.Close()
                 Call Salva_Sessione_stampa(CStr(newTipoCli), codice, True, IdCli, nome, bonificacodice)
             Case 505
                 'cerco nome e cognome per audio
@@ -628,6 +629,7 @@ abcd:
                 If tmpcli.Id > 0 Then
                     Invia_Dati(505, tmpcli.Nome & " " & tmpcli.Cognome)
                 End If
+                conn_Ad.Close()
             Case 506
                 'ricarica prepagata (su profilo con crs)
                 Dim c As Single, m As Single
@@ -760,8 +762,8 @@ abcd:
                 Login_ExtraTxt = titolotipo
                 Login_Inizio = titoloinizio
                 Login_Fine = titolofine
-                UcLis.Aggiorna_Stato()
-                UcSch.Aggiorna_Stato()
+                If Not IsNothing(UcLis) Then UcLis.Aggiorna_Stato()
+                If Not IsNothing(UcSch) Then UcSch.Aggiorna_Stato()
 
             Case 262
                 Call Salva_Sessione_Navigazione(dati, False)
@@ -893,8 +895,8 @@ abcd:
 
                 stamp.Rec_Mod(FrHome.var.Db_Conn, conn_Inav)
                 conn_Inav.Close()
-                UcSch.Aggiorna_Stato()
-                UcLis.Aggiorna_Stato()
+                If Not IsNothing(UcSch) Then UcSch.Aggiorna_Stato()
+                If Not IsNothing(UcLis) Then UcLis.Aggiorna_Stato()
                 Me.Calcolo_Fine()
             Case 213
                 GoTo simonino
@@ -924,11 +926,15 @@ paolino:
         anates.Rec_FindFirst(FrHome.var.Db_Conn, "WHERE Crs_numero='" & Replace(sc, "'", "''") & "'", conn_Tes)
         If anates.Id > 0 Then
             Dim scdtmp As New db_smartcard(FrHome.var.Db_Conn, anates.SmartCard, conn_Tes)
+            conn_Tes.Close()
             If scdtmp.Sc_Pwd = sd Then
 
                 Call Me.login_Cliente_Conto("WHERE id = " & anates.Id & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, False, 0)
+            Else
+                Invia_Dati(202, "error")
             End If
         Else
+            conn_Tes.Close()
             Invia_Dati(202, "error")
             Exit Sub
         End If
@@ -953,6 +959,7 @@ simonino:
         anates2.Rec_FindFirst(FrHome.var.Db_Conn, "WHERE Crs_numero='" & Replace(sc2, "'", "''") & "'", conn_Tes2)
         If anates2.Id > 0 Then
             Dim scdtmp As New db_smartcard(FrHome.var.Db_Conn, anates2.SmartCard, conn_Tes2)
+            conn_Tes2.Close()
             If scdtmp.Sc_Pwd > "" Then
                 Invia_Dati(213, "pwd")
 
@@ -962,6 +969,7 @@ simonino:
             End If
         Else
             'tessera non trovata sul gestionale
+            conn_Tes2.Close()
             FrHome.opz.load_crs(FrHome)
             FrHome.opz.load_nas(FrHome)
             If FrHome.var.crs_impo_1 = "S" Then
@@ -971,7 +979,9 @@ simonino:
                 sms_conn.Fr_home = FrHome
                 If sms_conn.apri = True Then
                     sms_conn.sql = "SELECT nome,cognome,sesso,nato_citta,nato_data,nazionalita,res_indirizzo,res_cap,res_citta,res_prov,res_nazione,res_tel,res_mail,doc_desc,doc_num,doc_rilasc_il,doc_rilasc_da,doc_scadenza,login_uid, login_pwd, login_scadenza,tariffa, abbonamento, sicurezza, extra, annotazioni, lastagg, onoff,crs_numero FROM gestionale.anagrafica_sms WHERE crs_numero='" & Replace(Replace(sc2, "\", "\\"), "'", "''") & "';"
-                    If sms_conn.anagrafica_find(sms_conn.sql) = True Then
+                    Dim trovata As Boolean = sms_conn.anagrafica_find(sms_conn.sql)
+                    sms_conn.chiudi()
+                    If trovata = True Then
                         GoTo paolino
                     End If
                 Else
