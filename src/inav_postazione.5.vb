@@ -297,7 +297,7 @@ Partial Public Class inav_postazione
             End If
             If Login_Tipo_login = TipoLoginEnum.PrepagataWifi Then
                If Mid(dati, 1, 4) = "ciao" Then
-                  dati = Mid(dati, 4 + Len(Login_tessera))
+                  dati = Mid(dati, 5 + Len(Login_tessera))
                End If
             End If
 
@@ -368,7 +368,7 @@ Partial Public Class inav_postazione
             arr(0) = Replace(arr(0), " ", "")
             arr(1) = Replace(arr(1), "'", "''")
             arr(1) = Replace(arr(1), " ", "")
-            login_Cliente_Conto("WHERE Login_Uid = '" & Replace(arr(0), "'", "''") & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(arr(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+            login_Cliente_Conto("WHERE Login_Uid = '" & arr(0) & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(arr(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
 
 
          Case 203
@@ -438,11 +438,15 @@ Partial Public Class inav_postazione
                   Dim il_sc As New db_smartcard(FrHome.var.Db_Conn, il_ana.SmartCard, m_conn)
                   If il_sc.Sc_Pwd = pwd_crs Then
                      login_Cliente_Conto("WHERE id = " & il_ana.Id & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, False, 0)
+                  Else
+                     Invia_Dati(202, "error")
                   End If
                Else
+                  m_conn.Close()
                   Invia_Dati(202, "error")
                   Exit Sub
                End If
+               m_conn.Close()
             End If
          Case 260
             If FrHome.Pan_List.Visible = True Then
@@ -642,6 +646,7 @@ Partial Public Class inav_postazione
 
 
             Salva_Sessione_stampa(passaggio, id_Ana, True, saldo_ric, Cognome_Nome, saldo_tot)
+            m_conn.Close()
 
 
 
@@ -657,6 +662,7 @@ Partial Public Class inav_postazione
                Invia_Dati(505, mi_anag.Nome & " " & mi_anag.Cognome)
 
             End If
+            m_conn.Close()
 
          Case 506 'RCARICA SALDO CLIENTE DA PREPAGATE (STAMPA CONTESTUALE)
 
@@ -807,8 +813,12 @@ Partial Public Class inav_postazione
             Login_ExtraTxt = val_extra_num
             Login_Inizio = data_ora_send
             Login_Fine = lamp_offset
-            UcLis.Aggiorna_Stato()
-            UcSch.Aggiorna_Stato()
+            If IsNothing(UcLis) = False Then
+               UcLis.Aggiorna_Stato()
+            End If
+            If IsNothing(UcSch) = False Then
+               UcSch.Aggiorna_Stato()
+            End If
 
 
          Case 262 'flusso autonomo
@@ -885,8 +895,10 @@ Partial Public Class inav_postazione
                Else
                   Invia_Dati(213, "nopwd")
                End If
+               m_conn.Close()
 
             Else
+               m_conn.Close()
                FrHome.opz.load_crs(FrHome)
                FrHome.opz.load_nas(FrHome)
                If FrHome.var.crs_impo_1 = "S" Then
@@ -916,9 +928,11 @@ Partial Public Class inav_postazione
                               login_Cliente_Conto("WHERE id = " & crs_ana.Id & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, False, 0)
                            End If
                         Else
+                           crs_conn.Close()
                            Invia_Dati(202, "error")
                            Exit Sub
                         End If
+                        crs_conn.Close()
                      End If
                   Else
 
