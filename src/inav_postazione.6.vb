@@ -294,7 +294,7 @@ Partial Public Class inav_postazione
                 End If
                 If Login_Tipo_login = TipoLoginEnum.PrepagataWifi Then
                     If Mid(dati, 1, 4) = "ciao" Then
-                        dati = Mid(dati, 4 + Len(Login_tessera))
+                        dati = Mid(dati, 5 + Len(Login_tessera))
                     End If
                 End If
 
@@ -456,10 +456,14 @@ Partial Public Class inav_postazione
                     db_dataset_cli.Rec_FindFirst(FrHome.var.Db_Conn, "WHERE Crs_numero='" & Replace(varcrs, "'", "''") & "'", db_conn)
                     If db_dataset_cli.Id > 0 Then
                         Dim db_dataset_smartcard As New db_smartcard(FrHome.var.Db_Conn, db_dataset_cli.SmartCard, db_conn)
+                        db_conn.Close()
                         If db_dataset_smartcard.Sc_Pwd = varpwd Then
                             login_Cliente_Conto("WHERE id = " & db_dataset_cli.Id & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, False, 0)
+                        Else
+                            Invia_Dati(202, "error")
                         End If
                     Else
+                        db_conn.Close()
                         Invia_Dati(202, "error")
                         Exit Sub
                     End If
@@ -711,6 +715,7 @@ Partial Public Class inav_postazione
 
                 dataset_Cliente.Rec_Mod(FrHome.var.Db_Conn, Nothing)
                 dataset_Cliente = Nothing
+                db_conn.Close()
 
                 Salva_Sessione_stampa(CStr(ValCliente), varsaldo2, True, numericoud2, intestazione2, varsignstr2)
                 'ricarica anagrafica
@@ -726,6 +731,7 @@ Partial Public Class inav_postazione
                 If dataset_Cliente.Id > 0 Then
                     Invia_Dati(505, dataset_Cliente.Nome & " " & dataset_Cliente.Cognome)
                 End If
+                db_conn3.Close()
             Case 506
                 Dim varbari As Single = 0
                 Dim numericod2 As String
@@ -894,8 +900,8 @@ Partial Public Class inav_postazione
                 Login_ExtraTxt = prezzounitario
                 Login_Inizio = ini
                 Login_Fine = fin
-                UcLis.Aggiorna_Stato()
-                UcSch.Aggiorna_Stato()
+                If Not IsNothing(UcLis) Then UcLis.Aggiorna_Stato()
+                If Not IsNothing(UcSch) Then UcSch.Aggiorna_Stato()
 
 
             Case 262
@@ -973,6 +979,7 @@ Partial Public Class inav_postazione
 
 
                     Dim db_dataset_smartcard As New db_smartcard(FrHome.var.Db_Conn, db_dataset_cli.SmartCard, db_conn)
+                    db_conn.Close()
 
                     If db_dataset_smartcard.Sc_Pwd > "" Then
                         Invia_Dati(213, "pwd")
@@ -981,6 +988,7 @@ Partial Public Class inav_postazione
 
                     End If
                 Else
+                    db_conn.Close()
                     FrHome.opz.load_crs(FrHome)
                     FrHome.opz.load_nas(FrHome)
                     If FrHome.var.crs_impo_1 = "S" Then
@@ -1009,10 +1017,12 @@ Partial Public Class inav_postazione
                                 db_cli_crs.Rec_FindFirst(FrHome.var.Db_Conn, "WHERE Crs_numero='" & Replace(crs_num, "'", "''") & "'", db_conn_crs)
                                 If db_cli_crs.Id > 0 Then
                                     Dim db_smart_crs As New db_smartcard(FrHome.var.Db_Conn, db_cli_crs.SmartCard, db_conn_crs)
+                                    db_conn_crs.Close()
                                     If db_smart_crs.Sc_Pwd = crs_pwd Then
                                         login_Cliente_Conto("WHERE id = " & db_cli_crs.Id & " AND onoff > 0", 202, TipoLoginEnum.SmartCard, False, 0)
                                     End If
                                 Else
+                                    db_conn_crs.Close()
                                     Invia_Dati(202, "error")
                                     Exit Sub
                                 End If
@@ -1055,6 +1065,8 @@ Partial Public Class inav_postazione
                 End If
                 Dim id_sessione As Integer = 1
                 Dim ss As String = ""
+                Dim db_conn_prn3 As OleDb.OleDbConnection = Nothing
+                Dim db_conn_extra As OleDb.OleDbConnection = Nothing
 
                 Try
 
@@ -1063,7 +1075,7 @@ Partial Public Class inav_postazione
                     If Stampa_report = True Then
                         If FrHome.var.stampa_report = False Then Exit Sub
                     End If
-                    Dim db_conn_prn3 As New OleDb.OleDbConnection(FrHome.var.Db_Stampe)
+                    db_conn_prn3 = New OleDb.OleDbConnection(FrHome.var.Db_Stampe)
                     db_conn_prn3.Open()
                     Dim db_stp As New db_stampe
                     db_stp.Id_Cliente = Cliente_id
@@ -1087,8 +1099,8 @@ Partial Public Class inav_postazione
 
                         Cliente_SaldoAtt = Cliente_SaldoAtt - prezzo
                         Login_ExtraVal = Login_ExtraVal + prezzo
-                        UcSch.Aggiorna_Stato()
-                        UcLis.Aggiorna_Stato()
+                        If Not IsNothing(UcSch) Then UcSch.Aggiorna_Stato()
+                        If Not IsNothing(UcLis) Then UcLis.Aggiorna_Stato()
 
 
                         'Necessaria solo per affitto prepagate
@@ -1096,7 +1108,7 @@ Partial Public Class inav_postazione
                         FrHome.registro_stampa_add("0", stampa_nome_stampante, Postazione_NomePcPers, Cliente_Nome & " " & Cliente_Cognome, prezzo, 1)
 
                         'controllo se rimuovere i soldi al cliente
-                        Dim db_conn_extra As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
+                        db_conn_extra = New OleDb.OleDbConnection(FrHome.var.Db_Conn)
                         db_conn_extra.Open()
 
                         If Login_Tipo_login = TipoLoginEnum.PrepagataNew Then
@@ -1126,7 +1138,7 @@ Partial Public Class inav_postazione
                             Salva_Sessione_Navigazione("", True)
                             'modifica x web
 
-                            If InStr(FrHome.var.Licenza_ServOnLine, "<scd>", CompareMethod.Text) > 0 And FrHome.var.webok1 = True And prezzo > 0 Then
+                            If InStr(FrHome.var.Licenza_ServOnLine, "<scd>", CompareMethod.Text) > 0 And (FrHome.var.webok1 = True Or FrHome.var.webok2 = True) And prezzo > 0 Then
                                 Dim invioweb As String
                                 Dim filid As String = Format(Login_Catena_Id, "000000") & Format(Login_Filiale_Id, "000000") & Format(Login_Anagrafica_Id, "000000")
                                 Select Case True
@@ -1143,6 +1155,8 @@ Partial Public Class inav_postazione
                         db_conn_extra.Close()
                     End If
                 Catch ex As Exception
+                    If Not IsNothing(db_conn_prn3) Then db_conn_prn3.Close()
+                    If Not IsNothing(db_conn_extra) Then db_conn_extra.Close()
                     MsgBox(ex.Message)
                 End Try
 
