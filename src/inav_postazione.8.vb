@@ -152,11 +152,11 @@ Partial Public Class inav_postazione
                                         If gg = 0 Then
                                             Mese -= 1
                                             Select Case Mese
-                                                Case 4, 6, 10, 11
+                                                Case 4, 6, 9, 11
                                                     gg = 30
                                                 Case 2
                                                     gg = 28
-                                                Case 1, 3, 5, 7, 8, 9
+                                                Case 1, 3, 5, 7, 8, 10
                                                     gg = 31
                                                 Case 0
                                                     gg = 31
@@ -261,11 +261,11 @@ Partial Public Class inav_postazione
                                     If gg = 0 Then
                                         Mese -= 1
                                         Select Case Mese
-                                            Case 4, 6, 10, 11
+                                            Case 4, 6, 9, 11
                                                 gg = 30
                                             Case 2
                                                 gg = 28
-                                            Case 1, 3, 5, 7, 8, 9
+                                            Case 1, 3, 5, 7, 8, 10
                                                 gg = 31
                                             Case 0
                                                 gg = 31
@@ -321,6 +321,7 @@ Partial Public Class inav_postazione
                     ANC.Close()
                     Exit Sub
                 End If
+                ANC.Close()
 
             End If
         Else
@@ -339,6 +340,7 @@ Partial Public Class inav_postazione
         If Cliente_.Id <= 0 Then
             Invia_Dati(azione, "error")
             ANC.Close()
+            ANC_arc.Close()
             Exit Sub
         End If
 
@@ -354,6 +356,7 @@ Partial Public Class inav_postazione
                     Pulisci_Login()
                     Invia_Dati(208, "")
                     ANC.Close()
+                    ANC_arc.Close()
                     Exit Sub
                 End If
             Next
@@ -524,7 +527,11 @@ Partial Public Class inav_postazione
                 If MinutiDisponibili > 0 Then
                     Abbonamento_Max = MinutiDisponibili
                 Else
-                    If FrHome.var.stampa_saldo = True Then Exit Sub
+                    If FrHome.var.stampa_saldo = True Then
+                        ANC.Close()
+                        ANC_arc.Close()
+                        Exit Sub
+                    End If
                     Abbonamento_Attivo = 0
                 End If
             End If
@@ -602,6 +609,7 @@ Partial Public Class inav_postazione
                 ' joined with no separator.
                 Invia_Dati(209, "abb" & vbTab & Login_FinePrevista & Format(Now, "yyyyMMddHHmmss"))
                 ANC.Close()
+                ANC_arc.Close()
                 Exit Sub
             End If
         End If
@@ -668,6 +676,7 @@ Partial Public Class inav_postazione
                     Pulisci_Login()
                     Invia_Dati(azione, "nocredito")
                     ANC.Close()
+                    ANC_arc.Close()
                     Exit Sub
                 End If
             Else
@@ -678,6 +687,7 @@ Partial Public Class inav_postazione
                     Invia_Dati(azione, "nocredito")
 
                     ANC.Close()
+                    ANC_arc.Close()
                     Exit Sub
                 End If
             End If
@@ -718,6 +728,7 @@ Partial Public Class inav_postazione
                     ' plain "nocredito".
                     Invia_Dati(azione, "nocredito_" & Cliente_.Id)
                     ANC.Close()
+                    ANC_arc.Close()
                     Exit Sub
                 End If
             Else
@@ -727,6 +738,7 @@ Partial Public Class inav_postazione
                     Pulisci_Login()
                     Invia_Dati(azione, "nocredito_" & Cliente_.Id)
                     ANC.Close()
+                    ANC_arc.Close()
                     Exit Sub
                 End If
             End If
