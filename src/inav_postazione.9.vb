@@ -27,6 +27,7 @@ Partial Public Class inav_postazione
         Dim dbconn As OleDbConnection
         dbconn = New OleDbConnection(FrHome.var.Db_Conn)
         dbconn.Open()
+        Try
 
         'se arrivo fin quu ho già verificato che e' la prepagata non è in uso e 
         'quindi ora procedo con il determinare la tariffa , verificare gli abbonamenti
@@ -398,6 +399,9 @@ ele:
 
         ' Logs how many seconds the login took.
         FrHome.test_AddLine(Me.Postazione_Ip, "login cliente = " & FormatNumber((DateAndTime.Timer - start1), 4))
+        Finally
+            dbconn.Close()
+        End Try
 
     End Sub
 
