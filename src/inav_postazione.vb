@@ -138,6 +138,7 @@ Partial Public Class inav_postazione
     Public Sub Postazione_InConnessione(ByVal aHandle As Integer, ByVal ip As String, ByVal porta As Integer)
         Dim conn As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
         conn.Open()
+        Try
         Postazione_aHandle = aHandle
         Postazione_Ip = ip
         Postazione_Porta = porta
@@ -170,7 +171,9 @@ Partial Public Class inav_postazione
             ' record instead of adding another.
             Postazione_IdRec = rec.Rec_Add(FrHome.var.Db_Conn, True, conn)
         End If
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Public Sub Postazione_Rifiutato(ByVal aHandle As Integer, ByVal ip As String, ByVal porta As Integer)
