@@ -625,12 +625,13 @@ FineHappyHour:
                     dbPre.Saldo & "~" & _
                     FrHome.var.Licenza_Catena & "~" & _
                     FrHome.var.Licenza_Filiale & "~" & _
-                    scatto)
+                    car_att)
             End If
             ' scrivo un log
             FrHome.test_AddLine(Postazione_Ip, "login prepagata = " & FormatNumber(DateAndTime.Timer - t, 4))
         Else
             Invia_Dati(203, "error")
+            dbconn.Close()
         End If
     End Sub
 
