@@ -44,11 +44,12 @@ Public Class sub_db
                     Dim sql As New OleDbCommand("SELECT @@IDENTITY", ogg_ole)
                     i = sql.ExecuteScalar
                 End If
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Finally
                 If subito_chiudi = True Then
                     ogg_ole.Close()
                 End If
-            Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.OkOnly)
             End Try
             Return i
         Catch ex As Exception
@@ -79,10 +80,13 @@ Public Class sub_db
             '----------------------------------------------------------
             ' Esecuzione
             ' --------------------------------------------------------- 
-            command.ExecuteNonQuery()
-            If subito_chiudi = True Then
-                ogg_ole.Close()
-            End If
+            Try
+                command.ExecuteNonQuery()
+            Finally
+                If subito_chiudi = True Then
+                    ogg_ole.Close()
+                End If
+            End Try
         Catch ex As Exception
             MsgBox("Errore - Rec_Mod_funz_html, premere ok, segnalare anomalie", MsgBoxStyle.OkOnly)
         End Try
@@ -116,6 +120,7 @@ Public Class sub_db
                     Try
                         adapter.Update(ds, tabella)
                     Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.OkOnly)
                     End Try
 
                 End If
@@ -143,6 +148,7 @@ Public Class sub_db
                 ogg_ole.Close()
             End If
         Catch ex As Exception
+            MsgBox("Errore - Rec_Mod, premere ok, segnalare anomalie", MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
@@ -155,19 +161,24 @@ Public Class sub_db
                 ogg_ole.Open()
                 subito_chiudi = True
             End If
-            Dim command = New OleDbCommand("SELECT * FROM " & tabella & " WHERE id = " & id, ogg_ole)
-            Dim reader As OleDbDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
-            If reader.Read Then
-                For x As Integer = 0 To Campi.Count - 1
-                    risultato.Add(reader.Item(LCase(Campi(x))))
-                Next
-            End If
-            reader.Close()
-            If subito_chiudi = True Then
-                ogg_ole.Close()
-            End If
+            Dim reader As OleDbDataReader = Nothing
+            Try
+                Dim command = New OleDbCommand("SELECT * FROM " & tabella & " WHERE id = " & id, ogg_ole)
+                reader = command.ExecuteReader(CommandBehavior.SingleResult)
+                If reader.Read Then
+                    For x As Integer = 0 To Campi.Count - 1
+                        risultato.Add(reader.Item(LCase(Campi(x))))
+                    Next
+                End If
+            Finally
+                If Not IsNothing(reader) Then reader.Close()
+                If subito_chiudi = True Then
+                    ogg_ole.Close()
+                End If
+            End Try
             Rec_Find = risultato
         Catch ex As Exception
+            MsgBox("Rec Find, premere ok, segnalare anomalie", MsgBoxStyle.OkOnly)
         End Try
     End Function
 
@@ -180,19 +191,24 @@ Public Class sub_db
                 ogg_ole.Open()
                 subito_chiudi = True
             End If
-            Dim command = New OleDbCommand("SELECT * FROM " & tabella & " " & filtro, ogg_ole)
-            Dim reader As OleDbDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
-            If reader.Read Then
-                For x As Integer = 0 To Campi.Count - 1
-                    risultato.Add(reader.Item(LCase(Campi(x))))
-                Next
-            End If
-            reader.Close()
-            If subito_chiudi = True Then
-                ogg_ole.Close()
-            End If
+            Dim reader As OleDbDataReader = Nothing
+            Try
+                Dim command = New OleDbCommand("SELECT * FROM " & tabella & " " & filtro, ogg_ole)
+                reader = command.ExecuteReader(CommandBehavior.SingleResult)
+                If reader.Read Then
+                    For x As Integer = 0 To Campi.Count - 1
+                        risultato.Add(reader.Item(LCase(Campi(x))))
+                    Next
+                End If
+            Finally
+                If Not IsNothing(reader) Then reader.Close()
+                If subito_chiudi = True Then
+                    ogg_ole.Close()
+                End If
+            End Try
             Rec_FindFirst = risultato
         Catch ex As Exception
+            MsgBox("Rec FindFirst, premere ok, segnalare anomalie", MsgBoxStyle.OkOnly)
         End Try
     End Function
 
@@ -274,11 +290,14 @@ Public Class sub_db
             ogg_ole.Open()
             subito_chiudi = True
         End If
-        Dim myOleDbDataAdapter As New OleDb.OleDbDataAdapter(where, ogg_ole)
-        myOleDbDataAdapter.Fill(ds)
-        If subito_chiudi = True Then
-            ogg_ole.Close()
-        End If
+        Try
+            Dim myOleDbDataAdapter As New OleDb.OleDbDataAdapter(where, ogg_ole)
+            myOleDbDataAdapter.Fill(ds)
+        Finally
+            If subito_chiudi = True Then
+                ogg_ole.Close()
+            End If
+        End Try
     End Sub
 
 End Class
