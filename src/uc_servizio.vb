@@ -59,9 +59,10 @@ Public Class uc_servizio
 
     Private Sub Btn_Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Stop.Click
         Dim x As New Fr_Rec_Telefonia_Fine
+        Dim Fine As DateTime = Now
         x.FrHome = FrHome
         x.Cliente_Id = Cliente_Id
-        x.Sessione_Fine = Now
+        x.Sessione_Fine = Fine
         x.Sessione_Inizio = Sessione_Inizio
         x.Sessione_Luogo = Sessione_Luogo
         x.Sessione_RecId = Sessione_RecId
@@ -76,9 +77,9 @@ Public Class uc_servizio
         x.L_Servizio.Text = L_Servizio.Text
         x.L_Luogo.Text = L_Luogo.Text
         x.T_Dove.Text = L_Luogo.Text
-        x.T_Fine_H.Text = Now.Hour
-        x.T_Fine_M.Text = Now.Minute
-        x.T_Fine_S.Text = Now.Second
+        x.T_Fine_H.Text = Fine.Hour
+        x.T_Fine_M.Text = Fine.Minute
+        x.T_Fine_S.Text = Fine.Second
         x.ShowDialog()
         ' The main screen is refreshed only when the dialog reports a change, so a cancelled
         ' dialog leaves this card as it was.
@@ -86,6 +87,7 @@ Public Class uc_servizio
             kiuso = True
             FrHome.Aggiorna_Servizi()
         End If
+        x.Dispose()
     End Sub
 
 
