@@ -554,7 +554,7 @@ log_tess_err:
                 a(0) = Replace(a(0), " ", "") 'username
                 a(1) = Replace(a(1), "'", "''")
                 a(1) = Replace(a(1), " ", "") 'pwd
-                Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & Replace(a(0), "'", "''") & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(a(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+                Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & a(0) & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(a(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
 
             Case 216 'Login da Tessera su Gettoniera
 

@@ -383,7 +383,7 @@ abcd:
                 tots(0) = Replace(tots(0), " ", "")
                 tots(1) = Replace(tots(1), "'", "''")
                 tots(1) = Replace(tots(1), " ", "")
-                Me.login_Cliente_Conto("WHERE Login_Uid = '" & Replace(tots(0), "'", "''") & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(tots(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+                Me.login_Cliente_Conto("WHERE Login_Uid = '" & tots(0) & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(tots(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
             Case 203
                 Dim nop As String = DecryptString128Bit(dati, TipoCri.Reg_File)
                 Me.login_Prepagata(nop, False, 0)
@@ -510,7 +510,7 @@ abcd:
                 tots(0) = Replace(tots(0), " ", "")
                 tots(1) = Replace(tots(1), "'", "''")
                 tots(1) = Replace(tots(1), " ", "")
-                Me.Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & Replace(tots(0), "'", "''") & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(tots(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+                Me.Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & tots(0) & "' AND Login_Pwd = '" & EncryptString128Bit(Trim(tots(1)), TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
             Case 216
 
                 dati = DecryptString128Bit(dati, TipoCri.Reg_File)

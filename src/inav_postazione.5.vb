@@ -303,7 +303,7 @@ Partial Public Class inav_postazione
 
 
             Dim stringona As String = ""
-            For f As Integer = 0 To (Len(dati) / 100) - 1
+            For f As Integer = 0 To ((Len(dati) + 99) \ 100) - 1
                stringona &= (Mid(dati, 1 + (f * 100), 100))
                If Trim(Mid(dati, 1 + (f * 100), 100)) = "" Then Exit For
             Next
@@ -523,7 +523,7 @@ Partial Public Class inav_postazione
             arr(0) = Replace(arr(0), " ", "")
             arr(1) = Replace(arr(1), "'", "''")
             arr(1) = Replace(arr(1), " ", "")
-            Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & Replace(arr(0), "'", "''") & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(arr(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+            Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & arr(0) & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(arr(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
 
          Case 216
 

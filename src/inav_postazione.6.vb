@@ -299,7 +299,7 @@ Partial Public Class inav_postazione
                 End If
 
                 Dim dati2 As String = ""
-                For i As Integer = 0 To Len(dati) / 100 - 1
+                For i As Integer = 0 To ((Len(dati) + 99) \ 100) - 1
                     dati2 = dati2 & Mid(dati, 1 + (i * 100), 100)
                     If Trim(Mid(dati, 1 + (i * 100), 100)) = "" Then
                         Exit For
@@ -364,7 +364,7 @@ Partial Public Class inav_postazione
                 dtx(1) = Replace(dtx(1), "'", "''", 1, -1, vbBinaryCompare)
                 dtx(1) = Replace(dtx(1), " ", "", 1, -1, vbBinaryCompare)
 
-                login_Cliente_Conto("WHERE Login_Uid = '" & Replace(dtx(0), "'", "''", 1, -1, vbBinaryCompare) & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(dtx(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+                login_Cliente_Conto("WHERE Login_Uid = '" & dtx(0) & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(dtx(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
             Case 203
                 'Ricevo un LOGIN
                 'LOGIN 10 prendo nome utente e password e vedo se anagrafica o wifi
@@ -547,7 +547,7 @@ Partial Public Class inav_postazione
                 dtx(1) = Replace(dtx(1), "'", "''", 1, -1, vbBinaryCompare)
 
                 dtx(1) = Replace(dtx(1), " ", "", 1, -1, vbBinaryCompare)
-                Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & Replace(dtx(0), "'", "''", 1, -1, vbBinaryCompare) & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(dtx(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
+                Gettoniera_Cliente_Conto("WHERE Login_Uid = '" & dtx(0) & "' AND Login_Pwd = '" & funz_txt.EncryptString128Bit(Trim(dtx(1)), funz_txt.TipoCri.Pwd) & "' AND onoff > 0", azione, TipoLoginEnum.Password, False, 0)
             Case 216
                 dati = funz_txt.DecryptString128Bit(dati, funz_txt.TipoCri.Reg_File)
                 'Ricevo i dati dello SmartCard e vedo se è valido
