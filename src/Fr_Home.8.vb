@@ -330,8 +330,8 @@ Partial Public Class Fr_Home
             If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Postazione_min_chiusura = Now.Minute Then contaSpegniMin = True
 
             If contaSpegni And contaSpegniMin = True Then
-                If DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Chiusura Or _
-                DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Disconnesso Or _
+                If (DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Chiusura AndAlso _
+                DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione <> inav_postazione.StatoConn_Enum.Disconnesso) Or _
                 DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Stato_Connessione < 1 Then _
                 DirectCast(var.ArrPos.Item(contaQuale), inav_postazione).Invia_Dati(352, "")
             End If
