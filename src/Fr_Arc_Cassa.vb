@@ -147,6 +147,7 @@ Public Class Fr_Arc_Cassa
     Public Sub Rec_Find()
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ThreadFind = New Thread(AddressOf Find)
         ThreadFind.Start()
     End Sub

@@ -150,6 +150,7 @@ Public Class Fr_Arc_Registro
         Btn_Find.Visible = False
         Btn_DelFind.Visible = True
 
+        If Not IsNothing(ThreadFind) Then ThreadFind.Abort()
         ThreadFind = New System.Threading.Thread(AddressOf Find)
         ThreadFind.Start()
     End Sub
