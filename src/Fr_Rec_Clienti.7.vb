@@ -544,7 +544,7 @@ Partial Public Class Fr_Rec_Clienti
         T_Pwd.Text = strPwdRand
         ' This checks that the user id is unique among other customers. The generated password has
         ' already been placed in T_Pwd, and it stays there even when this warning is shown.
-        If Rec_Num(FrHome.var.Db_Conn, "db_anagrafiche", "WHERE Login_Uid = '" & Replace(T_Uid.Text, "'", "''") & "' AND id <> " & idrec) > 0 Then
+        If Rec_Num(FrHome.var.Db_Conn, "db_anagrafiche", "WHERE Login_Uid = '" & Replace(T_Uid.Text.Trim, "'", "''") & "' AND id <> " & idrec) > 0 Then
             System.Windows.Forms.MessageBox.Show("Il campo " & UCase(L_Log_UserId.Text.Trim) & " è già in uso per un'altro cliente", "errore salvataggio cliente", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             T_Uid.Focus()
             Exit Sub
