@@ -123,9 +123,8 @@
                 Case GradientModeEnum.Horizontal, GradientModeEnum.Horizontal_Back
                     _GradientLinearMode = Drawing2D.LinearGradientMode.Horizontal
             End Select
-            ' A repaint is requested only in the designer. At run time, the new mode shows on the
-            ' next repaint.
-            If DesignMode = True Then Me.Invalidate()
+            ' Repaints so the change shows at once.
+            Me.Invalidate()
         End Set
     End Property
     Dim _GradientMode As GradientModeEnum = GradientModeEnum.None
@@ -224,7 +223,7 @@
         End Get
         Set(ByVal Value As GradientModeEnum)
             _Titolo_GradientMode = Value
-            If DesignMode = True Then Me.Invalidate()
+            Me.Invalidate()
         End Set
     End Property
     Dim _Titolo_GradientMode As GradientModeEnum = GradientModeEnum.None
@@ -238,7 +237,7 @@
         End Get
         Set(ByVal Value As System.Drawing.ContentAlignment)
             _Titolo_TextAlign = Value
-            If DesignMode = True Then Me.Invalidate()
+            Me.Invalidate()
         End Set
     End Property
     Dim _Titolo_TextAlign As System.Drawing.ContentAlignment = ContentAlignment.MiddleLeft
