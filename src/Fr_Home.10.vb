@@ -184,7 +184,11 @@ Partial Public Class Fr_Home
         End If
 
 
-        SmtpMail.Send(msg)
+        Try
+            SmtpMail.Send(msg)
+        Catch exc As Exception
+
+        End Try
 
     End Sub
 #End Region
