@@ -186,6 +186,11 @@ Public Class CustomerTests
         Assert.Equal(1, lista.Items.Count)
         Assert.Equal("Rossi Mario", lista.Items(0).Text)
         Assert.Equal("12,50", lista.Items(0).SubItems(1).Text)
+        C(f, "T_Credito1").Text = "20"
+        Chiama(f, "Find")
+        Assert.Equal(0, lista.Items.Count)
+        C(f, "T_Credito1").Text = ""
+        Chiama(f, "Find")
 
         Dim file As String = IO.Path.Combine(h.var.Db_Path, "clienti.xls")
         f.GetType().GetProperty("Save_Esporta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f).FileName = file

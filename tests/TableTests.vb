@@ -113,6 +113,14 @@ Public Class TableTests
         Carica(g)
         Assert.Equal("mario", M(g, "T_Uid").Text)
         Assert.True(M(g, "Check_Cli1").Checked)
+        M(g, "T_Pwd1").Text = "nuova1"
+        M(g, "T_Pwd2").Text = "nuova2"
+        Rispondi(Sub(x) x.Close())
+        Chiama(g, "Btn_Ok_Click")
+        u.Rec_Find(h.var.Db_Conn, Nothing)
+        Assert.Equal(funz_txt.EncryptString128Bit("segreto1", funz_txt.TipoCri.Pwd), u.Pwd)
+        M(g, "T_Pwd1").Text = ""
+        M(g, "T_Pwd2").Text = ""
         M(g, "Check_Cli1").Checked = False
         Chiama(g, "Btn_Ok_Click")
         u.Rec_Find(h.var.Db_Conn, Nothing)
@@ -190,7 +198,9 @@ Public Class TableTests
         Assert.Equal(4, M(g, "Co_Intervallo").SelectedIndex)
         Assert.True(M(g, "Check_Prepagate").GetItemChecked(1))
         M(g, "Check_Prepagate").SetItemChecked(1, False)
+        M(g, "T_Prezzo").Text = "1,15"
         Chiama(g, "Btn_Ok_Click")
+        Assert.Equal(115, New db_tariffe(h.var.Db_Conn, "WHERE nome = 'Studenti'", Nothing).Tariffa_Prezzo)
         Assert.Equal(1, New db_tariffe_prepagate(h.var.Db_Conn, "WHERE valore = 500", Nothing).Tariffa)
 
         Dim c As Integer = Cliente(h, "Tariffa", t.Id)
