@@ -3,7 +3,7 @@
 ' arguments to <name>.log beside itself, prints them, and ends. As do_bck_velritec.exe, the backup
 ' helper, it first zips the sessions folder (sessioni: the dated folders of .weblog files) into
 ' sessioni.zip in the database folder, which the program's local backup then copies
-' (Fr_Home.9.vb Bak_Locale): its own folder, or the one named by the first line of pathdb.inav
+' (Fr_Home.Backup.vb Bak_Locale): its own folder, or the one named by the first line of pathdb.inav
 ' there, as the program reads it (Fr_Splash.vb load_Db_Test).
 Module Program
     Sub Main(ByVal args As String())

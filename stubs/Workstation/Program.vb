@@ -18,9 +18,9 @@
 ' little-endian, text in UTF-8, as in stubs/AxbsSocketLibrary.vb.
 ' It waits for the station and, when the connection drops, connects again until the station is
 ' back and walks the handshake anew; a session it was in (learnt from the station's answer to a
-' login or unlock) is handed back with 210, as inav_postazione.6.vb reads it, and browsing goes on.
+' login or unlock) is handed back with 210, as inav_postazione.Ricezione209.vb reads it, and browsing goes on.
 ' It ends on quit, on the station's close, reboot or shut down (301, 351, 352), or when refused.
-' Its process is named VelriTecClient, as the program looks for the kiosk client (Fr_Home.5.vb).
+' Its process is named VelriTecClient, as the program looks for the kiosk client (Fr_Home.Load.vb).
 ' Arguments: <local address> [port, 9074] [station name, PC-<last byte>].
 Imports System.Net
 Imports System.Net.Sockets
@@ -29,7 +29,7 @@ Imports System.Threading
 
 Module Program
 
-    ' The station picks its handler by this version (inav_postazione.7.vb Ricezione_Dati): 2.0.9
+    ' The station picks its handler by this version (inav_postazione.Ricezione.vb Ricezione_Dati): 2.0.9
     ' is ricezione_dati_209.
     Private Const Versione As String = "2.0.9"
 
@@ -81,7 +81,7 @@ Module Program
             Dim resto As String = If(parti.Length > 1, parti(1), "")
             Select Case LCase(parti(0))
                 Case "login"
-                    ' inav_postazione.6.vb case 201: Split(Decrypt(dati, Reg_File), vbTab), uid then pwd.
+                    ' inav_postazione.Ricezione209.vb case 201: Split(Decrypt(dati, Reg_File), vbTab), uid then pwd.
                     Dim up() As String = resto.Split(New Char() {" "c}, 2)
                     Invia(201, funz_txt.EncryptString128Bit(up(0) & vbTab & If(up.Length > 1, up(1), ""), funz_txt.TipoCri.Reg_File))
                 Case "card"
@@ -185,7 +185,7 @@ Module Program
         Return b
     End Function
 
-    ' What the station expects back for each packet (inav_postazione.6.vb ricezione_dati_209).
+    ' What the station expects back for each packet (inav_postazione.Ricezione209.vb ricezione_dati_209).
     Private Sub Gestisci(ByVal cmd As Integer, ByVal data As Byte())
         If cmd = 302 Then
             ' Update: the new client program, as bytes.
@@ -199,7 +199,7 @@ Module Program
         Select Case cmd
             Case 1
                 ' "ok" from Postazione_InConnessione (inav_postazione.vb); "clientfull" is a refusal.
-                ' ric_Connessione (inav_postazione.7.vb) splits on "\": ip, name, mac, version, os, pc name.
+                ' ric_Connessione (inav_postazione.Ricezione.vb) splits on "\": ip, name, mac, version, os, pc name.
                 If testo = "clientfull" Then fine = True
                 If testo = "ok" Then
                     Invia(2, localIp & "\" & nome & "\" & MacDa(localIp) & "\" & Versione & "\" & Environment.OSVersion.ToString() & "\" & Environment.MachineName)
