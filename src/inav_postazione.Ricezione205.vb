@@ -877,6 +877,8 @@ log_tess_err:
                         End If
                     End If
                 Next
+                ' Only the customer logged in on this station changes his own password.
+                If Int(password1) <> Login_Anagrafica_Id Then Exit Select
 
                 Dim ConCp As OleDb.OleDbConnection
                 ConCp = New OleDb.OleDbConnection(FrHome.var.Db_Conn)

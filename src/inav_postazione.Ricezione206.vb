@@ -783,6 +783,8 @@ abcd:
                         End If
                     End If
                 Next
+                ' Only the customer logged in on this station changes his own password.
+                If Int(ana) <> Login_Anagrafica_Id Then Exit Select
                 Dim conn_Inav As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
                 conn_Inav.Open()
                 Dim tmp As New db_anagrafiche

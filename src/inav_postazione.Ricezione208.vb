@@ -839,6 +839,8 @@ Partial Public Class inav_postazione
                   End If
                End If
             Next
+            ' Only the customer logged in on this station changes his own password.
+            If Int(txtid) <> Login_Anagrafica_Id Then Exit Select
             Dim m_conn As New System.Data.OleDb.OleDbConnection(FrHome.var.Db_Conn)
             m_conn.Open()
 

@@ -929,6 +929,8 @@ Partial Public Class inav_postazione
                         End If
                     End If
                 Next
+                ' Only the customer logged in on this station changes his own password.
+                If Int(numericod2) <> Login_Anagrafica_Id Then Exit Select
 
                 Dim db_conn As New OleDb.OleDbConnection(FrHome.var.Db_Conn)
                 db_conn.Open()

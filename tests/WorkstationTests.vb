@@ -233,6 +233,12 @@ Public Class WorkstationTests
         Assert.StartsWith("995" & vbTab, a.Attendi(209))
         b.Invia(201, Cifra("ricco" & vbTab & "pass2"))
         Assert.Equal("", b.Attendi(208))
+        ' A station changes the password of the customer logged in on it, and of no other.
+        a.Invia(239, povero & ";nuova")
+        a.Invia(239, ricco & ";nuova")
+        Assert.Equal("ok", a.Attendi(239))
+        Assert.Equal(funz_txt.EncryptString128Bit("pass1", funz_txt.TipoCri.Pwd), New db_anagrafiche(h.var.Db_Conn, povero, Nothing).Login_Pwd)
+        Assert.Equal(funz_txt.EncryptString128Bit("nuova", funz_txt.TipoCri.Pwd), New db_anagrafiche(h.var.Db_Conn, ricco, Nothing).Login_Pwd)
         Assert.Equal(inav_postazione.TipoLoginEnum.Password, Stazione(h, "127.0.0.2").Login_Tipo_login)
         Assert.Equal(inav_postazione.TipoLoginEnum.No, Stazione(h, "127.0.0.3").Login_Tipo_login)
         a.Chiudi()
