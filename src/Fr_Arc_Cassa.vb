@@ -231,6 +231,11 @@ Public Class Fr_Arc_Cassa
     '***                                                                                    ***
     '******************************************************************************************
     Public Sub Find()  '*** Routine Privata ***
+        ' Started on its own thread by Rec_Find; the list and the totals belong to the form's.
+        If InvokeRequired Then
+            Invoke(New MethodInvoker(AddressOf Find))
+            Return
+        End If
         ' The same filter runs against both databases. Archive rows are added first with Tag "S",
         ' then active rows with Tag "L". Each block is ordered by dataorainizio on its own, so the
         ' combined list is not one single time sequence.

@@ -164,6 +164,11 @@ Public Class Fr_Arc_Registro
     End Sub
 
     Public Sub Find()
+        ' Started on its own thread by Rec_Find; the list and the totals belong to the form's.
+        If InvokeRequired Then
+            Invoke(New MethodInvoker(AddressOf Find))
+            Return
+        End If
         Dim q As Integer
 
         Dim avvio, fine As String
@@ -490,14 +495,25 @@ Public Class Fr_Arc_Registro
 
             '-Tipo
             Select Case ds_vendita.Tables(0).Rows(q).Item("tipomov")
-                ' In this block only nav and phone are labelled and counted. Other types get an
-                ' empty Tipo cell and stay out of the totals.
+                ' Labelled and counted as in the archive block above.
                 Case "nav"
                     item.SubItems.Add("Navigazione")
                     nav_num = nav_num + 1
                     nav_tm = nav_tm + ds_vendita.Tables(0).Rows(q).Item("durata")
                 Case "phone"
                     item.SubItems.Add("Telefonia")
+                    serv_num = serv_num + 1
+                    serv_tm = serv_tm + ds_vendita.Tables(0).Rows(q).Item("durata")
+                Case "wifi"
+                    item.SubItems.Add("Wi Fi")
+                    serv_num = serv_num + 1
+                    serv_tm = serv_tm + ds_vendita.Tables(0).Rows(q).Item("durata")
+                Case "posto"
+                    item.SubItems.Add("Posto Ass.")
+                    serv_num = serv_num + 1
+                    serv_tm = serv_tm + ds_vendita.Tables(0).Rows(q).Item("durata")
+                Case "altro"
+                    item.SubItems.Add("Altro")
                     serv_num = serv_num + 1
                     serv_tm = serv_tm + ds_vendita.Tables(0).Rows(q).Item("durata")
                 Case Else

@@ -49,6 +49,16 @@ Public Class LogCashTests
         Return it
     End Function
 
+    ' Lets a search thread end, the form's events being handled meanwhile: Find runs on the form's
+    ' thread. Any control touched from another thread throws.
+    Private Shared Sub Attendi(t As Threading.Thread)
+        Control.CheckForIllegalCrossThreadCalls = True
+        While t.IsAlive
+            Application.DoEvents()
+        End While
+        Control.CheckForIllegalCrossThreadCalls = False
+    End Sub
+
     <Fact>
     Public Sub Registro_finds_and_totals_sessions_of_both_files_by_dates_station_and_customer()
         Dim h As Fr_Home = TestDb.NuovaHome()
@@ -58,16 +68,19 @@ Public Class LogCashTests
         Mov(h.var.Db_Arc_Conn, "nav", oggi.AddDays(-3), 60, "PC1", 2, "Bianchi Anna", 100)
         Mov(h.var.Db_Conn, "nav", oggi.AddHours(2), 3600, "PC2", 2, "Rossi Mario", 300)
         Mov(h.var.Db_Conn, "ver", oggi, 0, "PC2", 2, "Rossi Mario", 1000)
+        Mov(h.var.Db_Conn, "wifi", oggi.AddHours(3), 600, "PC3", 2, "Verdi Luca", 100)
         Dim r As New Fr_Arc_Registro With {.frhome = h}
         r.Show()
         ' Load finds today's sessions: the archive's first, then the main file's.
-        Assert.Equal({"S1 10:00:00", "S2 11:00:00", "L1 12:00:00"}, Testi(F(r, "Li_Registro")))
+        Assert.Equal({"S1 10:00:00", "S2 11:00:00", "L1 12:00:00", "L3 13:00:00"}, Testi(F(r, "Li_Registro")))
+        Assert.Equal("Wi Fi", F(r, "Li_Registro").Items(3).SubItems(4).Text)
         Assert.Equal("2", F(r, "L_Navigazione_Num").Text)
         Assert.Equal("1h 30' 00''", F(r, "L_Navigazione_Time").Text)
-        Assert.Equal("1", F(r, "L_Servizi_Num").Text)
-        Assert.Equal("1h 40' 00''", F(r, "L_Tot_Time").Text)
+        Assert.Equal("2", F(r, "L_Servizi_Num").Text)
+        Assert.Equal("1h 50' 00''", F(r, "L_Tot_Time").Text)
         F(r, "T_Pos_Nome").Text = "pc2"
-        r.Find()
+        r.Rec_Find()
+        Attendi(r.ThreadFind)
         Assert.Equal({"L1 12:00:00"}, Testi(F(r, "Li_Registro")))
         F(r, "T_Pos_Nome").Text = ""
         F(r, "T_Nome").Text = "bianchi"
@@ -152,7 +165,7 @@ Public Class LogCashTests
         Clic(c, "CMenu_Cassa_Popup")
         Assert.False(F(c, "Menu_Pagato").Enabled)
         Clic(c, "Menu_Pagato_Click")
-        c.ThreadFind.Join()
+        Attendi(c.ThreadFind)
         Assert.Equal(1, New db_mov(h.var.Db_Arc_Conn, 1, Nothing).Pagato)
         Assert.Equal(0, New db_mov(h.var.Db_Conn, 1, Nothing).Pagato)
 
@@ -168,7 +181,7 @@ Public Class LogCashTests
         Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Conn, "db_mov", "WHERE id = 2"))
         Rispondi(DialogResult.Yes)
         Clic(c, "Menu_Del_Click")
-        c.ThreadFind.Join()
+        Attendi(c.ThreadFind)
         Assert.Equal(0, sub_db.Rec_Num(h.var.Db_Conn, "db_mov", "WHERE id = 2"))
         Assert.DoesNotContain("L2 Vendita Prepagata", Testi(lista))
         Assert.Equal(FormatNumber(12.5, 2), F(c, "L_Tot_in").Text)
