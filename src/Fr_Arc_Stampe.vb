@@ -5,7 +5,7 @@ Imports System.Data.OleDb
 Partial Public Class Fr_Arc_Stampe
 
 	Public frhome As Fr_Home
-    Private selid, selid2 As Integer
+    Private selid, selid2, selpos As Integer
     Private seltipo As String
 
 	Public Sub New()
@@ -107,8 +107,10 @@ Partial Public Class Fr_Arc_Stampe
 
     Private Sub CMenu_Cassa_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMenu_Cassa.Popup
         Try
-            If lista.SelectedItems.Count >= 0 Then
+            If lista.SelectedItems.Count > 0 Then
                 selid = CType(lista.SelectedItems.Item(0).Tag, Integer)
+            Else
+                selid = 0
             End If
         Catch ex As Exception
         End Try
@@ -145,19 +147,21 @@ Partial Public Class Fr_Arc_Stampe
 
     Private Sub CMenu_Pos_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMenu_Pos.Popup
         Try
-            If listapos.SelectedItems.Count >= 0 Then
-                selid2 = CType(listapos.SelectedItems.Item(0).Tag, Integer)
+            If listapos.SelectedItems.Count > 0 Then
+                selpos = CType(listapos.SelectedItems.Item(0).Tag, Integer)
+            Else
+                selpos = 0
             End If
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub Menu_Del_pos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Del_pos.Click
-        aggiorna_db_pos(selid2, 2)
+        aggiorna_db_pos(selpos, 2)
     End Sub
 
     Private Sub Menu_Mod_Pos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Mod_Pos.Click
-        aggiorna_db_pos(selid2, 1)
+        aggiorna_db_pos(selpos, 1)
     End Sub
 
     Function aggiorna_db_pos(ByVal id As Integer, ByVal act As Byte)
@@ -176,9 +180,10 @@ Partial Public Class Fr_Arc_Stampe
                     dp.Rec_Mod(frhome.var.Db_Conn, con)
                 End If
                 selid2 = 0
-            ' selid2 is left unchanged here, so the next OK press passes this non-zero id and
-            ' modifies the loaded row.
+            ' selid2 takes the loaded row's id here, so the next OK press passes this non-zero id
+            ' and modifies the loaded row.
             Case 1 'carica per la modifica
+                selid2 = id
                 dp.Id = id
                 dp.Rec_Find(frhome.var.Db_Conn, con)
                 T_IP.Text = dp.ip
@@ -205,11 +210,12 @@ Partial Public Class Fr_Arc_Stampe
     End Sub
 
     ''' <summary>
-    ''' selid2 is 0 unless a workstation was picked from the list, so 0 adds a new row and any other
-    ''' value modifies that row.
+    ''' selid2 is 0 unless a workstation was loaded with Modifica, so 0 adds a new row and any other
+    ''' value modifies that row once.
     ''' </summary>
     Private Sub Btn_Ok_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Ok.Click
         gestione_postazioni(0, selid2)
+        selid2 = 0
     End Sub
 
     Private Sub FxPanel1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FxPanel1.Click

@@ -506,6 +506,10 @@ Public Class StationCommandTests
             Clic(fs, "CMenu_Cassa_Popup")
             Clic(fs, "Menu_Avvia_Click")
             Assert.Equal("CC", New db_stampe(h.var.Db_Stampe, job.Id, Nothing).Stampa_Stato)
+            ' With no row selected, the menu acts on no job, not on the one chosen before.
+            Clic(fs, "CMenu_Cassa_Popup")
+            Clic(fs, "Menu_Del_Click")
+            Assert.Equal("CC", New db_stampe(h.var.Db_Stampe, job.Id, Nothing).Stampa_Stato)
             lista.Items(0).Selected = True
             Clic(fs, "CMenu_Cassa_Popup")
             Clic(fs, "Menu_Del_Click")
@@ -518,6 +522,23 @@ Public Class StationCommandTests
             Clic(fs, "Btn_Ok_Click")
             Assert.Equal("PC-T", CType(Ctl(fs, "listapos"), ListView).Items(0).Text)
             Assert.Equal({"127.0.0.11"}, h.var.ar_stampe_ok_ip.ToArray())
+            ' Modifica loads a station for one OK, after which OK adds again; a menu opened on a
+            ' row and left, or opened on no row, changes or deletes nothing.
+            Dim lp As ListView = Ctl(fs, "listapos")
+            lp.Items(0).Selected = True
+            Clic(fs, "CMenu_Pos_Popup")
+            Clic(fs, "Menu_Mod_Pos_Click")
+            Ctl(fs, "T_IP").Text = "127.0.0.12"
+            Clic(fs, "Btn_Ok_Click")
+            Ctl(fs, "T_Nome").Text = "PC-U" : Ctl(fs, "T_IP").Text = "127.0.0.13"
+            Clic(fs, "Btn_Ok_Click")
+            lp.Items(0).Selected = True
+            Clic(fs, "CMenu_Pos_Popup")
+            Ctl(fs, "T_Nome").Text = "PC-V" : Ctl(fs, "T_IP").Text = "127.0.0.14"
+            Clic(fs, "Btn_Ok_Click")
+            Clic(fs, "CMenu_Pos_Popup")
+            Clic(fs, "Menu_Del_pos_Click")
+            Assert.Equal({"127.0.0.12", "127.0.0.13", "127.0.0.14"}, h.var.ar_stampe_ok_ip.ToArray())
         Finally
             Chiudi(h)
         End Try
