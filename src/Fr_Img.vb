@@ -314,6 +314,7 @@ Public Class Fr_Img
             Pic_Foto.Image = Nothing
             Pic_Foto.Visible = False
             Pan_Mod.Enabled = False
+            imgw = 0 : imgh = 0
         End If
     End Sub
 
@@ -518,6 +519,8 @@ Public Class Fr_Img
 #End Region
 
     Private Sub Btn_WebCam_Annulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_WebCam_Annulla.Click
+        ' Annulla is shown only while the preview runs: it is stopped as Stop does.
+        Btn_WebCam_Stop_Click(sender, e)
         Panel_WebCam.Visible = False
         Pan_Img.Visible = True
     End Sub

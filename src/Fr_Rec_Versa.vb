@@ -246,9 +246,9 @@ Public Class Fr_Rec_Versa
                 Dim mm As String
                 Select Case True
                     Case FrHome.var.webok1
-                        mm = funz_html.InviaPost(FrHome.var.websrv1 & "stat_mov.asp?" & Str, "ana=" & Replace(sb.ToString, " ", "<space>"))
+                        mm = funz_html.InviaPost(FrHome.var.websrv1 & "stat_mov.asp?" & Str, "ana=" & System.Web.HttpUtility.UrlEncode(Replace(sb.ToString, " ", "<space>")))
                     Case FrHome.var.webok2
-                        mm = funz_html.InviaPost(FrHome.var.websrv2 & "stat_mov.asp?" & Str, "ana=" & Replace(sb.ToString, " ", "<space>"))
+                        mm = funz_html.InviaPost(FrHome.var.websrv2 & "stat_mov.asp?" & Str, "ana=" & System.Web.HttpUtility.UrlEncode(Replace(sb.ToString, " ", "<space>")))
                 End Select
             End If
         End If
@@ -318,9 +318,9 @@ Public Class Fr_Rec_Versa
                 Dim mm As String
                 Select Case True
                     Case FrHome.var.webok1
-                        mm = funz_html.InviaPost(FrHome.var.websrv1 & "stat_mov.asp?" & Str, "ana=" & Replace(sb.ToString, " ", "<space>"))
+                        mm = funz_html.InviaPost(FrHome.var.websrv1 & "stat_mov.asp?" & Str, "ana=" & System.Web.HttpUtility.UrlEncode(Replace(sb.ToString, " ", "<space>")))
                     Case FrHome.var.webok2
-                        mm = funz_html.InviaPost(FrHome.var.websrv2 & "stat_mov.asp?" & Str, "ana=" & Replace(sb.ToString, " ", "<space>"))
+                        mm = funz_html.InviaPost(FrHome.var.websrv2 & "stat_mov.asp?" & Str, "ana=" & System.Web.HttpUtility.UrlEncode(Replace(sb.ToString, " ", "<space>")))
                 End Select
             End If
         End If

@@ -1,4 +1,5 @@
 Imports VelriTec.clsFTP
+Imports System.Web.HttpUtility
 
 Public Class funz_html
 
@@ -80,32 +81,32 @@ Public Class funz_html
         myRec_Ana.Rec_Find(frhome.var.Db_Conn, conn)
 
         Dim txtpost As String = ""
-        txtpost &= "nome=" & myRec_Ana.Nome
-        txtpost &= "&cognome=" & myRec_Ana.Cognome
-        txtpost &= "&sesso=" & myRec_Ana.Sesso
-        txtpost &= "&natocitta=" & myRec_Ana.Nato_Citta
-        txtpost &= "&natodata=" & myRec_Ana.Nato_Data
-        txtpost &= "&nazionalita=" & myRec_Ana.Nazionalita
-        txtpost &= "&resindirizzo=" & myRec_Ana.Res_Indirizzo
-        txtpost &= "&rescap=" & myRec_Ana.Res_Cap
-        txtpost &= "&rescitta=" & myRec_Ana.Res_Citta
-        txtpost &= "&resprov=" & myRec_Ana.Res_Prov
-        txtpost &= "&resnazione=" & myRec_Ana.Res_Nazione
-        txtpost &= "&restel=" & myRec_Ana.Res_Tel
-        txtpost &= "&resmail=" & myRec_Ana.Res_Mail
-        txtpost &= "&docdes=" & myRec_Ana.Doc_Desc
-        txtpost &= "&docnum=" & myRec_Ana.Doc_Num
-        txtpost &= "&docda=" & myRec_Ana.Doc_Rilasc_Da
-        txtpost &= "&docil=" & myRec_Ana.Doc_Rilasc_il
-        txtpost &= "&docsca=" & myRec_Ana.Doc_Scadenza
-        txtpost &= "&loginuid=" & myRec_Ana.Login_Uid
-        txtpost &= "&loginpwd=" & myRec_Ana.Login_Pwd
-        txtpost &= "&loginscadenza=" & myRec_Ana.Login_Scadenza
+        txtpost &= "nome=" & UrlEncode(myRec_Ana.Nome)
+        txtpost &= "&cognome=" & UrlEncode(myRec_Ana.Cognome)
+        txtpost &= "&sesso=" & UrlEncode(myRec_Ana.Sesso)
+        txtpost &= "&natocitta=" & UrlEncode(myRec_Ana.Nato_Citta)
+        txtpost &= "&natodata=" & UrlEncode(myRec_Ana.Nato_Data)
+        txtpost &= "&nazionalita=" & UrlEncode(myRec_Ana.Nazionalita)
+        txtpost &= "&resindirizzo=" & UrlEncode(myRec_Ana.Res_Indirizzo)
+        txtpost &= "&rescap=" & UrlEncode(myRec_Ana.Res_Cap)
+        txtpost &= "&rescitta=" & UrlEncode(myRec_Ana.Res_Citta)
+        txtpost &= "&resprov=" & UrlEncode(myRec_Ana.Res_Prov)
+        txtpost &= "&resnazione=" & UrlEncode(myRec_Ana.Res_Nazione)
+        txtpost &= "&restel=" & UrlEncode(myRec_Ana.Res_Tel)
+        txtpost &= "&resmail=" & UrlEncode(myRec_Ana.Res_Mail)
+        txtpost &= "&docdes=" & UrlEncode(myRec_Ana.Doc_Desc)
+        txtpost &= "&docnum=" & UrlEncode(myRec_Ana.Doc_Num)
+        txtpost &= "&docda=" & UrlEncode(myRec_Ana.Doc_Rilasc_Da)
+        txtpost &= "&docil=" & UrlEncode(myRec_Ana.Doc_Rilasc_il)
+        txtpost &= "&docsca=" & UrlEncode(myRec_Ana.Doc_Scadenza)
+        txtpost &= "&loginuid=" & UrlEncode(myRec_Ana.Login_Uid)
+        txtpost &= "&loginpwd=" & UrlEncode(myRec_Ana.Login_Pwd)
+        txtpost &= "&loginscadenza=" & UrlEncode(myRec_Ana.Login_Scadenza)
         txtpost &= "&tariffa=" & myRec_Ana.Tariffa
         txtpost &= "&abbonamento=" & myRec_Ana.Abbonamento
         txtpost &= "&sicurezza=" & myRec_Ana.Sicurezza
-        txtpost &= "&extra=" & myRec_Ana.Extra
-        txtpost &= "&note=" & myRec_Ana.Annotazioni
+        txtpost &= "&extra=" & UrlEncode(myRec_Ana.Extra)
+        txtpost &= "&note=" & UrlEncode(myRec_Ana.Annotazioni)
         txtpost &= "&saldo=" & myRec_Ana.Saldo
         txtpost &= "&smartcard=" & myRec_Ana.SmartCard
         txtpost &= "&onoff=" & myRec_Ana.OnOff
@@ -187,10 +188,10 @@ Public Class funz_html
         Dim myrep As String = ""
         Dim cond As Boolean = True
         If cond = frhome.var.webok1 Then
-            myrep = InviaPost(frhome.var.websrv1 & "anagrafiche_all.asp?" & testo, "ana=" & sb.ToString)
+            myrep = InviaPost(frhome.var.websrv1 & "anagrafiche_all.asp?" & testo, "ana=" & UrlEncode(sb.ToString))
         Else
             If cond = frhome.var.webok2 Then
-                myrep = InviaPost(frhome.var.websrv2 & "anagrafiche_all.asp?" & testo, "ana=" & sb.ToString)
+                myrep = InviaPost(frhome.var.websrv2 & "anagrafiche_all.asp?" & testo, "ana=" & UrlEncode(sb.ToString))
             End If
         End If
 
@@ -257,10 +258,10 @@ Public Class funz_html
         Dim myrep As String = ""
         Dim cond As Boolean = True
         If cond = frhome.var.webok1 Then
-            myrep = InviaPost(frhome.var.websrv1 & "stat_mov.asp?" & testo, "ana=" & sb.ToString)
+            myrep = InviaPost(frhome.var.websrv1 & "stat_mov.asp?" & testo, "ana=" & UrlEncode(sb.ToString))
         Else
             If cond = frhome.var.webok2 Then
-                myrep = InviaPost(frhome.var.websrv2 & "stat_mov.asp?" & testo, "ana=" & sb.ToString)
+                myrep = InviaPost(frhome.var.websrv2 & "stat_mov.asp?" & testo, "ana=" & UrlEncode(sb.ToString))
             End If
         End If
 

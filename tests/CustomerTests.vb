@@ -307,7 +307,14 @@ Public Class CustomerTests
             Application.DoEvents()
         Next
         Assert.True(i.Enabled)
-        i.Close()
+        ' An oversized image, once deleted, no longer stops OK.
+        C(i, "L_Img").Text = funz_img.ImageToString(New Drawing.Bitmap(1700, 10))
+        C(i, "Btn_Img_Del").PerformClick()
+        Using r As New Risponde()
+            C(i, "Btn_Ok").PerformClick()
+            Assert.Empty(r.Titoli)
+        End Using
+        Assert.True(i.mody)
 
         Dim z As New Fr_Zoom_img With {.img_str = foto}
         z.Show()
@@ -450,5 +457,32 @@ Public Class CustomerTests
         Next
         Assert.Equal(1800, Saldo(h, id))
         Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Arc_Conn, "db_mov", "WHERE tipomov = 'phone' AND valore = 150 AND durata = 300 AND pos_nome = 'Cabina1' AND login_id = " & id))
+    End Sub
+
+    <Fact>
+    Public Sub Web_update_of_a_customer_posts_each_field_whole()
+        Dim h As Fr_Home = Home()
+        Dim id As Integer = New db_anagrafiche With {.Cognome = "Rossi", .Nome = "Mario", .Annotazioni = "A&B=C+D", .OnOff = 1}.Rec_Add(h.var.Db_Conn, True, Nothing)
+        Dim libera As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        libera.Start()
+        h.var.websrv1 = "http://127.0.0.1:" & CType(libera.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        libera.Stop()
+        Dim server As New Net.HttpListener()
+        server.Prefixes.Add(h.var.websrv1)
+        server.Start()
+        Dim corpo As String = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Dim ctx As Net.HttpListenerContext = server.GetContext()
+                                          corpo = New IO.StreamReader(ctx.Request.InputStream).ReadToEnd()
+                                          ctx.Response.Close()
+                                      End Sub)
+        t.Start()
+        h.var.webok1 = True
+        funz_html.Aggiorna_Anagrafiche1(h, 1, 1, id)
+        t.Join()
+        server.Stop()
+        Dim campi As Dictionary(Of String, String) = corpo.Split("&"c).Select(Function(c) c.Split("="c)).ToDictionary(Function(c) c(0), Function(c) Uri.UnescapeDataString(c(1).Replace("+", " ")))
+        Assert.Equal("A&B=C+D", campi("note"))
+        Assert.Equal("Rossi", campi("cognome"))
     End Sub
 End Class
