@@ -156,14 +156,16 @@ Public Class Fr_Rec_Client_Mac_Address
                 ' as they are.
                 db_prep.Rec_FindFirst(Fr_Home.var.Db_Conn, "WHERE serie='" & str_sql(col, False) & "';", conn)
 
-                ' A customer name is appended only when the sale record points to a registry
-                ' entry.
+                ' The customer's name when the sale record points to a registry entry, else an
+                ' empty one, so that ar_cliente stays in step with ar_pc and ar_residuo.
                 If db_prep.Anagrafica > 0 Then
                     Dim db_ana As New db_anagrafiche
                     db_ana.Id = db_prep.Anagrafica
                     db_ana.Rec_Find(Fr_Home.var.Db_Conn, conn)
                     ar_cliente.Add(db_ana.Nome & " " & db_ana.Cognome)
                     db.testo = "TESSERA CLIENTE " & db_ana.Nome & " " & db_ana.Cognome
+                Else
+                    ar_cliente.Add("")
                 End If
                 conn.Close()
             End If

@@ -153,6 +153,7 @@ Public Class cl_mysql
             End If
             anagrafica_find = True
         End While
+        myrd.Close()
         Return anagrafica_find
     End Function
 

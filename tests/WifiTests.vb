@@ -147,11 +147,14 @@ Public Class WifiTests
         Sql(h, "INSERT INTO radcheck (UserName, Attribute, op, Value) VALUES (@p0, 'Max-All-Session', ':=', '3600')", card)
         Sql(h, "INSERT INTO radacct (UserName, AcctStopTime, AcctSessionTime, CallingStationId) VALUES (@p0, NOW(), 600, @p1)", card, mac1)
         Sql(h, "INSERT INTO radacct (UserName, AcctSessionTime, CallingStationId) VALUES (@p0, 60, @p1)", card, mac1)
+        ' A card sold to no customer, open on a third station.
+        Sql(h, "INSERT INTO prepagate (id) VALUES (@p0)", tag & "-2")
+        Sql(h, "INSERT INTO radacct (UserName, AcctSessionTime, CallingStationId) VALUES (@p0, 120, @p1)", tag & "-2", tag & "-m3")
 
         Dim f As New Fr_Rec_Client_Mac_Address
         f.Fr_Home = h
         f.Show()
-        For Each pc As String() In {({mac1, "PC uno"}), ({tag & "-m2", "PC due"})}
+        For Each pc As String() In {({mac1, "PC uno"}), ({tag & "-m2", "PC due"}), ({tag & "-m3", "PC tre"})}
             Dim aggiungi As New Fr_Rec_PosWifi ' Aggiungi: one dialog per workstation
             aggiungi.Fr_MC = f
             Ctl(aggiungi, "T_1").Text = pc(0)
@@ -163,9 +166,10 @@ Public Class WifiTests
         Chiama(f, "Tim_Find_Tick")
         Chiama(f, "Tim_Find_Tick")
         Dim lista As ListView = CType(Ctl(f, "Lista"), ListView)
-        Assert.Equal(2, lista.Items.Count)
+        Assert.Equal(3, lista.Items.Count)
         Assert.Equal({"PC uno", "Bianchi Anna", "2940"}, {lista.Items(0).Text, lista.Items(0).SubItems(1).Text, lista.Items(0).SubItems(3).Text})
         Assert.Equal({"PC due", ""}, {lista.Items(1).Text, lista.Items(1).SubItems(1).Text})
+        Assert.Equal({"PC tre", "", "120"}, {lista.Items(2).Text, lista.Items(2).SubItems(1).Text, lista.Items(2).SubItems(3).Text})
         f.Close()
     End Sub
 End Class
