@@ -603,7 +603,7 @@ Partial Public Class Fr_Home
     'carico gli indirizzi e gli id per vedere gli stati delle postazioni in sede
     Function load_flash_start()
         flash_start.Fr_Home = Me
-        flash_start.connessione = (String.Format("server={0};user id={1}; password={2}; database=db_flashstart; pooling=false", opz.flash_ip, "root", "YOUR_DB_PASSWORD"))
+        flash_start.connessione = (String.Format("server={0};user id={1}; password={2}; database=db_flashstart; pooling=false", opz.flash_ip, System.Configuration.ConfigurationManager.AppSettings("flash_utente"), System.Configuration.ConfigurationManager.AppSettings("flash_password")))
         ' Groups are listed only when the connection opens. A failed open is not reported here.
         If flash_start.apri() = True Then
             flash_start.elenco_gruppi(-1, "")
