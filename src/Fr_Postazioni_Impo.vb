@@ -124,11 +124,14 @@ Public Class Fr_Postazioni_Impo
 
     Private Sub B_Avvia_all_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Avvia_all.Click
 
-        ' Every station is woken, not only the selected ones, and each gets four wake requests.
+        ' Only the selected stations are woken, as Spegni reads the flags, and each gets four
+        ' wake requests.
         For j As Integer = 0 To 3
             For i As Integer = 0 To Fr_Home.var.ArrPos.Count - 1
-                Fr_Home.wol.macAddress = Fr_Home.var.ArrPos(i).Postazione_MacAdd
-                Fr_Home.wol.wakeIt()
+                If pos_cli_stato.Item(i) = "Sì" Then
+                    Fr_Home.wol.macAddress = Fr_Home.var.ArrPos(i).Postazione_MacAdd
+                    Fr_Home.wol.wakeIt()
+                End If
             Next
         Next
 

@@ -361,6 +361,13 @@ Public Class StationCommandTests
             Assert.Equal("352 ", Testo(peer.Ricevi()))
             Dim pacchetto As String = "FF-FF-FF-FF-FF-FF 02-00-7F-00-00-08 02-00-7F-00-00-08 102"
             Assert.Equal(Enumerable.Repeat(pacchetto, 4), Risvegli(Sub() Clic(impo, "B_Avvia_all_Click")))
+            ' Seleziona on its row turns the station's flag to No: Avvia Selezionati leaves it asleep.
+            Dim righe As ListView = CType(Ctl(impo, "ListView1"), ListView)
+            Assert.NotEqual(IntPtr.Zero, righe.Handle)
+            righe.Items(0).Selected = True
+            Clic(impo, "Menu_Seleziona_Click")
+            Assert.Equal("No", righe.Items(0).SubItems(3).Text)
+            Assert.Empty(Risvegli(Sub() Clic(impo, "B_Avvia_all_Click")))
 
             ' Opening and closing at this minute, saved in the station's row.
             If Now.Second > 45 Then Thread.Sleep((61 - Now.Second) * 1000)
