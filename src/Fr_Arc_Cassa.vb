@@ -305,13 +305,13 @@ Public Class Fr_Arc_Cassa
                         uscite = uscite + tmpActDataSet.Tables(0).Rows(nr1).Item("valore")
                         Tot = Tot + tmpActDataSet.Tables(0).Rows(nr1).Item("valore")
                     End If
-                ' "pre" amounts are read as positive. They are shown with a leading "-", added to
-                ' uscite and subtracted from Tot.
+                ' "pre" amounts are read as positive. They are shown with a leading "-" and
+                ' subtracted from uscite and Tot, so uscite sums the Uscita column as shown.
                 Case "pre"
                     tmpItem.SubItems.Add("Prelievo")
                     tmpItem.SubItems.Add("")
                     tmpItem.SubItems.Add("-" & FormatNumber(tmpActDataSet.Tables(0).Rows(nr1).Item("valore") / 100, 2))
-                    uscite = uscite + tmpActDataSet.Tables(0).Rows(nr1).Item("valore")
+                    uscite = uscite - tmpActDataSet.Tables(0).Rows(nr1).Item("valore")
                     Tot = Tot - tmpActDataSet.Tables(0).Rows(nr1).Item("valore")
                 Case "sc_init"
                     tmpItem.SubItems.Add("Caparra SmartCard")
@@ -416,7 +416,7 @@ Public Class Fr_Arc_Cassa
                     tmpItem.SubItems.Add("Prelievo")
                     tmpItem.SubItems.Add("")
                     tmpItem.SubItems.Add("-" & FormatNumber(tmpMovDataSet.Tables(0).Rows(nr2).Item("valore") / 100, 2))
-                    uscite = uscite + tmpMovDataSet.Tables(0).Rows(nr2).Item("valore")
+                    uscite = uscite - tmpMovDataSet.Tables(0).Rows(nr2).Item("valore")
                     Tot = Tot - tmpMovDataSet.Tables(0).Rows(nr2).Item("valore")
                 Case "sc_init"
                     tmpItem.SubItems.Add("Caparra SmartCard")

@@ -62,8 +62,8 @@ Partial Public Class Fr_Home
             sub_db.Ricerca(var.Db_Arc_Conn, ds3, "SELECT * FROM db_mov WHERE (dataorainizio >= '" & cs & "' AND dataorafine <= '" & cf & "' AND dataorafine > '') AND user_id=" & ds.Tables(0).Rows(n).Item("id"), Nothing)
             For n2 = 0 To ds3.Tables(0).Rows.Count - 1
                 ' Amounts are in cents. Per type: nav always adds to Navigazioni but counts as
-                ' income only when login_tipo is 9. ver splits by sign. pre adds to Uscite but is
-                ' subtracted from Totale. bonus affects only Bonus.
+                ' income only when login_tipo is 9. ver splits by sign. pre, stored positive, is
+                ' subtracted from Uscite and Totale. bonus affects only Bonus.
                 Select Case ds3.Tables(0).Rows(n2).Item("tipomov")
                     Case "nav"
                         tot_nav = tot_nav + ds3.Tables(0).Rows(n2).Item("valore")
@@ -74,7 +74,7 @@ Partial Public Class Fr_Home
                     Case "ver"
                         ' A negative ver goes to Uscite as a negative number and lowers Totale by
                         ' adding it. Example: ver +500, ver -200 and pre 300 give Entrate 5.00,
-                        ' Uscite 1.00 and Totale 0.00.
+                        ' Uscite -5.00 and Totale 0.00.
                         If ds3.Tables(0).Rows(n2).Item("valore") >= 0 Then
                             Tot_ent = Tot_ent + ds3.Tables(0).Rows(n2).Item("valore")
                             tot = tot + ds3.Tables(0).Rows(n2).Item("valore")
@@ -83,7 +83,7 @@ Partial Public Class Fr_Home
                             tot = tot + ds3.Tables(0).Rows(n2).Item("valore")
                         End If
                     Case "pre"
-                        Tot_use = Tot_use + ds3.Tables(0).Rows(n2).Item("valore")
+                        Tot_use = Tot_use - ds3.Tables(0).Rows(n2).Item("valore")
                         tot = tot - ds3.Tables(0).Rows(n2).Item("valore")
                     Case "sc_init"
                         Tot_ent = Tot_ent + ds3.Tables(0).Rows(n2).Item("valore")
@@ -124,7 +124,7 @@ Partial Public Class Fr_Home
                             tot = tot + ds2.Tables(0).Rows(i).Item("valore")
                         End If
                     Case "pre"
-                        Tot_use = Tot_use + ds2.Tables(0).Rows(i).Item("valore")
+                        Tot_use = Tot_use - ds2.Tables(0).Rows(i).Item("valore")
                         tot = tot - ds2.Tables(0).Rows(i).Item("valore")
                     Case "sc_init"
                         Tot_ent = Tot_ent + ds2.Tables(0).Rows(i).Item("valore")

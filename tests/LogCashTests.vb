@@ -134,7 +134,7 @@ Public Class LogCashTests
         Dim c As Fr_Arc_Cassa = CassaConMovimenti(h)
         Assert.Equal({"S1 Versamento", "S2 Prelievo", "S3 Bonus", "S4 Navigazione", "L1 Navigazione", "L2 Vendita Prepagata", "L3 Stampa", "L4 Prelievo"}, Testi(F(c, "Li_Cassa")))
         Assert.Equal(FormatNumber(17.5, 2), F(c, "L_Tot_in").Text)   ' 10,00 + 2,50 + 5,00
-        Assert.Equal(FormatNumber(1, 2), F(c, "L_Tot_out").Text)     ' 3,00 - 2,00
+        Assert.Equal(FormatNumber(-5, 2), F(c, "L_Tot_out").Text)    ' -3,00 - 2,00, as the column shows them
         Assert.Equal(FormatNumber(12.5, 2), F(c, "L_Tot").Text)
         Assert.Equal(FormatNumber(4, 2), F(c, "L_Nav").Text)
         Assert.Equal(FormatNumber(2, 2), F(c, "L_Bonus").Text)

@@ -135,7 +135,7 @@ Public Class OptionsTests
             Dim mail As String = sink.Ricevuto()
             Assert.Contains("TOTALE MOVIMENTI DELL'UTENTE Mario Rossi", mail)
             Assert.Contains("Totale Entrate: 16,50", mail)
-            Assert.Contains("Totale Uscite: 1,00", mail)
+            Assert.Contains("Totale Uscite: -5,00", mail)
             Assert.Contains("Totale: 11,50", mail)
             Assert.Contains("Navigazioni: 2,50", mail)
             Assert.Contains("Bonus: 0,50", mail)
