@@ -351,7 +351,8 @@ Public Class Fr_Img
 
     Private Sub T_Width_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Width.TextChanged
         If Check_Proporzioni.Checked Then
-            If T_Width.Text.Trim > "" And T_Width.Tag = "ok" Then
+            ' IsNumeric also skips pasted text, which Text_Numeric's key filter never sees.
+            If IsNumeric(T_Width.Text.Trim) And T_Width.Tag = "ok" Then
 
                 Dim vproporz As Single
                 ' For example, imgw 1600 with a typed width of 800 gives a ratio of 2, so the
@@ -368,7 +369,7 @@ Public Class Fr_Img
 
     Private Sub T_Height_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Height.TextChanged
         If Check_Proporzioni.Checked Then
-            If T_Height.Text.Trim > "" And T_Height.Tag = "ok" Then
+            If IsNumeric(T_Height.Text.Trim) And T_Height.Tag = "ok" Then
                 Dim vproporz As Single
                 vproporz = imgh / CDbl(T_Height.Text.Trim)
                 T_Width.Text = Int(imgw / vproporz)
@@ -438,22 +439,22 @@ Public Class Fr_Img
 
         If Li_WebCam.Items.Count = 1 Then
             iDevice = Li_WebCam.SelectedIndex
-            startPreview()
             Btn_WebCam_Go.Visible = False
             Btn_WebCam_Stop.Visible = True
             Btn_WebCam_Cattura.Visible = True
             Btn_WebCam_Annulla.Visible = True
+            startPreview()
         End If
 
     End Sub
 
     Private Sub Btn_WebCam_Go_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_WebCam_Go.Click
         iDevice = Li_WebCam.SelectedIndex
-        startPreview()
         Btn_WebCam_Go.Visible = False
         Btn_WebCam_Stop.Visible = True
         Btn_WebCam_Cattura.Visible = True
         Btn_WebCam_Annulla.Visible = True
+        startPreview()
     End Sub
 
     Private Sub Btn_WebCam_Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_WebCam_Stop.Click
@@ -481,7 +482,11 @@ Public Class Fr_Img
             VelriTec.capture.SendMessage(hHwnd, VelriTec.capture.WM_CAP_SET_PREVIEW, -1, 0)
             VelriTec.capture.SetWindowPos(hHwnd, VelriTec.capture.HWND_BOTTOM, 0, 0, ipicw, ipich, VelriTec.capture.SWP_NOMOVE + VelriTec.capture.SWP_NOZORDER)
         Else
+            ' No driver connected: Avvia again or Annulla, but no Cattura of a frame never written.
             VelriTec.capture.DestroyWindow(hHwnd)
+            Btn_WebCam_Go.Visible = True
+            Btn_WebCam_Stop.Visible = False
+            Btn_WebCam_Cattura.Visible = False
         End If
     End Sub
 
@@ -519,7 +524,8 @@ Public Class Fr_Img
 #End Region
 
     Private Sub Btn_WebCam_Annulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_WebCam_Annulla.Click
-        ' Annulla is shown only while the preview runs: it is stopped as Stop does.
+        ' Annulla is shown while the preview runs, or once it failed to start: it is stopped as
+        ' Stop does.
         Btn_WebCam_Stop_Click(sender, e)
         Panel_WebCam.Visible = False
         Pan_Img.Visible = True

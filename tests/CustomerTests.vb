@@ -300,6 +300,10 @@ Public Class CustomerTests
         C(i, "T_Width").Text = "150" : C(i, "T_Height").Text = "200"
         C(i, "Btn_ModImg").PerformClick()
         Assert.Equal("150", C(i, "T_Width").Text)
+        ' Text pasted into the width, proportions kept: the height stays as it was.
+        Chiama(i, "T_Width_GotFocus", Nothing, EventArgs.Empty)
+        C(i, "T_Width").Text = "dieci"
+        Assert.Equal("200", C(i, "T_Height").Text)
         C(i, "Btn_Img_Del").PerformClick()
         Assert.Equal("", C(i, "L_Img").Text)
         C(i, "Btn_Scanner").PerformClick()
