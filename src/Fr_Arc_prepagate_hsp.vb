@@ -38,6 +38,11 @@ Public Class Fr_Arc_prepagate_hsp
     ''' columns per session.
     ''' </summary>
     Public Sub Find()
+        ' find2 calls it on the download's thread; the list belongs to the form's.
+        If InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Find))
+            Return
+        End If
         Try
             Dim s, suff, filtro As String
             Dim filename As String
@@ -90,7 +95,7 @@ Public Class Fr_Arc_prepagate_hsp
                 anagrafica.Serie = data.Tables(0).Rows(ind)("UserName")
                 lstItem.SubItems.Add(data.Tables(0).Rows(ind)("nome"))
                 ' Only nascita is null-checked. A DBNull in any other column raises an exception,
-                ' the empty Catch ends the fill silently, and the rows added so far stay in the
+                ' the Catch ends the fill with its message, and the rows added so far stay in the
                 ' list.
                 If data.Tables(0).Rows(ind).IsNull("nascita") = True Then
                     lstItem.SubItems.Add("")
@@ -108,6 +113,7 @@ Public Class Fr_Arc_prepagate_hsp
             mydb.Close()
             mydb_arc.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -356,49 +362,53 @@ Public Class Fr_Arc_prepagate_hsp
 
             Try
                 Do While reader.Read
-                    dt_start = CType(FormatDateTime(reader.Item(1), DateFormat.ShortDate), DateTime)
-                    If dt_start >= dt_start_i And dt_start <= dt_start_f Then
-                        Dim lstItem As ListViewItem
-                        lstItem = New ListViewItem
-                        lstItem.Text = reader.Item(0)
-                        campo = reader.Item(1)
-                        lstItem.SubItems.Add(campo)
-                        campo = reader.Item(2)
-                        lstItem.SubItems.Add(campo)
-                        campo = reader.Item(3)
-                        ' The IP (column 5) is added before CallingStationId (column 4).
-                        lstItem.SubItems.Add(ora_secondi(CType(campo, Single)))
-                        campo = reader.Item(5)
-                        lstItem.SubItems.Add(campo)
-                        campo = reader.Item(4)
-                        lstItem.SubItems.Add(campo)
-                        lstItem.SubItems.Add(nome)
+                    ' Each row is read on its own, as in ricerca_id_nas: an open session, whose
+                    ' stop time can't be read, is listed as connected and the next row follows.
+                    Try
+                        dt_start = CType(FormatDateTime(reader.Item(1), DateFormat.ShortDate), DateTime)
+                        If dt_start >= dt_start_i And dt_start <= dt_start_f Then
+                            Dim lstItem As ListViewItem
+                            lstItem = New ListViewItem
+                            lstItem.Text = reader.Item(0)
+                            campo = reader.Item(1)
+                            lstItem.SubItems.Add(campo)
+                            campo = reader.Item(2)
+                            lstItem.SubItems.Add(campo)
+                            campo = reader.Item(3)
+                            ' The IP (column 5) is added before CallingStationId (column 4).
+                            lstItem.SubItems.Add(ora_secondi(CType(campo, Single)))
+                            campo = reader.Item(5)
+                            lstItem.SubItems.Add(campo)
+                            campo = reader.Item(4)
+                            lstItem.SubItems.Add(campo)
+                            lstItem.SubItems.Add(nome)
 
-                        lstRegistro.Items.Add(lstItem)
-                        lstItem = Nothing
-                    End If
-                    tessera = tessera + 1
+                            lstRegistro.Items.Add(lstItem)
+                            lstItem = Nothing
+                        End If
+                        tessera = tessera + 1
+                    Catch ex As Exception
+                        dt_start = CType(FormatDateTime(reader.Item(1), DateFormat.ShortDate), DateTime)
+                        If dt_start >= dt_start_i And dt_start <= dt_start_f Then
+                            Dim lstItem As ListViewItem
+                            lstItem = New ListViewItem
+                            lstItem.Text = reader.Item(0)
+                            campo = reader.Item(1)
+                            lstItem.SubItems.Add(campo)
+                            campo = "Attualmente connesso"
+                            lstItem.SubItems.Add(campo)
+                            campo = "0"
+                            lstItem.SubItems.Add(campo)
+                            campo = reader.Item(5)
+                            lstItem.SubItems.Add(campo)
+                            campo = reader.Item(4)
+                            lstItem.SubItems.Add(campo)
+                            lstItem.SubItems.Add(nome)
+                            lstRegistro.Items.Add(lstItem)
+                            lstItem = Nothing
+                        End If
+                    End Try
                 Loop
-            Catch ex As Exception
-                dt_start = CType(FormatDateTime(reader.Item(1), DateFormat.ShortDate), DateTime)
-                If dt_start >= dt_start_i And dt_start <= dt_start_f Then
-                    Dim lstItem As ListViewItem
-                    lstItem = New ListViewItem
-                    lstItem.Text = reader.Item(0)
-                    campo = reader.Item(1)
-                    lstItem.SubItems.Add(campo)
-                    campo = "Attualmente connesso"
-                    lstItem.SubItems.Add(campo)
-                    campo = "0"
-                    lstItem.SubItems.Add(campo)
-                    campo = reader.Item(5)
-                    lstItem.SubItems.Add(campo)
-                    campo = reader.Item(4)
-                    lstItem.SubItems.Add(campo)
-                    lstItem.SubItems.Add(nome)
-                    lstRegistro.Items.Add(lstItem)
-                    lstItem = Nothing
-                End If
             Finally
                 reader.Close()
             End Try
@@ -724,7 +734,18 @@ Public Class Fr_Arc_prepagate_hsp
     Public Sub find2()
         Dim oFrSplash As New Fr_Splash
         oFrSplash.FrHome = FrHome
-        oFrSplash.load_aggiornamento_registro_hsp(True, Me)
+        Try
+            oFrSplash.load_aggiornamento_registro_hsp(True, Me)
+        Catch ex As Exception
+            ' A download that stops (the RADIUS server unreachable) never reaches the end that
+            ' gives the form back, so it is given back here with the error.
+            Me.Invoke(New MethodInvoker(Sub()
+                                            MsgBox(ex.Message, MsgBoxStyle.Critical)
+                                            pic.Visible = False
+                                            lstRegistro.Visible = True
+                                            Me.Enabled = True
+                                        End Sub))
+        End Try
         oFrSplash = Nothing
         Find()
     End Sub

@@ -763,9 +763,9 @@ salta_update:
 
         Catch ex As Exception
 
-            ' Every failure in this handler ends at this message, including a click with no row
-            ' selected in the list.
-            MsgBox("Errore, devi selezionare un cliente", MsgBoxStyle.Critical)
+            ' Every failure in this handler ends at this message. It names the error, as one in
+            ' Rec_Save comes after the card was activated on the hotspot.
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub

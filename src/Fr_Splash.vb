@@ -947,8 +947,8 @@ Public Class Fr_Splash
             Ri_RadAcctId = New ArrayList
             Ri_Id = New ArrayList
 
-            fr.PBar.Maximum = mysqlDataReader.FieldCount
-            fr.PBar.Value = 1
+            fr.Invoke(New MethodInvoker(Sub() fr.PBar.Maximum = mysqlDataReader.FieldCount))
+            fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = 1))
 
             Do While mysqlDataReader.Read()
                 Dim n_riga As Integer = Ri_RadAcctId.Count
@@ -993,8 +993,8 @@ Public Class Fr_Splash
                     Ri_RadAcctId.Add(mysqlDataReader(6))
 
 
-                    If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1
-                    fr.PBar.Value = fr.PBar.Value + 1
+                    fr.Invoke(New MethodInvoker(Sub() If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1))
+                    fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = fr.PBar.Value + 1))
 
                 Catch ex As Exception
                     taglia_liste(n_riga, Ri_AcctStartTime, Ri_AcctStopTime, Ri_AcctSessionTime, Ri_UserName, Ri_FramedIPAddress, Ri_nas_shortname, Ri_RadAcctId)
@@ -1032,8 +1032,8 @@ Public Class Fr_Splash
                     Ri_RadAcctId.Add(mysqlDataReader(6))
 
 
-                    If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1
-                    fr.PBar.Value = fr.PBar.Value + 1
+                    fr.Invoke(New MethodInvoker(Sub() If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1))
+                    fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = fr.PBar.Value + 1))
 
                 End Try
             Loop
@@ -1047,8 +1047,8 @@ Public Class Fr_Splash
             Dim tel As String
             Dim luogonascita, datanascita As String
 
-            fr.PBar.Maximum = Ri_UserName.Count + 1
-            fr.PBar.Value = 1
+            fr.Invoke(New MethodInvoker(Sub() fr.PBar.Maximum = Ri_UserName.Count + 1))
+            fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = 1))
             For j As Integer = 0 To Ri_UserName.Count - 1
                 Dim an As Integer = -1
                 mysql_query_select = "SELECT anagrafica_sms FROM radius.prepagate WHERE id='" & Replace(Ri_UserName(j), "'", "''") & "'"
@@ -1141,7 +1141,7 @@ Public Class Fr_Splash
                 Dim ri_add As Integer = Reg_wrk.Rec_Add(FrHome.var.Db_hotSpot, True, conn_hsp1)
                 conn_hsp1.Close()
 
-                fr.PBar.Value = fr.PBar.Value + 1
+                fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = fr.PBar.Value + 1))
 
             Next
 
@@ -1163,8 +1163,8 @@ Public Class Fr_Splash
             Next
             conn_mysq.Open()
 
-            fr.PBar.Maximum = Ri_RadAcctId.Count + 1
-            fr.PBar.Value = 1
+            fr.Invoke(New MethodInvoker(Sub() fr.PBar.Maximum = Ri_RadAcctId.Count + 1))
+            fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = 1))
             For j As Integer = 0 To Ri_RadAcctId.Count - 1
 
                 mysql_query_select = "SELECT AcctStopTime,AcctSessionTime FROM radacct WHERE RadAcctId=" & Ri_RadAcctId(j) & ";"
@@ -1189,7 +1189,7 @@ Public Class Fr_Splash
 
                 mysqlDataReader.Close()
 
-                fr.PBar.Value = fr.PBar.Value + 1
+                fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = fr.PBar.Value + 1))
             Next
 
             conn_mysq.Close()
@@ -1200,9 +1200,12 @@ Public Class Fr_Splash
             End Try
 
 
-            fr.pic.Visible = False
-            fr.lstRegistro.Visible = True
-            fr.Enabled = True
+            ' This runs on the form's download thread (find2), so the form is updated on its own.
+            fr.Invoke(New MethodInvoker(Sub()
+                                            fr.pic.Visible = False
+                                            fr.lstRegistro.Visible = True
+                                            fr.Enabled = True
+                                        End Sub))
         End If
     End Sub
 

@@ -82,6 +82,34 @@ Public Class WifiTests
             Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Conn, "db_prepagate_vendita", "WHERE serie='" & card & "' AND tipo=1 AND valore=500 AND anagrafica=" & cliente.Id))
             Assert.Equal(1, sub_db.Rec_Num(h.var.Db_Arc_Conn, "db_mov", "WHERE tipomov='ven_pre' AND extra='" & card & "' AND valore=500"))
         Next
+        ' OK with a value the sale can't read: the card is already active, and the message names
+        ' the error rather than the customer's selection.
+        Dim card3 As String = nas & "-3"
+        Sql(h, "INSERT INTO prepagate (id, codice, stato, gruppo, roaming) VALUES (@p0, 'pw3', 'S', @p1, @p2)", card3, nas, "c" & nas)
+        Dim f3 As New Fr_Opt_hsp_01 With {.FrHome = h, .n_nas = h.var.nome_nas}
+        Ctl(f3, "T_Cognome").Text = "Rossi"
+        f3.Find_Filtro()
+        f3.Find_Popola()
+        Dim li As ListView = CType(Ctl(f3, "Li_Result"), ListView)
+        Assert.NotEqual(IntPtr.Zero, li.Handle)
+        li.Items(0).Selected = True
+        Ctl(f3, "cbmPrepagate").Text = card3
+        Ctl(f3, "T_Valore").Text = "5 euro"
+        Dim avviso As String = Nothing
+        Dim chiudi As New Timer With {.Interval = 100}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each fm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                        If fm.GetType().Name = "MessageBoxForm" Then
+                                            chiudi.Stop()
+                                            avviso = CStr(fm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fm))
+                                            fm.Close()
+                                        End If
+                                    Next
+                                End Sub
+        chiudi.Start()
+        Chiama(f3, "Btn_Ok_Click_1")
+        Assert.Equal("U", Sql(h, "SELECT stato FROM prepagate WHERE id=@p0", card3))
+        Assert.Contains("5 euro", avviso)
         Const Q As String = "SELECT Value FROM radcheck WHERE UserName=@p0 AND Attribute=@p1"
         Assert.Equal("pw1", Sql(h, Q, card1, "User-Password"))
         Assert.Equal("3600", Sql(h, Q, card1, "Max-All-Session"))
@@ -129,12 +157,35 @@ Public Class WifiTests
         Dim arc As New Fr_Arc_prepagate_hsp
         arc.FrHome = h
         arc.Show()
-        splash.load_aggiornamento_registro_hsp(True, arc)
-        arc.Find()
+        ' Yes to the question, OK to any message.
+        Dim si As New Timer With {.Interval = 100}
+        AddHandler si.Tick, Sub()
+                                For Each fm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                    If fm.Modal Then fm.DialogResult = DialogResult.Yes
+                                Next
+                            End Sub
+        si.Start()
+        ' The download and the search run on their own thread and show on the form's.
+        Control.CheckForIllegalCrossThreadCalls = True
+        Dim aggiorna As Action = Sub()
+                                     Chiama(arc, "Btn_aggiorna_Click")
+                                     While arc.ThreadFind.IsAlive
+                                         Application.DoEvents()
+                                     End While
+                                 End Sub
+        aggiorna()
+        Assert.True(arc.Enabled)
         Dim lst As ListView = CType(Ctl(arc, "lstRegistro"), ListView)
         Assert.Equal(2, lst.Items.Count)
         Assert.Equal(Now.ToString("dd/MM/yyyy") & " - 00:50:00", lst.Items(1).SubItems(1).Text)
         Assert.Equal("00:10:00", lst.Items(1).SubItems(2).Text)
+        ' With the RADIUS server unreachable the download stops, and the form is given back.
+        h.var.Db_mysql = "server=127.0.0.1;port=1;user id=remoteuser;pooling=false"
+        aggiorna()
+        Assert.True(arc.Enabled And lst.Visible)
+        Assert.Equal(2, lst.Items.Count)
+        Control.CheckForIllegalCrossThreadCalls = False
+        si.Stop()
         arc.Close()
     End Sub
 
