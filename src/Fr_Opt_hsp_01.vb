@@ -763,9 +763,14 @@ salta_update:
 
         Catch ex As Exception
 
-            ' Every failure in this handler ends at this message. It names the error, as one in
-            ' Rec_Save comes after the card was activated on the hotspot.
-            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            ' Every failure in this handler ends here: with no row selected in the list (a new
+            ' search keeps id_user), the selection is asked for; any other failure is named, as
+            ' one in Rec_Save comes after the card was activated on the hotspot.
+            If Li_Result.SelectedItems.Count = 0 Then
+                MsgBox("Errore, devi selezionare un cliente", MsgBoxStyle.Critical)
+            Else
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End If
         End Try
 
     End Sub
