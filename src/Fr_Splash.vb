@@ -993,8 +993,10 @@ Public Class Fr_Splash
                     Ri_RadAcctId.Add(mysqlDataReader(6))
 
 
-                    fr.Invoke(New MethodInvoker(Sub() If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1))
-                    fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = fr.PBar.Value + 1))
+                    fr.Invoke(New MethodInvoker(Sub()
+                                                    If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1
+                                                    fr.PBar.Value = fr.PBar.Value + 1
+                                                End Sub))
 
                 Catch ex As Exception
                     taglia_liste(n_riga, Ri_AcctStartTime, Ri_AcctStopTime, Ri_AcctSessionTime, Ri_UserName, Ri_FramedIPAddress, Ri_nas_shortname, Ri_RadAcctId)
@@ -1032,8 +1034,10 @@ Public Class Fr_Splash
                     Ri_RadAcctId.Add(mysqlDataReader(6))
 
 
-                    fr.Invoke(New MethodInvoker(Sub() If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1))
-                    fr.Invoke(New MethodInvoker(Sub() fr.PBar.Value = fr.PBar.Value + 1))
+                    fr.Invoke(New MethodInvoker(Sub()
+                                                    If fr.PBar.Value >= fr.PBar.Maximum Then fr.PBar.Maximum = fr.PBar.Value + 1
+                                                    fr.PBar.Value = fr.PBar.Value + 1
+                                                End Sub))
 
                 End Try
             Loop
